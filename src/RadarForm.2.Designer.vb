@@ -1,0 +1,56 @@
+Partial Class RadarForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BaseVelocityToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HourPrecipitationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StormTotalPrecipitationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EchoTopsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerticleIntegratedLiquidToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeatherGuidesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetProgramDefaultsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Linklogo As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolButton5 As System.Windows.Forms.Button
+    Friend WithEvents SoftwareInfoLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents moonpb As System.Windows.Forms.PictureBox
+    Friend WithEvents weathertimer As System.Windows.Forms.Timer
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents downloadtext As System.Windows.Forms.Label
+    Friend WithEvents cancel_bt As System.Windows.Forms.Button
+    Friend WithEvents FavoritesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeatherToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NationalWeatherServiceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeatherPhotoOfTheDayToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WeatherUnderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CenterForAtmosphericResearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GOESProjectScienceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AstronomyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SpaceCalendarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HeavensAboveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SkyAndTelescopeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AstronomyToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents astrocal As System.Windows.Forms.WebBrowser
+    Friend WithEvents dlpanel As System.Windows.Forms.Panel
+    Friend WithEvents sitelat_text As System.Windows.Forms.Label
+    Friend WithEvents sitelon_text As System.Windows.Forms.Label
+    Friend WithEvents Latitude_label As System.Windows.Forms.Label
+    Friend WithEvents Longitude_Label As System.Windows.Forms.Label
+    Friend WithEvents ToolButton6 As System.Windows.Forms.Button
+    Friend WithEvents scanpanel As System.Windows.Forms.Panel
+    Friend WithEvents refreshtime As System.Windows.Forms.Label
+    Friend WithEvents location_cb As System.Windows.Forms.CheckBox
+    Friend WithEvents TrendButton As System.Windows.Forms.Button
+    Friend WithEvents CoverageButton As System.Windows.Forms.Button
+    Friend WithEvents delaytimer As System.Windows.Forms.Timer
+    Friend WithEvents NavButton4 As System.Windows.Forms.Button
+    Friend WithEvents NavButton3 As System.Windows.Forms.Button
+    Friend WithEvents tab2_label1 As System.Windows.Forms.Label
+    Friend WithEvents tab2_label2 As System.Windows.Forms.Label
+    Friend WithEvents tab2_label3 As System.Windows.Forms.Label
+    Friend WithEvents tab2_label6 As System.Windows.Forms.Label
+    Friend WithEvents tab2_label5 As System.Windows.Forms.Label
+    Friend WithEvents tab2_label4 As System.Windows.Forms.Label
+    Friend WithEvents NavButton5 As System.Windows.Forms.Button
+End Class

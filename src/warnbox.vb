@@ -1,0 +1,9 @@
+Public Class warnbox
+
+    ''' <summary>
+    ''' Hides rather than closes, so the same instance can be shown again.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Hide()
+    End Sub
+End Class
