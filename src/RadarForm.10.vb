@@ -4,17 +4,16 @@ Imports System.Drawing.Drawing2D
 Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
-    Const SPI_SETDESKWALLPAPER = &H14
     Public Sub get_image_list()
         Try
-            If IO.Directory.Exists(path + "local\" + RadarID.Text) = False Then
-                IO.Directory.CreateDirectory(path + "local\" + RadarID.Text)
+            If IO.Directory.Exists(path + "local/" + RadarID.Text) = False Then
+                IO.Directory.CreateDirectory(path + "local/" + RadarID.Text)
             End If
 
-            filename = path + "local\" + RadarID.Text + "\" + rtype + "_list.txt"
+            filename = path + "local/" + RadarID.Text + "/" + rtype + "_list.txt"
             sourcename = "http://www.srh.noaa.gov/ridge2/JSON_generator.php?product=" + rtype + "&rid=" + RadarID.Text
-            If My.Computer.FileSystem.FileExists(path + "local\" + RadarID.Text + "\" + rtype + ".txt") Then
-                Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(path + "local\" + RadarID.Text + "\" + rtype + ".txt")
+            If My.Computer.FileSystem.FileExists(path + "local/" + RadarID.Text + "/" + rtype + ".txt") Then
+                Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(path + "local/" + RadarID.Text + "/" + rtype + ".txt")
 
                     MyReader.TextFieldType = FileIO.FieldType.Delimited
                     MyReader.SetDelimiters(",")
@@ -96,7 +95,7 @@ Partial Public Class RadarForm
             Catch ex As Exception
 
             End Try
-            Dim loopfilewriter As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((path + "local\" + RadarID.Text + "\" + rtype + ".txt"), False)
+            Dim loopfilewriter As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((path + "local/" + RadarID.Text + "/" + rtype + ".txt"), False)
 
             loopfilewriter.Write(loopfileout)
             loopfilewriter.Close()
@@ -110,16 +109,16 @@ Partial Public Class RadarForm
     End Sub
     Public Sub get_loop_image_list()
         Try
-            If IO.Directory.Exists(path + "local\" + RadarID.Text) = False Then
-                IO.Directory.CreateDirectory(path + "local\" + RadarID.Text)
+            If IO.Directory.Exists(path + "local/" + RadarID.Text) = False Then
+                IO.Directory.CreateDirectory(path + "local/" + RadarID.Text)
             End If
 
-            filename = path + "local\" + RadarID.Text + "\" + rtype + "_list.txt"
+            filename = path + "local/" + RadarID.Text + "/" + rtype + "_list.txt"
             sourcename = "http://radar.weather.gov/ridge/RadarImg/" + rtype + "/" + RadarID.Text + "/"
             Dim available_loop_image_total As Integer = 0
             Dim available_loop_image(55) As String
-            If My.Computer.FileSystem.FileExists(path + "local\" + RadarID.Text + "\" + rtype + ".txt") = True Then
-                Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(path + "local\" + RadarID.Text + "\" + rtype + ".txt")
+            If My.Computer.FileSystem.FileExists(path + "local/" + RadarID.Text + "/" + rtype + ".txt") = True Then
+                Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(path + "local/" + RadarID.Text + "/" + rtype + ".txt")
 
                     MyReader.TextFieldType = FileIO.FieldType.Delimited
                     MyReader.SetDelimiters(",")
@@ -227,7 +226,7 @@ Partial Public Class RadarForm
                     loopcnts = loopcnts + 1
                 End If
             Next
-            Dim loopfilewriter As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((path + "local\" + RadarID.Text + "\" + rtype + ".txt"), False)
+            Dim loopfilewriter As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter((path + "local/" + RadarID.Text + "/" + rtype + ".txt"), False)
 
             loopfilewriter.Write(loopfileout)
             loopfilewriter.Close()
@@ -245,7 +244,7 @@ Partial Public Class RadarForm
     Function second_try()
         get_image_list()
 
-        Dim sourcepath As String = path + "local\" + RadarID.Text + "\"
+        Dim sourcepath As String = path + "local/" + RadarID.Text + "/"
 
         Dim fname As String = ""
         Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(sourcepath + rtype + ".txt")
@@ -271,9 +270,9 @@ Partial Public Class RadarForm
 
     End Function
     Public Sub delete_image_list()
-        If My.Computer.FileSystem.FileExists(path + "local\" + RadarID.Text + "\" + rtype + ".txt") Then
+        If My.Computer.FileSystem.FileExists(path + "local/" + RadarID.Text + "/" + rtype + ".txt") Then
             ' With no file there is no timestamp, so the next list call downloads unconditionally.
-            My.Computer.FileSystem.DeleteFile(path + "local\" + RadarID.Text + "\" + rtype + ".txt") 'reset timer so new radarimage gets downloaded
+            My.Computer.FileSystem.DeleteFile(path + "local/" + RadarID.Text + "/" + rtype + ".txt") 'reset timer so new radarimage gets downloaded
         End If
     End Sub
     Private Sub update_time()

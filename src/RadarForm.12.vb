@@ -32,7 +32,7 @@ Partial Public Class RadarForm
 
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_tornado.jpg") = True Then
 
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
 
                 Else
 
@@ -41,7 +41,7 @@ Partial Public Class RadarForm
                     Dim WarningImage As New Bitmap(100, 150)
                     Dim WarningFrame As Graphics = Graphics.FromImage(WarningImage)
 
-                    warnbox.warnpb.Image = WarningImage
+                    warnbox.WarningPictureBox.Image = WarningImage
 
                 End If
 
@@ -95,14 +95,14 @@ Partial Public Class RadarForm
 
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_marine.jpg") = True Then
 
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_marine.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_marine.jpg")
 
                 Else
 
                     Dim WarningImage As New Bitmap(100, 150)
                     Dim WarningFrame As Graphics = Graphics.FromImage(WarningImage)
 
-                    warnbox.warnpb.Image = WarningImage
+                    warnbox.WarningPictureBox.Image = WarningImage
 
                 End If
 
@@ -207,14 +207,14 @@ Partial Public Class RadarForm
 
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_marine.jpg") = True Then
 
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_marine.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_marine.jpg")
 
                 Else
 
                     Dim WarningImage As New Bitmap(100, 150)
                     Dim WarningFrame As Graphics = Graphics.FromImage(WarningImage)
 
-                    warnbox.warnpb.Image = WarningImage
+                    warnbox.WarningPictureBox.Image = WarningImage
 
                 End If
 
@@ -353,14 +353,14 @@ Partial Public Class RadarForm
 
             If My.Computer.FileSystem.FileExists(path & "/images/warn_tornado.jpg") = True Then
 
-                warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
+                warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
 
             Else
 
                 Dim WarningImage As New Bitmap(100, 150)
                 Dim WarningFrame As Graphics = Graphics.FromImage(WarningImage)
 
-                warnbox.warnpb.Image = WarningImage
+                warnbox.WarningPictureBox.Image = WarningImage
 
             End If
 
@@ -395,8 +395,8 @@ Partial Public Class RadarForm
 
         watch_mode = True
 
-        watch.wpb1.Width = 90
-        watch.wpb1.Height = 83
+        watch.WatchPictureBox.Width = 90
+        watch.WatchPictureBox.Height = 83
 
         If scene <> "local" Then
 
@@ -473,7 +473,7 @@ Partial Public Class RadarForm
             ' loopimage must hold at least 55 entries, or this throws and the method ends in the
             ' Catch.
             Array.Clear(loopimage, 0, 55)
-            Dim folder As String = (path & "local\" & RadarID.Text & "\")
+            Dim folder As String = (path & "local/" & RadarID.Text & "/")
             Dim j As Integer = 0
 
             ' The list builder runs first when the list file is missing. If the file still does

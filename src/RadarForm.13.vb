@@ -423,11 +423,11 @@ Partial Public Class RadarForm
                     ' If the warning picture file is missing, a blank 100 by 150 bitmap is shown
                     ' in its place.
                     If My.Computer.FileSystem.FileExists(path & "/images/warn_severe.jpg") Then
-                        .warnpb.Image = System.Drawing.Image.FromFile(path & "/images/warn_severe.jpg")
+                        .WarningPictureBox.Image = System.Drawing.Image.FromFile(path & "/images/warn_severe.jpg")
                     Else
                         Dim draw_warn As New Bitmap(100, 150)
                         Dim warndraw As Graphics = Graphics.FromImage(draw_warn)
-                        .warnpb.Image = draw_warn
+                        .WarningPictureBox.Image = draw_warn
                     End If
 
                     .warn_text.Text = "Astronomy - Plus Version Only" + ControlChars.Cr + ControlChars.Cr + "Astronomy gives you today's moon data, what part of the sky the planets are in, and the astronomical calendar of current and historic events." + ControlChars.Cr + ControlChars.Cr
@@ -712,11 +712,11 @@ Partial Public Class RadarForm
                     With warnbox
                         .Text = "Hail Map"
                         If My.Computer.FileSystem.FileExists(path & "/images/warn_strong.jpg") Then
-                            .warnpb.Image = System.Drawing.Image.FromFile(path & "/images/warn_strong.jpg")
+                            .WarningPictureBox.Image = System.Drawing.Image.FromFile(path & "/images/warn_strong.jpg")
                         Else
                             Dim draw_warn As New Bitmap(100, 150)
                             Dim warn_draw As Graphics = Graphics.FromImage(draw_warn)
-                            .warnpb.Image = draw_warn
+                            .WarningPictureBox.Image = draw_warn
                         End If
 
                         .warn_text.Text = "Hail Map - Full Version Only" + ControlChars.Cr + ControlChars.Cr + "Analyzes radar data and displays a map showing the probablility that hail is occuring in an area." + ControlChars.Cr + ControlChars.Cr

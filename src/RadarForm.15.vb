@@ -48,11 +48,11 @@ Partial Public Class RadarForm
         ' The loop and still images have different sizes, so drawnational gets the matching
         ' dimensions for each.
         If loop_cb.Checked = True Then
-            filename = path + "national\NatLoop_Small.gif"
+            filename = path + "national/NatLoop_Small.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/NatLoop_Small.gif"
             drawnational(600, 282)
         Else
-            filename = path + "national\latest_Small.gif"
+            filename = path + "national/latest_Small.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/latest_Small.gif"
             drawnational(603, 432)
         End If
@@ -70,11 +70,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\northeast_loop.gif"
+            filename = path + "national/northeast_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/northeast_loop.gif"
 
         Else
-            filename = path + "national\northeast.gif"
+            filename = path + "national/northeast.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/northeast.gif"
 
         End If
@@ -91,11 +91,11 @@ Partial Public Class RadarForm
 
         If loop_cb.Checked = True Then
 
-            filename = path + "national\southeast_loop.gif"
+            filename = path + "national/southeast_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/southeast_loop.gif"
 
         Else
-            filename = path + "national\southeast.gif"
+            filename = path + "national/southeast.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/southeast.gif"
 
         End If
@@ -113,11 +113,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\centgrtlakes_loop.gif"
+            filename = path + "national/centgrtlakes_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/centgrtlakes_loop.gif"
 
         Else
-            filename = path + "national\centgrtlakes.gif"
+            filename = path + "national/centgrtlakes.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/centgrtlakes.gif"
 
         End If
@@ -134,11 +134,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\southmissvly_loop.gif"
+            filename = path + "national/southmissvly_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/southmissvly_loop.gif"
 
         Else
-            filename = path + "national\southmissvly.gif"
+            filename = path + "national/southmissvly.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/southmissvly.gif"
 
         End If
@@ -155,11 +155,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\uppermissvly_loop.gif"
+            filename = path + "national/uppermissvly_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/uppermissvly_loop.gif"
 
         Else
-            filename = path + "national\uppermissvly.gif"
+            filename = path + "national/uppermissvly.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/uppermissvly.gif"
 
         End If
@@ -176,11 +176,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\southplains_loop.gif"
+            filename = path + "national/southplains_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/southplains_loop.gif"
 
         Else
-            filename = path + "national\southplains.gif"
+            filename = path + "national/southplains.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/southplains.gif"
 
         End If
@@ -197,11 +197,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\northrockies_loop.gif"
+            filename = path + "national/northrockies_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/northrockies_loop.gif"
 
         Else
-            filename = path + "national\northrockies.gif"
+            filename = path + "national/northrockies.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/northrockies.gif"
 
         End If
@@ -220,11 +220,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\southrockies_loop.gif"
+            filename = path + "national/southrockies_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/southrockies_loop.gif"
 
         Else
-            filename = path + "national\southrockies.gif"
+            filename = path + "national/southrockies.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/southrockies.gif"
 
         End If
@@ -241,11 +241,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\pacnorthwest_loop.gif"
+            filename = path + "national/pacnorthwest_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/pacnorthwest_loop.gif"
 
         Else
-            filename = path + "national\pacnorthwest.gif"
+            filename = path + "national/pacnorthwest.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/pacnorthwest.gif"
 
         End If
@@ -263,11 +263,11 @@ Partial Public Class RadarForm
         oldfilename = filename
         If loop_cb.Checked = True Then
 
-            filename = path + "national\pacsouthwest_loop.gif"
+            filename = path + "national/pacsouthwest_loop.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/Loop/pacsouthwest_loop.gif"
 
         Else
-            filename = path + "national\pacsouthwest.gif"
+            filename = path + "national/pacsouthwest.gif"
             sourcename = "http://radar.weather.gov/ridge/Conus/RadarImg/pacsouthwest.gif"
 
         End If

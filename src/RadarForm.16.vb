@@ -11,7 +11,7 @@ Partial Public Class RadarForm
         Dim targetDirectory As String
         ' Files in each station subdirectory are removed first, then the subdirectory, then loose
         ' files in local\. Every deletion error is ignored.
-        targetDirectory = path + "local\"
+        targetDirectory = path + "local/"
         files = Directory.GetDirectories(targetDirectory)
         For Each dir In files
             Dim s() As String = System.IO.Directory.GetFiles(dir)
@@ -80,7 +80,7 @@ Partial Public Class RadarForm
         Dim targetdirectory As String
         Dim loopavailable As Boolean
         Try
-            targetdirectory = path + "local\" + RadarID.Text + "\"
+            targetdirectory = path + "local/" + RadarID.Text + "/"
             files = Directory.GetFiles(targetdirectory)
             i = 0
             loopavailable = False
@@ -201,7 +201,7 @@ Partial Public Class RadarForm
     ''' style is set, then the wallpaper is applied. It returns False at the first step that throws.
     ''' </summary>
     Public Shared Function SetDesktopWallpaper(ByVal ImagePath As String, Optional ByVal NewImageName As String = "CurrentWallpaper.bmp", Optional ByVal Style As WallpaperStyle = WallpaperStyle.Stretch) As Boolean
-        Dim mvarNewImageFile As String = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures) + "\" + NewImageName
+        Dim mvarNewImageFile As String = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures) + "/" + NewImageName
         ' The previous copy is removed first; if it cannot be deleted, nothing else is changed.
         If System.IO.File.Exists(mvarNewImageFile) Then
             Try
@@ -219,10 +219,10 @@ Partial Public Class RadarForm
             Dim regKey As Microsoft.Win32.RegistryKey
             regKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel").OpenSubKey("Desktop", True)
             Select Case Style
-                Case WallpaperStyle.Titled
+                Case WallpaperStyle.Tiled
                     regKey.SetValue("TileWallpaper", "1")
                     regKey.SetValue("WallpaperStyle", "0")
-                Case WallpaperStyle.Centered
+                Case WallpaperStyle.Centred
                     regKey.SetValue("TileWallpaper", "0")
                     regKey.SetValue("WallpaperStyle", "0")
                 ' WallpaperStyle "2" with TileWallpaper "0" stretches the image to fill the
@@ -271,7 +271,7 @@ Partial Public Class RadarForm
         Dim scans As Integer
         i = 0
         ' Downloaded frames and the rtype list file share this per-station directory.
-        targetdirectory = path + "local\" + RadarID.Text + "\"
+        targetdirectory = path + "local/" + RadarID.Text + "/"
         count = 1
         Try
             check_for_radar_overlay_images()
@@ -360,13 +360,13 @@ Partial Public Class RadarForm
                         ' skips the rest of the first list. Any exception here resets the loop and
                         ' leaves the method.
                         Try ' try backup for file list
-                            If My.Computer.FileSystem.FileExists(path + "local\" + RadarID.Text + "\" + rtype + ".txt") Then
-                                My.Computer.FileSystem.DeleteFile(path + "local\" + RadarID.Text + "\" + rtype + ".txt")
+                            If My.Computer.FileSystem.FileExists(path + "local/" + RadarID.Text + "/" + rtype + ".txt") Then
+                                My.Computer.FileSystem.DeleteFile(path + "local/" + RadarID.Text + "/" + rtype + ".txt")
                             End If
                             Array.Clear(loopfile, 0, 55)
                             get_image_list()
                             temploop = 0
-                            Dim targetdirectoryTemp As String = path + "local\" + RadarID.Text + "\"
+                            Dim targetdirectoryTemp As String = path + "local/" + RadarID.Text + "/"
                             Dim i2 As Integer
                             Dim lineholder As String = ""
 

@@ -1,7 +1,6 @@
 Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
-    Private Const SPI_SETDESKWALLPAPER As Int32 = 20
 
 #Region "Radar Animation form functions"
     Public Sub drawloop()
@@ -523,37 +522,37 @@ Partial Public Class RadarForm
     Public Sub watch_radar()
         ' A width of 20 is the collapsed state, so it is expanded to 90x83, the radar at 0.15
         ' scale.
-        If watch.wpb1.Width = 20 Then
-            watch.wpb1.Width = 90
-            watch.wpb1.Height = 83
+        If watch.WatchPictureBox.Width = 20 Then
+            watch.WatchPictureBox.Width = 90
+            watch.WatchPictureBox.Height = 83
         End If
 
-        Dim answerimg As New Bitmap(watch.wpb1.Width, watch.wpb1.Height)
+        Dim answerimg As New Bitmap(watch.WatchPictureBox.Width, watch.WatchPictureBox.Height)
         Dim answerg As Graphics = Graphics.FromImage(answerimg)
         ' This anchors the image to the bottom-right corner of the watch window.
-        watch.wpb1.Top = watch.Height - watch.wpb1.Height
-        watch.wpb1.Left = watch.Width - watch.wpb1.Width
+        watch.WatchPictureBox.Top = watch.Height - watch.WatchPictureBox.Height
+        watch.WatchPictureBox.Left = watch.Width - watch.WatchPictureBox.Width
         Try
-            If watch.wpb1.Width = 90 Then
-                answerg.DrawImage(radarimage(1), 0, 0, watch.wpb1.Width, watch.wpb1.Height)
-                If Not radar_overlays(10) Then answerg.DrawImage(radarimage(3), 0, 0, watch.wpb1.Width, watch.wpb1.Height)
-                If radar_overlays(10) Then answerg.DrawImage(gc_radar_images(0), 0, 0, watch.wpb1.Width, watch.wpb1.Height)
-                answerg.DrawImage(radarimage(4), 0, 0, watch.wpb1.Width, watch.wpb1.Height)
+            If watch.WatchPictureBox.Width = 90 Then
+                answerg.DrawImage(radarimage(1), 0, 0, watch.WatchPictureBox.Width, watch.WatchPictureBox.Height)
+                If Not radar_overlays(10) Then answerg.DrawImage(radarimage(3), 0, 0, watch.WatchPictureBox.Width, watch.WatchPictureBox.Height)
+                If radar_overlays(10) Then answerg.DrawImage(gc_radar_images(0), 0, 0, watch.WatchPictureBox.Width, watch.WatchPictureBox.Height)
+                answerg.DrawImage(radarimage(4), 0, 0, watch.WatchPictureBox.Width, watch.WatchPictureBox.Height)
                 answerg.Dispose()
-                watch.wpb1.Image = answerimg
+                watch.WatchPictureBox.Image = answerimg
             Else
                 Dim x1, y1 As Integer
                 ' The radar is drawn at double size (1200x1100) and offset so the home point lands
                 ' at the centre.
-                x1 = watch.wpb1.Width / 2 - (home_x() * 2)
-                y1 = watch.wpb1.Height / 2 - (home_y() * 2)
+                x1 = watch.WatchPictureBox.Width / 2 - (home_x() * 2)
+                y1 = watch.WatchPictureBox.Height / 2 - (home_y() * 2)
 
                 answerg.DrawImage(radarimage(1), x1, y1, 1200, 1100)
                 If Not radar_overlays(10) Then answerg.DrawImage(radarimage(3), x1, y1, 1200, 1100)
                 If radar_overlays(10) Then answerg.DrawImage(gc_radar_images(0), x1, y1, 1200, 1100)
                 answerg.DrawImage(radarimage(4), x1, y1, 1200, 1100)
                 answerg.Dispose()
-                watch.wpb1.Image = answerimg
+                watch.WatchPictureBox.Image = answerimg
             End If
 
             Dim crapimg As New Bitmap(20, 20)

@@ -12,13 +12,13 @@ Partial Public Class RadarForm
                 warnbox.Text = "Tornado Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_tornado.jpg") Then
                     ' Image.FromFile keeps the file locked until the image is disposed.
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
                 Else
                     ' A blank 100 × 150 bitmap replaces the previous picture when the file is
                     ' missing, so an earlier warning's image is not left showing.
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "TORNADO WARNING" _
                 & vbCr & vbCr & "The National Weather Service has issued a Tornado Warning." _
@@ -27,11 +27,11 @@ Partial Public Class RadarForm
             Case 2
                 warnbox.Text = "Severe Thunderstorm Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_severe.jpg") Then
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_severe.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_severe.jpg")
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "SEVERE THUNDERSTORM WARNING" _
                 & vbCr & vbCr & "The National Weather Service has issued a Severe Thunderstorm Warning." _
@@ -40,11 +40,11 @@ Partial Public Class RadarForm
             Case 3
                 warnbox.Text = "Flash Flood Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_flood.jpg") Then
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_flood.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_flood.jpg")
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "FLASH FLOOD WARNING" _
                  & vbCr & vbCr & "The National Weather Service has issued a Flash Flood Warning for your area." _
@@ -53,11 +53,11 @@ Partial Public Class RadarForm
             Case 4
                 warnbox.Text = "Special Marine Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_tornado.jpg") Then
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_tornado.jpg")
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "SPECIAL MARINE WARNING" _
                 & vbCr & vbCr & "The National Weather Service has issued a Special Marine Warning for your area." _
@@ -66,11 +66,11 @@ Partial Public Class RadarForm
             Case 5
                 warnbox.Text = "Strong Storm Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_strong.jpg") Then
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_strong.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_strong.jpg")
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "THUNDERSTORM WARNING" _
                 & vbCr & vbCr & "National Weather Service Doppler Radar has indicated a strong thunderstorm " _
@@ -80,11 +80,11 @@ Partial Public Class RadarForm
             Case 6
                 warnbox.Text = "Lightning Risk Warning"
                 If My.Computer.FileSystem.FileExists(path & "/images/warn_lightning.jpg") Then
-                    warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_lightning.jpg")
+                    warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_lightning.jpg")
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
-                    warnbox.warnpb.Image = bmp
+                    warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "LIGHTNING RISK WARNING" _
                  & vbCr & vbCr & "National Weather Service Doppler Radar has indicated a storm " _

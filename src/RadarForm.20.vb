@@ -8,7 +8,6 @@ Imports System.Net.Sockets
 Imports System.IO.File
 Imports System.IO.Compression
 Imports Microsoft.VisualBasic.FileIO.FileSystem
-Imports Microsoft.VisualBasic.CallType
 Imports System.Math
 
 Partial Public Class RadarForm

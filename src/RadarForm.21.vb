@@ -4,10 +4,10 @@ Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Fills the coverage chart in square kilometres when TrendGraph raises tg_km. This needs
+    ''' Fills the coverage chart in square kilometres when TrendGraph raises KmSelected. This needs
     ''' rlcount filled for indices 1 to 23 and ColorPalette for 1 to 22.
     ''' </summary>
-    Private Sub set_tg_values_km() Handles TrendGraph.tg_km
+    Private Sub set_tg_values_km() Handles TrendGraph.KmSelected
         Dim k() As Integer
         Dim i As Integer
         Dim formattedrl() As String
@@ -311,10 +311,10 @@ Partial Public Class RadarForm
     End Sub
 
     ''' <summary>
-    ''' Fills the chart with each level's share of the rained area when TrendGraph raises tg_per.
+    ''' Fills the chart with each level's share of the rained area when TrendGraph raises PerSelected.
     ''' The totals and bar heights use square miles.
     ''' </summary>
-    Private Sub set_tg_values_per() Handles TrendGraph.tg_per
+    Private Sub set_tg_values_per() Handles TrendGraph.PerSelected
 
         Dim i As Integer
         Dim k() As Integer

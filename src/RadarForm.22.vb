@@ -353,7 +353,7 @@ Partial Public Class RadarForm
                 Try
                     loopimage(scan) = CType(Bitmap.FromFile(radar_helper.get_nws_image(filename, ".gif", sourcename, CityLabel1.Text & " " & rtype & " Radar Image", True)), Bitmap)
                 Catch ex As Exception
-                    loopimage(scan) = CType(Bitmap.FromFile(path & "images\blank.gif"), Bitmap)
+                    loopimage(scan) = CType(Bitmap.FromFile(path & "images/blank.gif"), Bitmap)
                 End Try
             Next scan
             ProgressBar1.Hide()

@@ -133,7 +133,7 @@ Partial Public Class RadarForm
                     ' path use it. It is set back to the chosen site afterwards.
                     RadarID.Text = _radarSites(siteNum)
                     get_image_list()
-                    folder = path & "local\" & RadarID.Text & "\"
+                    folder = path & "local/" & RadarID.Text & "/"
                     imageName = ""
                     ' Every field of every line is read, so the last field in the file becomes the
                     ' image name.

@@ -127,7 +127,7 @@ Partial Public Class RadarForm
         polg = Graphics.FromImage(movephase)
         Dim phasedisplay As String
         ' The rounded age runs from 0 to 30, so the images folder needs files 0.jpg to 30.jpg.
-        phasedisplay = path & "images\" & Convert.ToString(Math.Round(RoundedMoonAge)) & ".jpg"
+        phasedisplay = path & "images/" & Convert.ToString(Math.Round(RoundedMoonAge)) & ".jpg"
         polg.DrawImage(System.Drawing.Image.FromFile(phasedisplay), 0, 0, 60, 60)
         moonpb.Image = movephase
         moonpb.Top = 75

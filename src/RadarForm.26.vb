@@ -31,7 +31,7 @@ Partial Public Class RadarForm
             sourcename = "http://forecast.weather.gov/MapClick.php?w0=t&w1=td&w2=wc&w3=sfcwind&w4=sky&w5=pop&w6=rh&AheadHour=0&Submit=Submit&FcstType=graphical&textField1=" & Convert.ToString(homelat) & "&textField2=" & Convert.ToString(homelon) & "&site=all&unit=0"
             ' If the download fails, filename is pointed at the blank image. Parsing below is
             ' still gated on the text file itself.
-            If Not dler.downloadfile(sourcename, filename, "Forecast", False) Then filename = path & "images\blank.gif"
+            If Not dler.downloadfile(sourcename, filename, "Forecast", False) Then filename = path & "images/blank.gif"
         End If
 
         ' This checks the text file directly rather than filename, so parsing is skipped whenever
@@ -431,7 +431,7 @@ Partial Public Class RadarForm
         register.Visible = True
     End Sub
 
-    Private Sub HandleP1MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles RadarPictureBox2.MouseEnter
+    Private Sub HandleP1MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles RadarPictureBox.MouseEnter
         p1_MouseEnter()
     End Sub
 

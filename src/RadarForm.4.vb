@@ -7,7 +7,6 @@ Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
 #Region " Local Variables "
-    Private Const SPI_SETDESKWALLPAPER As Integer = 20
 #End Region
 
 
@@ -303,12 +302,12 @@ Partial Public Class RadarForm
 
         Try
             'if directory does not exist create it
-            If Not System.IO.Directory.Exists(path + "local\" + RadarID.Text) Then
+            If Not System.IO.Directory.Exists(path + "local/" + RadarID.Text) Then
                 ' The folder for the current radar site is created before the list is downloaded.
-                System.IO.Directory.CreateDirectory(path + "local\" + RadarID.Text)
+                System.IO.Directory.CreateDirectory(path + "local/" + RadarID.Text)
             End If
 
-            filename = path + "local\list.txt"
+            filename = path + "local/list.txt"
             sourcename = "http://www.srh.noaa.gov/ridge2/JSON_generator.php?product=N0R&rid=LZK"
 
             ' If the list cannot be downloaded, the method returns before any date check, and the

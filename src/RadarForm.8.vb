@@ -329,11 +329,11 @@ Partial Public Class RadarForm
     Sub check_for_radar_overlay_images()
         Try
             Try
-                filename = path + "Topo\" + RadarID.Text + "_Topo_Short.jpg"
+                filename = path + "Topo/" + RadarID.Text + "_Topo_Short.jpg"
                 If Not My.Computer.FileSystem.FileExists(filename) Then
                     sourcename = "http://radar.weather.gov/ridge/Overlays/Topo/Short/" + RadarID.Text + "_Topo_Short.jpg"
                     displayname = CityLabel1.Text + " Topography Overlay"
-                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images\blank.gif"
+                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images/blank.gif"
                 End If
                 ' Downloaded files stay in the Topo, Rivers, County, Highways and Cities folders,
                 ' so each overlay is fetched only once per station.
@@ -342,44 +342,44 @@ Partial Public Class RadarForm
                 radarimage(1) = blankimage
             End Try
             Try
-                filename = path + "Rivers\" + RadarID.Text + "_Rivers_Short.gif"
+                filename = path + "Rivers/" + RadarID.Text + "_Rivers_Short.gif"
                 If Not My.Computer.FileSystem.FileExists(filename) Then
                     sourcename = "http://radar.weather.gov/ridge/Overlays/Rivers/Short/" + RadarID.Text + "_Rivers_Short.gif"
                     displayname = CityLabel1.Text + " Rivers Overlay"
-                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images\blank.gif"
+                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images/blank.gif"
                 End If
                 radarimage(2) = Bitmap.FromFile(filename)
             Catch ex As Exception
                 radarimage(2) = blankimage
             End Try
             Try
-                filename = path + "County\" + RadarID.Text + "_County_Short.gif"
+                filename = path + "County/" + RadarID.Text + "_County_Short.gif"
                 If Not My.Computer.FileSystem.FileExists(filename) Then
                     sourcename = "http://radar.weather.gov/ridge/Overlays/County/Short/" + RadarID.Text + "_County_Short.gif"
                     displayname = CityLabel1.Text + " County Overlay"
-                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images\blank.gif"
+                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images/blank.gif"
                 End If
                 radarimage(4) = Bitmap.FromFile(filename)
             Catch ex As Exception
                 radarimage(4) = blankimage
             End Try
             Try
-                filename = path + "Highways\" + RadarID.Text + "_Highways_Short.gif"
+                filename = path + "Highways/" + RadarID.Text + "_Highways_Short.gif"
                 If Not My.Computer.FileSystem.FileExists(filename) Then
                     sourcename = "http://radar.weather.gov/ridge/Overlays/Highways/Short/" + RadarID.Text + "_Highways_Short.gif"
                     displayname = CityLabel1.Text + " Highways Overlay"
-                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images\blank.gif"
+                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images/blank.gif"
                 End If
                 radarimage(5) = Bitmap.FromFile(filename)
             Catch ex As Exception
                 radarimage(5) = blankimage
             End Try
             Try
-                filename = path + "Cities\" + RadarID.Text + "_City_Short.gif"
+                filename = path + "Cities/" + RadarID.Text + "_City_Short.gif"
                 If Not My.Computer.FileSystem.FileExists(filename) Then
                     sourcename = "http://radar.weather.gov/ridge/Overlays/Cities/Short/" + RadarID.Text + "_City_Short.gif"
                     displayname = CityLabel1.Text + " Highways Overlay"
-                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images\blank.gif"
+                    If Not dler.downloadfile(sourcename, filename, displayname, False) Then filename = path + "images/blank.gif"
                 End If
                 radarimage(6) = Bitmap.FromFile(filename)
             Catch ex As Exception
@@ -424,7 +424,7 @@ Partial Public Class RadarForm
             RadarPictureBox.Image = rimage
             '****** check files and folders exist *****
             get_image_list() 'sets up global variable imagelist
-            Dim folder As String = path + "local\" + RadarID.Text + "\", line As String = ""
+            Dim folder As String = path + "local/" + RadarID.Text + "/", line As String = ""
             ' The last 25 characters of the station's list file are taken as the newest image file
             ' name. When the list file is missing, watch or auto-refresh mode goes to
             ' image_list_error, and otherwise the user gets a message. Both stop here before

@@ -190,7 +190,7 @@ Partial Public Class RadarForm
     Public Sub draw_watch()
         'this code handles getting the watch image file.  if the file is out of date 
         'or missing, it will request a new download from noaa.
-        filename = path & "national\watch.png"
+        filename = path & "national/watch.png"
         sourcename = "http://www.spc.noaa.gov/products/watch/validww.png"
         If My.Computer.FileSystem.FileExists(filename) Then
             ' checkfile returns False whenever auto-update is off, so a cached watch image is then
@@ -235,11 +235,11 @@ Partial Public Class RadarForm
         'create the error warning to the user
         warnbox.Text = "PROGRAM ERROR"
         If My.Computer.FileSystem.FileExists(path & "/images/warn_lightning.jpg") Then   'check for a warning lightning icon.  if not display a blank icon
-            warnbox.warnpb.Image = Image.FromFile(path & "/images/warn_lightning.jpg")
+            warnbox.WarningPictureBox.Image = Image.FromFile(path & "/images/warn_lightning.jpg")
         Else
             Dim bmp As New Bitmap(100, 150)
             Dim g As Graphics = Graphics.FromImage(bmp)
-            warnbox.warnpb.Image = bmp
+            warnbox.WarningPictureBox.Image = bmp
         End If
         'display warning box
         warnbox.warn_text.Text() = "Program Error" & vbCr & vbCr & "The program has reported the following error:" & vbCr & vbCr & errormessage
@@ -269,7 +269,7 @@ Partial Public Class RadarForm
         Dim e1 As Exception
         Dim e2 As Exception
         Try
-            files = IO.Directory.GetFiles(path & "local\" & RadarID.Text & "\")
+            files = IO.Directory.GetFiles(path & "local/" & RadarID.Text & "/")
             For Each s1 In files
                 Try
                     fs = New FileInfo(s1)
@@ -408,7 +408,7 @@ Partial Public Class RadarForm
         Dim i As Integer
         Dim a As DateTime
 
-        folders = IO.Directory.GetFiles(path & "local\" & RadarID.Text & "\")
+        folders = IO.Directory.GetFiles(path & "local/" & RadarID.Text & "/")
         For Each file As String In folders
             Try
                 ' Searching from the right for the nearest "_" within 50 characters splits the

@@ -151,7 +151,7 @@ Partial Public Class RadarForm
     Private _pointXY As Integer
     Private pbtrack As String
     'default variables
-    Private path As String = System.Windows.Forms.Application.StartupPath & "\"
+    Private path As String = System.Windows.Forms.Application.StartupPath & "/"
     Private justback As Integer = 0
     ''' <summary>
     ''' The form starts on the national scene, which is what sourcename below points at.

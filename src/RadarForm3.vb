@@ -97,7 +97,7 @@ Partial Public Class RadarForm
             If strong_rain_distance(0) < 51 Then watch_show_radar = True
             If severe_rain_distance(0) < 51 Then watch_show_radar = True
 
-            Dim picPath As String = path & "images\"
+            Dim picPath As String = path & "images/"
 
             If watch_text.text1.Text <> "" Then
                 watch_text.rain_pb.Image = Image.FromFile(picPath & "rain.jpg")
