@@ -420,4 +420,15 @@ Partial Public Class RadarForm
         ToolButton5.Text = button_label(index, 5)
         ToolButton6.Text = button_label(index, 6)
     End Sub
+    Private Sub set_sub_buttons(ByVal n As Integer)
+        ' The row is the one set_main_buttons picks for the scene; "watch" shares row 6.
+        Dim index As Integer = Math.Max(0, Array.IndexOf(New String() {"", "national", "local", "satellite", "pod", "weather", "astronomy", "watch"}, scene))
+        If index = 7 Then index = 6
+        Dim subbuttons() As Button = {CoverageButton, TrendButton, NavButton3, NavButton4, NavButton5, OptionButton6, SubButton7, OptionButton8, LightningZoneButton, SubMenuButton10, SubMenuButton11, _subSceneButton12, _subSceneButton13}
+        For k As Integer = 1 To 13
+            ' As with the main buttons, a sub-button shows only when its label is non-empty.
+            subbuttons(k - 1).Text = sub_button_label(index, n, k)
+            subbuttons(k - 1).Visible = sub_button_label(index, n, k) <> ""
+        Next
+    End Sub
 End Class

@@ -332,6 +332,11 @@ Partial Public Class RadarForm
         End If
     End Sub
 
+    Private Sub pb1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadarPictureBox.MouseMove, RadarPictureBox.MouseDown
+        xmouse = e.X
+        ymouse = e.Y
+    End Sub
+
     Private Sub pb1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadarPictureBox.MouseWheel
         If scene = "local" Then
             ' Wheel zoom is ignored while both of these buttons are highlighted.

@@ -750,4 +750,18 @@ Partial Public Class RadarForm
             SubMenuButton10.BackColor = Color.Aqua
         End If
     End Sub
+    Private Sub GoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoButton.Click
+        ' "Go" opens the chosen site as View > Local Radar does, "Set" makes the picture of the
+        ' day the wallpaper and "back" goes back in the browser view.
+        If GoButton.Text = "Go" And tool_combo.Text = Citycb.Text Then
+            tool_combo_Click(sender, e)
+        ElseIf GoButton.Text = "Go" Then
+            tool_combo.Text = Citycb.Text
+        End If
+        If GoButton.Text = "Set" Then SetDesktopWallpaper(path & "pod/" & filename)
+        If GoButton.Text = "back" Then astrocal.GoBack()
+    End Sub
+    Private Sub location_cb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles location_cb.CheckedChanged
+        If looping Then set_imageloop() Else drawradar()
+    End Sub
 End Class

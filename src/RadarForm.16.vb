@@ -465,7 +465,7 @@ Partial Public Class RadarForm
             RadarPictureBox.Width = 602
             RadarPictureBox.Height = 554
             set_imageloop()
-            loopform.TopMost = True
+            LoopWindow.TopMost = True
             LoopWindow.Pause.Text = "Pause"
             ' Set after set_imageloop has run, so frames drawn later include the radar layer.
             radar_overlays(3) = True

@@ -220,6 +220,45 @@ Partial Public Class RadarForm
         End If
     End Sub
 
+    Private Sub loop_cb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles loop_cb.Click
+        If scene = "national" Then
+            ' The national and regional maps read loop_cb themselves, so the active one is drawn
+            ' again as a loop or a still image.
+            If active_regional_radar(0) = True Then national_radar()
+            If active_regional_radar(1) = True Then regional_radar_northeast()
+            If active_regional_radar(2) = True Then regional_radar_southeast()
+            If active_regional_radar(3) = True Then regional_radar_greatlakes()
+            If active_regional_radar(4) = True Then regional_radar_southmiss()
+            If active_regional_radar(5) = True Then regional_radar_northmiss()
+            If active_regional_radar(6) = True Then regional_radar_southplains()
+            If active_regional_radar(7) = True Then regional_radar_northrockies()
+            If active_regional_radar(8) = True Then regional_radar_southrockies()
+            If active_regional_radar(9) = True Then regional_radar_northpacific()
+            If active_regional_radar(10) = True Then regional_radar_southpacific()
+        ElseIf loop_cb.Checked = False Then
+            radarloop_end()
+        ElseIf scene = "local" Then
+            loopfiles()
+            LoopWindow.Show()
+        ElseIf scene = "weather" Then
+            weatherloop()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Timer1 counts down to refresh_time in refreshtime and then refreshes the scene.
+    ''' </summary>
+    Private Sub refresh_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles refresh.CheckedChanged
+        If refresh.Checked = True Then
+            refresh_time = Date.Now.AddMinutes(updatetime)
+            refreshtime.Show()
+            Timer1.Enabled = True
+        Else
+            Timer1.Enabled = False
+            refreshtime.Hide()
+        End If
+    End Sub
+
     Private Sub weatherloop()
         Const tonightfri As Integer = 7
         Const wxchart As Integer = 25
@@ -280,7 +319,7 @@ Partial Public Class RadarForm
         Label7.Show()
 
         looping = True
-        loopform.TopMost = True
+        LoopWindow.TopMost = True
         LoopWindow.Pause.Text = "Pause"
         ' The frame-count slider is limited to what this source provides.
         LoopWindow.numbertoloop_tb.Maximum = loopmax

@@ -430,6 +430,10 @@ Partial Public Class RadarForm
             issue_error_message(ex.Message)
         End Try
     End Sub
+    Private Sub cancel_bt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cancel_bt.Click
+        cancelled = True
+        downloader.cancelled = True
+    End Sub
     Private Sub ShowWaveHeight()
         'Get wave height url
         If scene = "weather" Then

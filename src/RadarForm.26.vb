@@ -435,6 +435,10 @@ Partial Public Class RadarForm
         p1_MouseEnter()
     End Sub
 
+    Private Sub p1_MouseEnter()
+        RadarPictureBox.Focus()
+    End Sub
+
     ''' <summary>
     ''' Wired to Navigating, so this runs when a navigation begins.
     ''' </summary>

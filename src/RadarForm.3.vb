@@ -12,11 +12,16 @@ Partial Public Class RadarForm
 
     'Begin primary sub-routine calls
 
-    Public Sub loads()
+    Public Sub loads() Handles Me.Load
 
         'Initialize all variables
 
         Dim x As Integer
+        set_button_label()
+        sitearraydata()
+        blankimage = My.Resources.blank
+        registered = isregistered()
+        checkmessage()
 
         ' Slots 1 to 10 are filled and slot 0 is never touched, so both arrays must already hold
         ' index 10. Every slot points to the same blankimage object, so disposing one slot would

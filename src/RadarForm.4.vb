@@ -126,6 +126,16 @@ Partial Public Class RadarForm
         HomeButton.Show()
     End Sub
 
+    ''' <summary>
+    ''' Runs before default_form is first shown and fills its site list as Set Program Defaults
+    ''' does, in site order, so SelectedIndex 0 is site 1.
+    ''' </summary>
+    Public Sub first_run_set_defaults()
+        For RadarIndex = 1 To 157
+            default_form.defaults_radardefault_cb.Items.Add(rs_state(RadarIndex) & " - " & rs_city(RadarIndex))
+        Next
+    End Sub
+
     Public Sub default_set_redraw()
 
         ' Only the local scene is redrawn. An rtype matching none of these codes sets up the scene

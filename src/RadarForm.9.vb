@@ -144,7 +144,7 @@ Partial Public Class RadarForm
         g.Dispose()
         ' The bitmap is shown even after an exception, so whatever layers were drawn before the
         ' failure still appear.
-        RadarPictureBox.BackgroundImage = bmp
+        RadarPictureBox.Image = bmp
         status.Text = "Ready"
     End Sub
 

@@ -229,6 +229,10 @@ Partial Public Class RadarForm
         checkforradarimages()
     End Sub
 
+    Private Sub HomeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HomeButton.Click
+        set_home_radar_site()
+    End Sub
+
     Private Sub watch_timer_Tick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles watch_timer.Tick
         ' The timer stays off while images download and distances are calculated, so ticks cannot
         ' stack. Re-enabling it starts the new interval set by radar_update_time.
