@@ -1,0 +1,78 @@
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.Win32
+
+''' <summary>
+''' Runs the program's forms on one UI thread, as the program does, and reaches the main form's
+''' private members the way its own code does.
+''' </summary>
+Public Module Ui
+    Public Const Key As String = "HKEY_LOCAL_MACHINE\SOFTWARE\ElriVel Media\Radar Toolkit"
+    Private host As Control
+
+    Public Sub Run(ByVal action As Action)
+        If host Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim t As New Thread(Sub()
+                                    host = New Control()
+                                    host.CreateControl()
+                                    ready.Set()
+                                    Application.Run()
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        host.Invoke(Sub()
+                        Try
+                            action()
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString())
+    End Sub
+
+    ''' <summary>The main form as the program reaches it: its default instance.</summary>
+    Public ReadOnly Property Main As Radar.RadarForm
+        Get
+            Return Global.Radar.My.MyProject.Forms.RadarForm
+        End Get
+    End Property
+
+    ''' <summary>Saves the defaults a start reads, then shows the main form behind the expiry check.</summary>
+    Public Sub Start(ByVal scene As String, ByVal site As Integer)
+        Run(Sub()
+                If Global.Radar.My.MyProject.Forms.m_RadarForm IsNot Nothing Then Main.Dispose()
+                Registry.SetValue(Key, "Defaults Set", "T")
+                Registry.SetValue(Key, "Scene", scene)
+                Registry.SetValue(Key, "Radar Site", Convert.ToString(site))
+                Main.Show()
+                Application.DoEvents()
+            End Sub)
+    End Sub
+
+    Public Function GetField(ByVal name As String) As Object
+        Return GetType(Radar.RadarForm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main)
+    End Function
+
+    Public Sub SetField(ByVal name As String, ByVal value As Object)
+        GetType(Radar.RadarForm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, value)
+    End Sub
+
+    Public Function CallSub(ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return GetType(Radar.RadarForm).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Main, args)
+    End Function
+
+    ''' <summary>Counts the pixels of a picture that are not fully transparent.</summary>
+    Public Function Painted(ByVal img As Image) As Integer
+        Dim bmp As New Bitmap(img)
+        For x As Integer = 0 To bmp.Width - 1 Step 3
+            For y As Integer = 0 To bmp.Height - 1 Step 3
+                If bmp.GetPixel(x, y).A > 0 Then Painted += 1
+            Next
+        Next
+    End Function
+End Module
