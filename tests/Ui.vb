@@ -42,13 +42,19 @@ Public Module Ui
         End Get
     End Property
 
-    ''' <summary>Saves the defaults a start reads, then shows the main form behind the expiry check.</summary>
+    ''' <summary>Saves only the defaults a start reads, then starts the main form.</summary>
     Public Sub Start(ByVal scene As String, ByVal site As Integer)
+        Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ElriVel Media\Radar Toolkit", False)
+        Registry.SetValue(Key, "Defaults Set", "T")
+        Registry.SetValue(Key, "Scene", scene)
+        Registry.SetValue(Key, "Radar Site", Convert.ToString(site))
+        Restart()
+    End Sub
+
+    ''' <summary>Shows a new main form as the program does, behind the expiry check.</summary>
+    Public Sub Restart()
         Run(Sub()
                 If Global.Radar.My.MyProject.Forms.m_RadarForm IsNot Nothing Then Main.Dispose()
-                Registry.SetValue(Key, "Defaults Set", "T")
-                Registry.SetValue(Key, "Scene", scene)
-                Registry.SetValue(Key, "Radar Site", Convert.ToString(site))
                 Main.Show()
                 Application.DoEvents()
             End Sub)
