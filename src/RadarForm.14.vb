@@ -762,6 +762,8 @@ Partial Public Class RadarForm
         If GoButton.Text = "back" Then astrocal.GoBack()
     End Sub
     Private Sub location_cb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles location_cb.CheckedChanged
+        ' The home cross is drawn only in the local views; the designer sets Checked before any.
+        If scene <> "local" Then Exit Sub
         If looping Then set_imageloop() Else drawradar()
     End Sub
 End Class
