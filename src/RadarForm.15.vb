@@ -40,7 +40,6 @@ Partial Public Class RadarForm
         butrange = 10
         offset = 0.67
         sitearraydata()
-        strip_city.Text = "National Radar"
         weathertimer.Enabled = False
         make_active_regional_radar(0)
 
@@ -57,6 +56,8 @@ Partial Public Class RadarForm
             drawnational(603, 432)
         End If
         national_scene()
+        ' Set after national_scene, whose loop_reset puts the city label here.
+        strip_city.Text = "National Radar"
 
         ' The loop box is checked again after national_scene whenever the loop image was chosen.
         If sourcename = "http://radar.weather.gov/ridge/Conus/Loop/NatLoop_Small.gif" Then

@@ -19,6 +19,10 @@ Partial Public Class RadarForm
         Dim x As Integer
         set_button_label()
         sitearraydata()
+        ' View > Local Radar lists the sites as tool_combo_Click matches them.
+        For x = 1 To 157
+            tool_combo.Items.Add(rs_state(x) & " - " & rs_city(x))
+        Next
         blankimage = My.Resources.blank
         registered = isregistered()
         checkmessage()
@@ -29,6 +33,11 @@ Partial Public Class RadarForm
         For x = 1 To 10
             radar_overlays(x) = True
             radarimage(x) = blankimage
+        Next
+        ' The clutter history starts blank too: a first download shifts slots 0 and 1 down, and
+        ' find_closest_rains reads all three.
+        For x = 0 To 2
+            gc_radar_images(x) = blankimage
         Next
 
         ' A missing key makes GetValue return Nothing, which VB compares as an empty string, so a

@@ -571,6 +571,8 @@ Partial Public Class RadarForm
                 CityLabel1.Text = rs_city(RadarIndex)
                 ElevationLabel.Text = _siteElevations(RadarIndex) & " Feet"
                 scene = "local"
+                ' The chosen site's map layers are loaded before its radar is drawn over them.
+                check_for_radar_overlay_images()
 
                 ' The current product code picks the loader. An unlisted code loads nothing, but
                 ' drawradar still runs.
