@@ -481,6 +481,9 @@ Partial Public Class RadarForm
             ' An out-of-memory error while loading is taken to mean a damaged file. The file at
             ' the current index is deleted so it is downloaded again next time.
             My.Computer.FileSystem.DeleteFile(targetdirectory + loopfile(i))
+        Catch ex As ArgumentException When downloader.cancelled
+            ' Cancel on a frame's download ends the loop.
+            loop_reset()
         Catch ex As Exception
             issue_error_message(ex.Message)
             set_main_buttons()

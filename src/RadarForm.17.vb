@@ -169,10 +169,8 @@ Partial Public Class RadarForm
             drawloop()
         End If
         If scene = "weather" Then
-            RadarIndex = RadarIndex - 1
-            If RadarIndex < available_radar_images - numbertoloop Then
-                RadarIndex = available_radar_images - numbertoloop
-            End If
+            ' weathertimer_Tick has also moved one past the frame on screen.
+            RadarIndex = RadarIndex - 2
             ' Below the first frame, it wraps to the last.
             If RadarIndex < 1 Then
                 RadarIndex = numbertoloop
@@ -239,7 +237,7 @@ Partial Public Class RadarForm
             radarloop_end()
         ElseIf scene = "local" Then
             loopfiles()
-            LoopWindow.Show()
+            If looping Then LoopWindow.Show()
         ElseIf scene = "weather" Then
             weatherloop()
         End If

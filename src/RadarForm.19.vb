@@ -163,8 +163,8 @@ Partial Public Class RadarForm
                 trendscanning = 0
 
                 ' trendscanning is set to 0 before the worker starts, because DoWork writes into
-                ' that slot. The first trend scan reads whatever radarimage(3) holds at this
-                ' point.
+                ' that slot. The scans run oldest to newest, so the first reads the third newest.
+                radarimage(3) = radar_images(available_radar_images - 3)
                 BackgroundWorker1.RunWorkerAsync()
             End If
         End If
@@ -205,7 +205,7 @@ Partial Public Class RadarForm
         If are_we_trend_scanning = False Then
             Call scan_rb1()
         Else
-            ' Each step swaps in an older image and bumps trendscanning before restarting the
+            ' Each step swaps in a newer image and bumps trendscanning before restarting the
             ' worker, because DoWork reads trendscanning to pick its slot. These reads need
             ' available_radar_images of at least 3.
             If trendscanning = 0 Then
@@ -217,7 +217,7 @@ Partial Public Class RadarForm
                 ' is raised; RunWorkerAsync throws InvalidOperationException while it is.
                 BackgroundWorker1.RunWorkerAsync()
             ElseIf trendscanning = 1 Then
-                radarimage(3) = radar_images(available_radar_images - 3)
+                radarimage(3) = radar_images(available_radar_images - 1)
                 Call drawradar()
                 status.Text = "Scan 3"
                 trendscanning = 2

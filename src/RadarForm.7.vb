@@ -141,6 +141,7 @@ Partial Public Class RadarForm
         sub_button_label(2, 3, 4) = "Analyze"
         sub_button_label(2, 3, 5) = "Merge Nearby Radar"
         sub_button_label(2, 3, 6) = "Merge Raw Radar"
+        sub_button_label(2, 3, 7) = "GC Filter"
         sub_button_label(2, 4, 1) = "Visible"
         sub_button_label(2, 4, 2) = "Infrared"
         sub_button_label(2, 4, 3) = "Infrared - Color"

@@ -27,11 +27,6 @@ Public Class LocalTests
         Next
     End Function
 
-    Private Shared Sub ClickMap(ByVal x As Integer, ByVal y As Integer)
-        CallSub("pb1_MouseMove", Main.RadarPictureBox, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
-        CallSub("pb1_Click", Main.RadarPictureBox, EventArgs.Empty)
-    End Sub
-
     <Fact>
     Public Sub Each_local_product_shows_its_newest_image_with_overlays_legend_and_site_labels()
         Dim folder = Application.StartupPath & "/local/BMX/"

@@ -14,11 +14,6 @@ Public Class NationalTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    Private Shared Sub ClickMap(ByVal x As Integer, ByVal y As Integer)
-        CallSub("pb1_MouseMove", Main.RadarPictureBox, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
-        CallSub("pb1_Click", Main.RadarPictureBox, EventArgs.Empty)
-    End Sub
-
     <Fact>
     Public Sub National_radar_shows_the_mosaic_and_the_site_markers_of_the_Radar_Sites_box()
         Start("national", 0)

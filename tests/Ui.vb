@@ -72,6 +72,12 @@ Public Module Ui
         Return GetType(Radar.RadarForm).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Main, args)
     End Function
 
+    ''' <summary>A user's click on the map: the pointer's position, then the click.</summary>
+    Public Sub ClickMap(ByVal x As Integer, ByVal y As Integer)
+        CallSub("pb1_MouseMove", Main.RadarPictureBox, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        CallSub("pb1_Click", Main.RadarPictureBox, EventArgs.Empty)
+    End Sub
+
     ''' <summary>Counts the pixels of a picture that are not fully transparent.</summary>
     Public Function Painted(ByVal img As Image) As Integer
         Dim bmp As New Bitmap(img)
