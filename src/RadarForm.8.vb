@@ -456,10 +456,13 @@ Partial Public Class RadarForm
                 radarimage(3) = Bitmap.FromFile(filename) ' if the file already exists, puts it on the radarimages 2 object
                 'check for ground clutter
                 ground_clutter() 'sets up ground clutter images
-                ' The first three characters of the last 21 in the previous file name are compared
-                ' with the station ID. On a mismatch the older clutter slots are cleared so images
-                ' from two stations are never combined.
-                Dim gcct As String = Strings.Right(gc_filename(1), 21)
+                ' Slot 0 now holds this image, so its name goes with it; the watch panel reads the
+                ' image time from it even when the image was stored by an earlier run.
+                If rtype = "N0R" Or rtype = "NCR" Then gc_filename(0) = filename
+                ' The first three characters of the last 25 in the previous file name (its station
+                ' ID) are compared with the station ID. On a mismatch the older clutter slots are
+                ' cleared so images from two stations are never combined.
+                Dim gcct As String = Strings.Right(gc_filename(1), 25)
                 If Strings.Left(gcct, 3) <> RadarID.Text Then
                     gc_radar_images(1) = blankimage : gc_radar_images(2) = blankimage
                     gc_filename(1) = "" : gc_filename(2) = ""
