@@ -3,12 +3,6 @@ Imports System.IO
 
 Public Class LocalTests
 
-    Private Shared ReadOnly Property Warn As Radar.warnbox
-        Get
-            Return Global.Radar.My.MyProject.Forms.warnbox
-        End Get
-    End Property
-
     Private Shared Function Layer(ByVal i As Integer) As Bitmap
         Return CType(GetField("radarimage"), Bitmap())(i)
     End Function

@@ -20,12 +20,6 @@ Public Class LoopTests
         End Get
     End Property
 
-    Private Shared ReadOnly Property Warn As Form
-        Get
-            Return Global.Radar.My.MyProject.Forms.warnbox
-        End Get
-    End Property
-
     Private Shared ReadOnly Property Folder As String
         Get
             Return Application.StartupPath & "/local/BMX/"
@@ -174,18 +168,22 @@ Public Class LoopTests
     <Fact>
     Public Sub Download_shows_the_radar_picture_and_falls_back_on_a_missing_file()
         Start("local", 1)
+        ' With the clutter filter off the map shows the downloaded scan itself.
+        Microsoft.Win32.Registry.SetValue(Key, "Overlay 10", "F")
+        Restart()
         Run(Sub()
                 Dim newest = Folder & Listed().Last()
                 Assert.True(File.Exists(newest))
-                ' its echoes are on the map the user sees
+                ' its echoes are on the map the user sees, wherever no layer drawn above the radar covers them
                 Dim echoes = CType(Image.FromFile(newest), Bitmap), shown = CType(Main.RadarPictureBox.Image, Bitmap)
+                Dim above = CType(GetField("radarimage"), Image()).Skip(4).Take(5).Select(Function(i) New Bitmap(i)).ToArray()
                 Dim all = 0, same = 0
                 For x = 0 To 599 Step 3
                     For y = 0 To 549 Step 3
-                        If echoes.GetPixel(x, y).A = 255 Then all += 1 : If shown.GetPixel(x, y) = echoes.GetPixel(x, y) Then same += 1
+                        If echoes.GetPixel(x, y).A = 255 And above.All(Function(b) b.GetPixel(x, y).A = 0) Then all += 1 : If shown.GetPixel(x, y) = echoes.GetPixel(x, y) Then same += 1
                     Next
                 Next
-                Assert.True(all > 0 And same > all * 0.8)
+                Assert.True(all > 0 And same > all * 0.95)
                 Assert.False(Main.dlpanel.Visible)
                 ' A site the stand-in does not serve: the overlays fall back to images/blank.gif.
                 Main.RadarID.Text = "QQ"

@@ -2,12 +2,6 @@ Imports System.Linq
 
 Public Class SceneTests
 
-    Private ReadOnly Property Warn As Radar.warnbox
-        Get
-            Return Global.Radar.My.MyProject.Forms.warnbox
-        End Get
-    End Property
-
     ''' <summary>Opens a scene as the user does: Scene, then the scene's button.</summary>
     Private Sub Scene(ByVal button As Button)
         Main.ToolButton1.PerformClick()

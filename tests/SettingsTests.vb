@@ -8,10 +8,6 @@ Public Class SettingsTests
         Return Global.Radar.My.MyProject.Forms.default_form
     End Function
 
-    Private Shared Function Warn() As Radar.warnbox
-        Return Global.Radar.My.MyProject.Forms.warnbox
-    End Function
-
     Private Shared Function Arr(ByVal name As String, ByVal i As Integer) As Object
         Return CType(GetField(name), Array).GetValue(i)
     End Function

@@ -22,12 +22,6 @@ Public Class ToolTests
         Return CType(GetField("_" & name), T)
     End Function
 
-    Private Shared ReadOnly Property Warn As Form
-        Get
-            Return Global.Radar.My.MyProject.Forms.warnbox
-        End Get
-    End Property
-
     ''' <summary>The local scene with Radar Tools chosen by a registered user.</summary>
     Private Shared Sub Tools()
         Start("local", 1)

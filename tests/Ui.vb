@@ -42,6 +42,13 @@ Public Module Ui
         End Get
     End Property
 
+    ''' <summary>The program's error and notice box, its default instance.</summary>
+    Public ReadOnly Property Warn As Radar.warnbox
+        Get
+            Return Global.Radar.My.MyProject.Forms.warnbox
+        End Get
+    End Property
+
     ''' <summary>Saves only the defaults a start reads, then starts the main form.</summary>
     Public Sub Start(ByVal scene As String, ByVal site As Integer)
         Registry.LocalMachine.DeleteSubKeyTree("SOFTWARE\ElriVel Media\Radar Toolkit", False)

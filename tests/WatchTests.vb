@@ -14,12 +14,6 @@ Public Class WatchTests
         End Get
     End Property
 
-    Private ReadOnly Property Warn As Radar.warnbox
-        Get
-            Return Global.Radar.My.MyProject.Forms.warnbox
-        End Get
-    End Property
-
     ''' <summary>Hides what an earlier test left on screen.</summary>
     Private Sub HideWindows()
         Run(Sub()
