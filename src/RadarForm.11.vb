@@ -255,6 +255,8 @@ Partial Public Class RadarForm
                     Citycb.Text = rs_state(RadarIndex) + " - " + rs_city(RadarIndex)
                     sitelat_text.Text = sitelat(RadarIndex)
                     sitelon_text.Text = sitelon(RadarIndex)
+                    strip_id.Text = RadarID.Text
+                    regionid.Text = wxregion(True)
                     LoopWindow.numbertoloop_tb.Maximum = 10
                     tab2_label1.Text = ""
                     tab2_label2.Text = ""
@@ -335,6 +337,8 @@ Partial Public Class RadarForm
     Private Sub pb1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadarPictureBox.MouseMove, RadarPictureBox.MouseDown
         xmouse = e.X
         ymouse = e.Y
+        ' While Analyze is on, the pointer reads its six scans.
+        If scene = "local" And ToolButton3.BackColor = Color.Aquamarine And NavButton4.BackColor = Color.Aquamarine Then analyze_readout()
     End Sub
 
     Private Sub pb1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadarPictureBox.MouseWheel

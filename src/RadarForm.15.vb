@@ -813,7 +813,7 @@ Partial Public Class RadarForm
         Dim URLX As String
         ' Two-word state names get an underscore for the URL path, and any other name is used as
         ' lower case. Example: "New York" becomes .../places/new_york/new_york.htm.
-        Dim a As String = rs_state(RadarIndex).ToLower
+        Dim a As String = rs_state(Convert.ToInt16(RadarIDNum.Text)).ToLower
         If a = "new hampshire" Then a = "new_hampshire"
         If a = "new jersey" Then a = "new_jersey"
         If a = "new mexico" Then a = "new_mexico"

@@ -131,6 +131,8 @@ Partial Public Class RadarForm
         ' These are the loop defaults: 7 of 10 frames shown.
         LoopWindow.delaybar.Value = 50
         LoopWindow.delay_label.Text = "1.0 sec."
+        ' A Value set in code raises no Scroll, so the delay timer is set to match here.
+        delaytimer.Interval = LoopWindow.delaybar.Value * 20
         LoopWindow.loopavail.Text = "10"
         LoopWindow.numbertoloop_tb.Maximum = 10
         LoopWindow.numbertoloop_tb.TickFrequency = System.Convert.ToInt16(1)

@@ -381,5 +381,36 @@ Partial Public Class RadarForm
 
     End Sub
 
+    ''' <summary>
+    ''' While Analyze is on, writes each scan's product and its value under the pointer into
+    ''' tab2_label1 to tab2_label6, read through the palette scan_rb1 uses for that product. A
+    ''' colour in no palette shows the product alone.
+    ''' </summary>
+    Private Sub analyze_readout()
+        Dim save_type As String = rtype
+        Dim products() As String = {"NCR", "N0S", "N1P", "NTP", "NET", "NVL"}
+        Dim labels() As Label = {tab2_label1, tab2_label2, tab2_label3, tab2_label4, tab2_label5, tab2_label6}
+        ' The pointer's pixel on the unzoomed 600 x 550 scan.
+        Dim x As Integer = (xmouse - xpos) * 600 / _zoomWidth
+        Dim y As Integer = (ymouse - ypos) * 550 / _zoomHeight
+        For scan As Integer = 1 To 6
+            rtype = products(scan - 1)
+            If rtype = "N0R" Or rtype = "NCR" Then Call set_precip_color()
+            If rtype = "N0S" Or rtype = "N0V" Then Call set_velocity_color()
+            If rtype = "N1P" Or rtype = "NTP" Or rtype = "NET" Or rtype = "NVL" Then Call set_rainfall_color()
+            labels(scan - 1).Text = rtype
+            If loopimage(scan) IsNot Nothing AndAlso x >= 0 AndAlso y >= 0 AndAlso x < loopimage(scan).Width AndAlso y < loopimage(scan).Height Then
+                Dim c As Integer = loopimage(scan).GetPixel(x, y).ToArgb
+                For level As Integer = 1 To 22
+                    If ColorPalette(level) = c Then
+                        labels(scan - 1).Text = rtype & ": " & TrendGraph.Controls.Find("b" & level, True)(0).Text & " " & TrendGraph.units.Text
+                        Exit For
+                    End If
+                Next
+            End If
+        Next
+        rtype = save_type
+    End Sub
+
 
 End Class

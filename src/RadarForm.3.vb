@@ -21,7 +21,7 @@ Partial Public Class RadarForm
         sitearraydata()
         ' View > Local Radar lists the sites as tool_combo_Click matches them.
         For x = 1 To 157
-            tool_combo.Items.Add(rs_state(x) & " - " & rs_city(x))
+            If rs_city(x) <> "" Then tool_combo.Items.Add(rs_state(x) & " - " & rs_city(x))
         Next
         blankimage = My.Resources.blank
         registered = isregistered()

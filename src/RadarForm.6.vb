@@ -243,7 +243,7 @@ Partial Public Class RadarForm
 		RadarSiteY(31) = 121
 		_siteElevations(31) = "50"
 		rs_city(31) = "Dover A.F.B."
-		rs_state(31) = "Deleware"
+		rs_state(31) = "Delaware"
 
 		_radarSites(32) = "EVX"
 		RadarSiteX(32) = 401
@@ -564,14 +564,14 @@ Partial Public Class RadarForm
 		RadarSiteY(76) = 36
 		_siteElevations(76) = "1,428"
 		rs_city(76) = "Duluth"
-		rs_state(76) = "Minnisota"
+		rs_state(76) = "Minnesota"
 
 		_radarSites(77) = "MPX"
 		RadarSiteX(77) = 335
 		RadarSiteY(77) = 56
 		_siteElevations(77) = "946"
 		rs_city(77) = "Minneapolis"
-		rs_state(77) = "Minnisota"
+		rs_state(77) = "Minnesota"
 
 		_radarSites(78) = "GWX"
 		RadarSiteX(78) = 384

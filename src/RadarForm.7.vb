@@ -49,7 +49,7 @@ Partial Public Class RadarForm
         If StateLabel1.Text = "New Mexico" Then nwsregion = "srh"
         If StateLabel1.Text = "New York" Then nwsregion = "erh"
         If StateLabel1.Text = "North Carolina" Then nwsregion = "erh"
-        If StateLabel1.Text = "North Dakota" Then nwsregion = "erh"
+        If StateLabel1.Text = "North Dakota" Then nwsregion = "crh"
         If StateLabel1.Text = "Ohio" Then nwsregion = "crh"
         If StateLabel1.Text = "Oklahoma" Then nwsregion = "srh"
         If StateLabel1.Text = "Oregon" Then nwsregion = "wrh"

@@ -237,7 +237,7 @@ Partial Public Class RadarForm
     Private watch_show_radar As Boolean = True
     Private temp As Integer
     Private warning(5) As Boolean
-    Private registered As Boolean = False
+    Friend registered As Boolean = False
     Private OriginalWallpaper As Object
     Private OriginalWallpaperTile As Object
     Private OriginalWallpaperStyle As Object

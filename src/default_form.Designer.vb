@@ -68,8 +68,9 @@ Partial Class default_form
         '
         'defaults_scene_cb
         '
+        Me.defaults_scene_cb.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.defaults_scene_cb.FormattingEnabled = True
-        Me.defaults_scene_cb.Items.AddRange(New Object() {"national", "local", "satellite", "pod", "weather", "astronomy", "watch"})
+        Me.defaults_scene_cb.Items.AddRange(New Object() {"national", "local", "satellite", "pod", "weather"})
         Me.defaults_scene_cb.Location = New System.Drawing.Point(120, 39)
         Me.defaults_scene_cb.Name = "defaults_scene_cb"
         Me.defaults_scene_cb.Size = New System.Drawing.Size(220, 21)

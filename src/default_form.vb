@@ -4,12 +4,13 @@ Public Class default_form
 
     ''' <summary>
     ''' Every overlay starts checked, matching the "T" that processdefault assumes for a missing
-    ''' value.
+    ''' value. The Plus scenes are offered only to a registered user.
     ''' </summary>
     Private Sub default_form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         For x As Integer = 0 To 9
             defaults_overlays_clb.SetItemChecked(x, True)
         Next
+        If RadarForm.registered Then defaults_scene_cb.Items.AddRange(New Object() {"astronomy", "watch"})
     End Sub
 
     ''' <summary>

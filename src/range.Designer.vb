@@ -41,7 +41,7 @@ Partial Class range
         '
         Me.rg_pb.Location = New System.Drawing.Point(0, 0)
         Me.rg_pb.Name = "rg_pb"
-        Me.rg_pb.Size = New System.Drawing.Size(700, 250)
+        Me.rg_pb.Size = New System.Drawing.Size(700, 163)
         Me.rg_pb.TabIndex = 0
         Me.rg_pb.TabStop = False
         '

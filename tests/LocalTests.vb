@@ -115,6 +115,9 @@ Public Class LocalTests
     Public Sub A_site_is_chosen_with_Go_the_View_combo_a_map_click_or_Home()
         Start("local", 1)
         Run(Sub()
+                ' View > Local Radar lists only the sites there are, as the site box does.
+                Dim cities = CType(GetField("rs_city"), String())
+                Assert.Equal(Enumerable.Range(1, 157).Count(Function(i) cities(i) <> ""), Main.tool_combo.Items.Count)
                 Main.Citycb.SelectedItem = "Alabama - Montgomery"
                 Main.GoButton.PerformClick()
                 Assert.Equal("MXX", Main.RadarID.Text)
@@ -132,7 +135,31 @@ Public Class LocalTests
                          CInt((CType(GetField("lat"), Double())(1) - CDbl(CallSub("sitelat", 2))) / size))
                 Assert.Equal("MXX", Main.RadarID.Text)
                 Assert.Equal("2", Main.RadarIDNum.Text)
+                Assert.Equal("MXX", Main.strip_id.Text)
                 Assert.True(Alike("/Topo/MXX_Topo_Short.jpg") > Alike("/Topo/BMX_Topo_Short.jpg"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Region_and_state_link_follow_the_site_on_screen()
+        Start("local", 113) ' Tulsa, Oklahoma
+        Run(Sub()
+                ' a click on Wichita's radar, on Tulsa's map
+                Dim size = CType(GetField("PixelSizes"), Double())(113)
+                ClickMap(CInt((CDbl(CallSub("sitelon", 59)) - CType(GetField("lon"), Double())(113)) / size),
+                         CInt((CType(GetField("lat"), Double())(113) - CDbl(CallSub("sitelat", 59))) / size))
+                Assert.Equal({"ICT", "ICT", "Central"}, {Main.RadarID.Text, Main.strip_id.Text, Main.regionid.Text})
+                For Each site In {"Minnesota - Minneapolis", "Minnesota - Duluth", "North Dakota - Bismarck", "Delaware - Dover A.F.B."}
+                    Main.tool_combo.Text = site
+                    Assert.Equal(If(site.StartsWith("Delaware"), "Eastern", "Central"), Main.regionid.Text)
+                Next
+                ' The state link names the shown site's state; Mono's Process.Start then fails on any address.
+                Main.tool_combo.Text = "Texas - Houston"
+                Try
+                    CallSub("StateLabel1_Click", Main.StateLabel1, EventArgs.Empty)
+                Catch ex As Reflection.TargetInvocationException
+                    Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+                End Try
             End Sub)
     End Sub
 

@@ -92,6 +92,10 @@ Public Class LoopTests
                 Assert.False(CBool(GetField("looping")))
                 Assert.False(lw.Visible)
                 Assert.False(Main.looptimer.Enabled)
+                ' a new site puts the loop back to its defaults, the delay timer with its bar
+                Main.tool_combo.Text = "Alabama - Montgomery"
+                Assert.Equal("1.0 sec.", lw.delay_label.Text)
+                Assert.Equal(1000, Main.delaytimer.Interval)
             End Sub)
     End Sub
 

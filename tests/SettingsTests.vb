@@ -106,6 +106,21 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub Plus_start_scenes_are_offered_only_to_a_registered_user()
+        Start("national", 0)
+        WithDefaults(Sub(f) Assert.Equal({"national", "local", "satellite", "pod", "weather"}, f.defaults_scene_cb.Items.Cast(Of String)()))
+        Run(Sub() SetField("registered", True))
+        WithDefaults(Sub(f)
+                         Assert.Contains("watch", f.defaults_scene_cb.Items.Cast(Of String)())
+                         f.defaults_scene_cb.Text = "astronomy"
+                         f.defaults_radardefault_cb.SelectedIndex = 0
+                         f.defaults_save_bt.PerformClick()
+                     End Sub)
+        Restart()
+        Run(Sub() Assert.Equal("astronomy", GetField("scene")))
+    End Sub
+
+    <Fact>
     Public Sub Map_click_in_the_defaults_dialog_sets_home_and_names_the_closest_radar()
         Start("local", 5)
         WithDefaults(Sub(f)

@@ -192,6 +192,8 @@ Public Class ToolTests
                 Assert.True(rw.Visible)
                 Assert.StartsWith("Precipitation Range for Latitude", rw.Text)
                 Assert.EndsWith("Miles", rw.rain_distance.Text)
+                ' the chart leaves the values' labels uncovered
+                Assert.DoesNotContain(rw.Controls.Cast(Of Control), Function(c) c IsNot rw.rg_pb AndAlso c.Bounds.IntersectsWith(rw.rg_pb.Bounds))
                 ' a click on a rain echo: rain is 0 miles away; a click on the empty corner: not
                 Dim scan = CType(GetField("radarimage"), Bitmap())(3)
                 Dim rain = Palette.Take(12).ToList()
@@ -221,6 +223,18 @@ Public Class ToolTests
                 Assert.Equal(Color.Aquamarine, Main.NavButton4.BackColor)
                 Assert.False(Main.dlpanel.Visible)
                 Assert.False(Warn.Visible)
+                ' the pointer over an echo of the composite scan reads its level; over clear air, none
+                Dim echo = (From x In Enumerable.Range(10, 580) From y In Enumerable.Range(10, 530)
+                            Where Palette.Contains(scans(1).GetPixel(x, y).ToArgb()) Select New Point(x, y)).First()
+                Dim dbz = 75 - 5 * Array.IndexOf(Palette, scans(1).GetPixel(echo.X, echo.Y).ToArgb())
+                Raise(Main.RadarPictureBox, "MouseMove", Mouse(echo.X, echo.Y))
+                Assert.Equal("NCR: " & dbz & " DbZ", Main.tab2_label1.Text)
+                Assert.StartsWith("N0S", Main.tab2_label2.Text)
+                Assert.Equal("N0R", GetField("rtype"))
+                Dim clear = (From x In Enumerable.Range(10, 580) From y In Enumerable.Range(10, 530)
+                             Where scans(1).GetPixel(x, y).A = 0 Select New Point(x, y)).First()
+                Raise(Main.RadarPictureBox, "MouseMove", Mouse(clear.X, clear.Y))
+                Assert.Equal("NCR", Main.tab2_label1.Text)
             End Sub)
     End Sub
 

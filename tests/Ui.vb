@@ -55,6 +55,10 @@ Public Module Ui
         Registry.SetValue(Key, "Defaults Set", "T")
         Registry.SetValue(Key, "Scene", scene)
         Registry.SetValue(Key, "Radar Site", Convert.ToString(site))
+        ' Home in the north-west corner of Birmingham's map, pixel (50, 50): the stand-in's storms close
+        ' on a site's centre from at most 280 pixels out, so no hazard notice depends on the clock.
+        Registry.SetValue(Key, "Home Latitude", "35.1014")
+        Registry.SetValue(Key, "Home Longitude", "88.9143")
         Restart()
     End Sub
 
