@@ -584,16 +584,19 @@ Partial Public Class RadarForm
         End If
 
     End Sub
-    Private Sub scan_rb1()
-        Dim x, y, c, a, q As Integer
-
-        Call drawradar()
-
+    Private Sub set_product_color()
         ' rtype picks the palette, and a product outside these lists leaves the previous palette
         ' in place.
         If rtype = "N0R" Or rtype = "NCR" Then Call set_precip_color()
         If rtype = "N0S" Or rtype = "N0V" Then Call set_velocity_color()
         If rtype = "N1P" Or rtype = "NTP" Or rtype = "NET" Or rtype = "NVL" Then Call set_rainfall_color()
+    End Sub
+    Private Sub scan_rb1()
+        Dim x, y, c, a, q As Integer
+
+        Call drawradar()
+
+        Call set_product_color()
 
         status.Text = "Evaluating"
 

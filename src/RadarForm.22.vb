@@ -383,7 +383,7 @@ Partial Public Class RadarForm
 
     ''' <summary>
     ''' While Analyze is on, writes each scan's product and its value under the pointer into
-    ''' tab2_label1 to tab2_label6, read through the palette scan_rb1 uses for that product. A
+    ''' tab2_label1 to tab2_label6, read through the palette set_product_color picks for that product, as scan_rb1 does. A
     ''' colour in no palette shows the product alone.
     ''' </summary>
     Private Sub analyze_readout()
@@ -395,11 +395,9 @@ Partial Public Class RadarForm
         Dim y As Integer = (ymouse - ypos) * 550 / _zoomHeight
         For scan As Integer = 1 To 6
             rtype = products(scan - 1)
-            If rtype = "N0R" Or rtype = "NCR" Then Call set_precip_color()
-            If rtype = "N0S" Or rtype = "N0V" Then Call set_velocity_color()
-            If rtype = "N1P" Or rtype = "NTP" Or rtype = "NET" Or rtype = "NVL" Then Call set_rainfall_color()
+            Call set_product_color()
             labels(scan - 1).Text = rtype
-            If loopimage(scan) IsNot Nothing AndAlso x >= 0 AndAlso y >= 0 AndAlso x < loopimage(scan).Width AndAlso y < loopimage(scan).Height Then
+            If x >= 0 AndAlso y >= 0 AndAlso x < loopimage(scan).Width AndAlso y < loopimage(scan).Height Then
                 Dim c As Integer = loopimage(scan).GetPixel(x, y).ToArgb
                 For level As Integer = 1 To 22
                     If ColorPalette(level) = c Then
