@@ -245,6 +245,9 @@ Partial Public Class RadarForm
         get_image_list()
 
         Dim sourcepath As String = path + "local/" + RadarID.Text + "/"
+        ' With no list file, for example after a failed download on the first run, there is no
+        ' name to fetch.
+        If My.Computer.FileSystem.FileExists(sourcepath + rtype + ".txt") = False Then Return False
 
         Dim fname As String = ""
         Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(sourcepath + rtype + ".txt")
@@ -299,10 +302,9 @@ Partial Public Class RadarForm
                 timediff1 = timediff1 + date2.Subtract(date1)
             Next
 
-            ' Only the Minutes component of the sum is used, so 1 h 8 min counts as 8. For
-            ' example, 5 + 6 + 7 = 18 minutes gives 18 / 4 = 4.5, which rounds to 4 and is raised
-            ' to 5.
-            updatetime = Math.Abs(Convert.ToInt16(timediff1.Minutes) / 4)
+            ' The whole sum in minutes is used, so 1 h 8 min counts as 68. For example, 5 + 6 + 7
+            ' = 18 minutes gives 18 / 4 = 4.5, which rounds to 4 and is raised to 5.
+            updatetime = Math.Abs(timediff1.TotalMinutes / 4)
             ' The refresh interval stays between 5 and 20 minutes.
             If updatetime < 5 Then
                 updatetime = 5
@@ -356,8 +358,10 @@ Partial Public Class RadarForm
 
                 p1.Dispose()
             Next
+            gr.Dispose()
 
-            ' The marker layer is stored in slot 11 of radarimage.
+            ' The marker layer is stored in slot 11 of radarimage, replacing the previous one.
+            If radarimage(11) IsNot Nothing Then radarimage(11).Dispose()
             radarimage(11) = myimage
         End If
     End Sub

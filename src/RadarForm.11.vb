@@ -92,6 +92,7 @@ Partial Public Class RadarForm
                 ' Draws a 20-pixel red cross centred on the home point.
                 g.DrawLine(pen, home_x + 10, home_y, home_x - 10, home_y)
                 g.DrawLine(pen, home_x, home_y + 10, home_x, home_y - 10)
+                pen.Dispose()
                 g.Dispose()
                 RadarPictureBox.Image = bmp1
                 status.Text = "Ready"
@@ -184,7 +185,7 @@ Partial Public Class RadarForm
                 If scene = "local" And zoom_cb.Checked = True Then
                     'Mouse Zoom Center Code
                     xmouse = 300 - xmouse
-                    ymouse = 250 - ymouse
+                    ymouse = 275 - ymouse
                     Dim zoommath As Double = ZoomWindow.zoombar.Value / 100
                     xpos = xpos + xmouse
                     ypos = ypos + ymouse
@@ -315,8 +316,9 @@ Partial Public Class RadarForm
 
                     ' Large images are limited to 600 x 500 and stretched to fit; smaller ones
                     ' keep their size.
-                    Dim bmpwidth As Integer = System.Drawing.Image.FromFile(filename).Width
-                    Dim bmpheight As Integer = System.Drawing.Image.FromFile(filename).Height
+                    Dim wximage As Image = System.Drawing.Image.FromFile(filename)
+                    Dim bmpwidth As Integer = wximage.Width
+                    Dim bmpheight As Integer = wximage.Height
                     If bmpwidth > 600 Then bmpwidth = 600
                     If bmpheight > 500 Then bmpheight = 500
 
@@ -325,7 +327,9 @@ Partial Public Class RadarForm
                     RadarPictureBox.Height = bmpheight
                     Dim wbmp As Bitmap = New Bitmap(bmpwidth, bmpheight)
                     Dim gw As Graphics = Graphics.FromImage(wbmp)
-                    gw.DrawImage(System.Drawing.Image.FromFile(filename), 0, 0, bmpwidth, bmpheight)
+                    gw.DrawImage(wximage, 0, 0, bmpwidth, bmpheight)
+                    gw.Dispose()
+                    wximage.Dispose()
                     RadarPictureBox.Image = wbmp
                     Label7.Left = 550
                     Label7.Top = 605

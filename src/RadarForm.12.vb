@@ -518,6 +518,8 @@ Partial Public Class RadarForm
 
         Catch ex As Exception
 
+            available_radar_images = -1
+
         End Try
 
     End Sub

@@ -175,9 +175,10 @@ Partial Public Class RadarForm
         CityLabel.Show()
         RadarIDNum.Show()
         RadarID.Show()
-        StateLabel1.Text = rs_state(Convert.ToInt16(RadarIDNum.Text))
-        CityLabel1.Text = rs_city(Convert.ToInt16(RadarIDNum.Text))
-        Citycb.Text = rs_state(Convert.ToInt16(RadarIDNum.Text)) & " - " & rs_city(Convert.ToInt16(RadarIDNum.Text))
+        ' Val reads an empty site ID as 0, the same as "0" above.
+        StateLabel1.Text = rs_state(Val(RadarIDNum.Text))
+        CityLabel1.Text = rs_city(Val(RadarIDNum.Text))
+        Citycb.Text = rs_state(Val(RadarIDNum.Text)) & " - " & rs_city(Val(RadarIDNum.Text))
         regionid.Text = wxregion(True)
         regionlabel.Show()
         regionid.Show()

@@ -90,6 +90,7 @@ Partial Public Class RadarForm
 
     Private Sub regional_radar_southeast()
 
+        oldfilename = filename
         If loop_cb.Checked = True Then
 
             filename = path + "national/southeast_loop.gif"
@@ -664,6 +665,8 @@ Partial Public Class RadarForm
 
             issue_error_message(ex.Message)
         End Try
+        bm2.Dispose()
+        bmtemp.Dispose()
 
         ProgressBar1.Hide()
         downloadtext.Hide()
@@ -711,12 +714,14 @@ Partial Public Class RadarForm
                 Dim myBitmap As New Bitmap(600, 550)
                 Dim myGraphic As Graphics
                 myGraphic = Graphics.FromImage(myBitmap)
-                myGraphic.DrawImage(Bitmap.FromFile(path + "images/pod.jpg"), 0, 0, 600, 550)
+                Dim podImage As Image = Bitmap.FromFile(path + "images/pod.jpg")
+                myGraphic.DrawImage(podImage, 0, 0, 600, 550)
+                podImage.Dispose()
                 myGraphic.Dispose()
                 RadarPictureBox.Image = myBitmap
-                dler.downloadfile(sourcename, filename, "Weather Picture of the Day", False)
-                ' Blocks until the downloaded file appears. If it never appears, the loop does not
-                ' end.
+                ' A failed download leaves the placeholder shown.
+                If dler.downloadfile(sourcename, filename, "Weather Picture of the Day", False) = False Then Exit Sub
+                ' The download has written the file, so this wait ends at once.
                 Do Until My.Computer.FileSystem.FileExists(filename) = True
                 Loop
                 ' Calls itself again so that the now cached file is drawn through the normal path
@@ -732,14 +737,20 @@ Partial Public Class RadarForm
         g = Graphics.FromImage(bm)
 
         If My.Computer.FileSystem.FileExists(path + "pod/" + filename) = True Then
-            g.DrawImage(Bitmap.FromFile(path + "pod/" + filename), 0, 0, 600, 550)
+            Dim podPicture As Image = Bitmap.FromFile(path + "pod/" + filename)
+            g.DrawImage(podPicture, 0, 0, 600, 550)
+            podPicture.Dispose()
         Else
             ' With no cached picture, lost.jpg is shown when offline and pod.jpg when online.
             If My.Computer.FileSystem.FileExists(path + "pod/" + filename) = False And connect = False Then
-                g.DrawImage(Bitmap.FromFile(path + "images/lost.jpg"), 0, 0, 600, 550)
+                Dim lostImage As Image = Bitmap.FromFile(path + "images/lost.jpg")
+                g.DrawImage(lostImage, 0, 0, 600, 550)
+                lostImage.Dispose()
             End If
             If My.Computer.FileSystem.FileExists(path + "pod/" + filename) = False And connect = True Then
-                g.DrawImage(Bitmap.FromFile(path + "images/pod.jpg"), 0, 0, 600, 550)
+                Dim podImage As Image = Bitmap.FromFile(path + "images/pod.jpg")
+                g.DrawImage(podImage, 0, 0, 600, 550)
+                podImage.Dispose()
             End If
         End If
         g.Dispose()

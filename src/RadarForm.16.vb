@@ -186,12 +186,12 @@ Partial Public Class RadarForm
     End Sub
 
     Public Sub image_list_error()
-        Dim errortimer As Integer
-        ' DateAndTime.Timer is seconds since midnight. This spins on the calling thread for about
-        ' 60 seconds, updating the status text, before checkfile runs.
-        errortimer = CInt(DateAndTime.Timer + 60)
-        While errortimer > DateAndTime.Timer
-            status.Text = "Retry:" + Convert.ToString(errortimer - DateAndTime.Timer)
+        Dim errortimer As Date
+        ' This spins on the calling thread for about 60 seconds, updating the status text, before
+        ' checkfile runs. The clock time is used, so the wait also ends across midnight.
+        errortimer = Date.UtcNow.AddSeconds(60)
+        While errortimer > Date.UtcNow
+            status.Text = "Retry:" + Convert.ToString(errortimer.Subtract(Date.UtcNow).TotalSeconds)
         End While
         checkfile()
     End Sub
@@ -211,7 +211,9 @@ Partial Public Class RadarForm
             End Try
         End If
         Try
-            System.Drawing.Image.FromFile(ImagePath).Save(mvarNewImageFile, System.Drawing.Imaging.ImageFormat.Bmp)
+            Dim wallpaperimage As System.Drawing.Image = System.Drawing.Image.FromFile(ImagePath)
+            wallpaperimage.Save(mvarNewImageFile, System.Drawing.Imaging.ImageFormat.Bmp)
+            wallpaperimage.Dispose()
         Catch Except As Exception
             Return False
         End Try
@@ -307,15 +309,20 @@ Partial Public Class RadarForm
             ' Index 0 is blanked, so the reload below starts at index 1.
             loopfile(0) = ""  ' bug in code leaves first value populated
             scans = 0
+            ' numbertoloop is clamped to the number of entries in the list, so the window below
+            ' starts at index 1 or later.
+            If numbertoloop > temploop Then
+                numbertoloop = temploop
+            End If
             ' scans is only the total shown in the "n of scans" download label. It counts missing
             ' files among the last numbertoloop entries. With temploop 19 and numbertoloop 10 it
-            ' checks indices 10 to 19.
+            ' checks indices 10 to 19, the same entries that are fetched below.
             For i = (temploop - numbertoloop) + 1 To temploop
                 If My.Computer.FileSystem.FileExists(targetdirectory + loopfile(i)) = False Then
                     scans = scans + 1
                 End If
             Next i
-            For i = temploop - numbertoloop To temploop
+            For i = (temploop - numbertoloop) + 1 To temploop
                 Me.sourcename = "http://radar.weather.gov/ridge/RadarImg/" + _
                     rtype + "/" + RadarID.Text + "/" + loopfile(i)
                 If My.Computer.FileSystem.FileExists(targetdirectory + loopfile(i)) = False And loopfile(i) <> "" Then
@@ -335,7 +342,9 @@ Partial Public Class RadarForm
                                 h1Temp2.DrawImage(radarimage(2), xpos, ypos, _zoomWidth, _zoomHeight)
                             End If
                             If radar_overlays(3) = True Then
-                                h1Temp2.DrawImage(Image.FromFile(targetdirectory + loopfile(i)), xpos, ypos, _zoomWidth, _zoomHeight)
+                                Dim frameimage As Image = Image.FromFile(targetdirectory + loopfile(i))
+                                h1Temp2.DrawImage(frameimage, xpos, ypos, _zoomWidth, _zoomHeight)
+                                frameimage.Dispose()
                             End If
                             If radar_overlays(4) = True Then
                                 h1Temp2.DrawImage(radarimage(4), xpos, ypos, _zoomWidth, _zoomHeight)
@@ -416,7 +425,9 @@ Partial Public Class RadarForm
                                                 h1Temp3.DrawImage(radarimage(2), xpos, ypos, _zoomWidth, _zoomHeight)
                                             End If
                                             If radar_overlays(3) = True Then
-                                                h1Temp3.DrawImage(Image.FromFile(targetdirectory + loopfile(i2)), xpos, ypos, _zoomWidth, _zoomHeight)
+                                                Dim frameimage As Image = Image.FromFile(targetdirectory + loopfile(i2))
+                                                h1Temp3.DrawImage(frameimage, xpos, ypos, _zoomWidth, _zoomHeight)
+                                                frameimage.Dispose()
                                             End If
                                             If radar_overlays(4) = True Then
                                                 h1Temp3.DrawImage(radarimage(4), xpos, ypos, _zoomWidth, _zoomHeight)
@@ -459,6 +470,11 @@ Partial Public Class RadarForm
                 End If
             Next
             available_radar_images = imagecount
+            ' The loop shows no more frames than were loaded, so its window starts at index 0 or
+            ' later.
+            If numbertoloop > available_radar_images Then
+                numbertoloop = available_radar_images
+            End If
             LoopWindow.loopavail.Text = Convert.ToString(temploop)
             LoopWindow.numbertoloop_tb.Maximum = temploop
             LoopWindow.numbertoloop_tb.TickFrequency = CInt(Convert.ToInt16(temploop / 10))
@@ -527,6 +543,7 @@ Partial Public Class RadarForm
                     mypen = New Pen(Color.FromArgb(128, 255, 0, 0), 2)
                     h1Temp.DrawLine(mypen, home_radar_x + 10, home_radar_y, home_radar_x - 10, home_radar_y)
                     h1Temp.DrawLine(mypen, home_radar_x, home_radar_y + 10, home_radar_x, home_radar_y - 10)
+                    mypen.Dispose()
                 End If
                 If radar_overlays(4) = True Then
                     h1Temp.DrawImage(radarimage(4), 0, 0)

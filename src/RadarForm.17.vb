@@ -30,7 +30,12 @@ Partial Public Class RadarForm
                 Dim img As New Bitmap(600, 550)
                 Dim g As Graphics = Graphics.FromImage(img)
                 g.DrawImage(loopimage(RadarIndex), xpos, ypos, _zoomWidth, _zoomHeight)
+                g.Dispose()
+                ' The picture shown until now is a copy drawn for the box alone, never a loop frame,
+                ' so it is disposed once replaced.
+                Dim shown As Image = RadarPictureBox.Image
                 RadarPictureBox.Image = img
+                If shown IsNot Nothing Then shown.Dispose()
             Catch ex As System.OutOfMemoryException
                 MsgBox("Out of Memory Error:" & filename & vbCr & "This error is typically caused by the file being corrupted.  Please wait a few moments for windows to release unused resources and hit OK.  Then call for the images again and the application will try to replace the corrupt file.")
                 My.Computer.FileSystem.DeleteFile(filename)
@@ -54,7 +59,7 @@ Partial Public Class RadarForm
             If localhour < 0 Then
                 localhour += 24
             End If
-            If localhour > 24 Then
+            If localhour > 23 Then
                 localhour = localhour - 24
             End If
             If localhour > 11 Then
@@ -173,9 +178,10 @@ Partial Public Class RadarForm
         If scene = "weather" Then
             ' weathertimer_Tick has also moved one past the frame on screen.
             RadarIndex = RadarIndex - 2
-            ' Below the first frame, it wraps to the last.
+            ' Below the first frame, it wraps round to the end: from the first frame to the last,
+            ' and from the last (after which the index was rewound to 1) to the one before it.
             If RadarIndex < 1 Then
-                RadarIndex = numbertoloop
+                RadarIndex = RadarIndex + numbertoloop
             End If
             weathertimer_Tick()
             looptimer.Enabled = False
@@ -341,7 +347,10 @@ Partial Public Class RadarForm
             Try
                 Dim img As New Bitmap(RadarPictureBox.Width, RadarPictureBox.Height)
                 Dim g As Graphics = Graphics.FromImage(img)
-                g.DrawImage(Bitmap.FromFile(filename), 0, 0, RadarPictureBox.Width, RadarPictureBox.Height)
+                Dim frame As Image = Bitmap.FromFile(filename)
+                g.DrawImage(frame, 0, 0, RadarPictureBox.Width, RadarPictureBox.Height)
+                frame.Dispose()
+                g.Dispose()
                 RadarPictureBox.Image = img
                 TrackBar1.Value = RadarIndex
             Catch ex As OutOfMemoryException
@@ -352,8 +361,9 @@ Partial Public Class RadarForm
                 issue_error_message(ex.Message)
             End Try
             Label7.Text = "Image: " & System.Convert.ToString(RadarIndex)
-            RadarIndex = RadarIndex + 1
         End If
+        ' A missing frame is passed over, so the loop moves on.
+        RadarIndex = RadarIndex + 1
         ' After the last frame, it rewinds to 1 and lets the delay timer pause before the next
         ' pass.
         If RadarIndex > numbertoloop Then
@@ -596,6 +606,8 @@ Partial Public Class RadarForm
 
             Dim crapimg As New Bitmap(20, 20)
             Dim crapg As Graphics = Graphics.FromImage(crapimg)
+            crapg.Dispose()
+            crapimg.Dispose()
 
             If location_in_lightning_zone Then
                 watch_text.lightning_pb.Image = Bitmap.FromFile(path & "/images/lr.jpg")

@@ -245,10 +245,11 @@ Partial Public Class RadarForm
             rain_distance(0) = range_distance(0, rain_distance(0))
 
         Catch ex As Exception
-            ' Only index 0 is reset, and no message is shown.
+            ' Only index 0 is reset, and the error is reported.
             rain_distance(0) = 1000
             strong_rain_distance(0) = 1000
             severe_rain_distance(0) = 1000
+            issue_error_message(ex.Message)
         End Try
     End Sub
 
@@ -395,6 +396,8 @@ Partial Public Class RadarForm
             Next
 
         Next
+        ' The icons shown until now are disposed once the new ones are set below.
+        Dim old_icons() As Image = {watch_text.tornado_pb.Image, watch_text.severewn_pb.Image, watch_text.flood_pb.Image}
         ' 400 is tested on the pixel distance. The value is passed through range_distance before
         ' the colour and text thresholds below.
         If tor_sg_dist < 400 Then
@@ -462,6 +465,9 @@ Partial Public Class RadarForm
             watch_text.flood_pb.Image = Image.FromFile(path + "/images/floodbw.jpg")
             watch_text.flood_text.Text = ""
         End If
+        For Each old_icon As Image In old_icons
+            If old_icon IsNot Nothing Then old_icon.Dispose()
+        Next
         If tmp_dist < 400 Then
             tmp_dist = range_distance(0, tmp_dist)
         End If

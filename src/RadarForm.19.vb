@@ -4,6 +4,7 @@ Partial Public Class RadarForm
     Public Sub issue_warning(ByVal wn As Integer)
         Dim screenWidth As Integer
         Dim screenHeight As Integer
+        Dim oldImage As Image = warnbox.WarningPictureBox.Image
 
         ' Only 1 to 6 set content; any other number shows the box again with whatever it held
         ' before.
@@ -18,6 +19,7 @@ Partial Public Class RadarForm
                     ' missing, so an earlier warning's image is not left showing.
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "TORNADO WARNING" _
@@ -31,6 +33,7 @@ Partial Public Class RadarForm
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "SEVERE THUNDERSTORM WARNING" _
@@ -44,6 +47,7 @@ Partial Public Class RadarForm
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "FLASH FLOOD WARNING" _
@@ -57,6 +61,7 @@ Partial Public Class RadarForm
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "SPECIAL MARINE WARNING" _
@@ -70,6 +75,7 @@ Partial Public Class RadarForm
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "THUNDERSTORM WARNING" _
@@ -84,6 +90,7 @@ Partial Public Class RadarForm
                 Else
                     Dim bmp As New Bitmap(100, 150)
                     Dim e As Graphics = Graphics.FromImage(bmp)
+                    e.Dispose()
                     warnbox.WarningPictureBox.Image = bmp
                 End If
                 warnbox.warn_text.Text = "LIGHTNING RISK WARNING" _
@@ -92,6 +99,8 @@ Partial Public Class RadarForm
                  & vbCr & vbCr & "Lightning can jump 20 miles or more from a storm putting you in a risk " _
                  & "area.  Take appropriate precautions."
         End Select
+        ' The replaced picture is released, which also unlocks its file.
+        If oldImage IsNot Nothing AndAlso oldImage IsNot warnbox.WarningPictureBox.Image Then oldImage.Dispose()
 
         screenWidth = My.Computer.Screen.Bounds.Width()
         screenHeight = My.Computer.Screen.Bounds.Height()
@@ -250,6 +259,9 @@ Partial Public Class RadarForm
         dLong2 = (lon(RadarIndex) * pi / 180)
         dLong = System.Math.Abs(dLong2) - System.Math.Abs(dLong1)
         dLat = 0
+        ' The width is taken across the middle of the map, 275 pixels south of its top edge.
+        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
+        dLat2 = dLat1
 
         a = (Math.Sin(dLat / 2) ^ 2) + Math.Cos(dLat1) * Math.Cos(dLat2) * (Math.Sin(dLong / 2) ^ 2)
         c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
@@ -286,6 +298,9 @@ Partial Public Class RadarForm
         dLong2 = (lon(RadarIndex) * pi / 180)
         dLong = System.Math.Abs(dLong2) - System.Math.Abs(dLong1)
         dLat = 0
+        ' The width is taken across the middle of the map, 275 pixels south of its top edge.
+        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
+        dLat2 = dLat1
 
         a = (Math.Sin(dLat / 2) ^ 2) + Math.Cos(dLat1) * Math.Cos(dLat2) * (Math.Sin(dLong / 2) ^ 2)
         c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))

@@ -71,9 +71,9 @@ Partial Public Class RadarForm
             trend(rn + 1, 23) = CStr(blank)
             blank = 0
         Next
-        ' The total rain figure uses the middle scan's total, while the bars use the third scan's
+        ' The total rain figure uses the third scan's total, as the bars use the third scan's
         ' counts.
-        rlcount(23) = CDbl(trend(2, 23))
+        rlcount(23) = CDbl(trend(3, 23))
         Dim tstart1, tstart2, tstart3, tstart4, tstart5 As Double
         tstart1 = 0
         tstart2 = 0
@@ -115,9 +115,9 @@ Partial Public Class RadarForm
     Private Sub set_tg_values_miles() Handles TrendGraph.tg_miles
         'Find total rain square miles 
         Dim t As Double = map_square_miles()
-        ' Each counted pixel is scaled to t / 300000 square miles. Example: t = 150,000 gives 0.5,
-        ' so 2,000 pixels show as 1,000.0.
-        Dim multiplier As Double = t / 300000
+        ' t is the area of the 600 x 550 = 330,000-pixel map, so each counted pixel is scaled to
+        ' t / 330000 square miles. Example: t = 165,000 gives 0.5, so 2,000 pixels show as 1,000.0.
+        Dim multiplier As Double = t / 330000
         Dim scanloc As Integer
 
         Dim x(25) As String      'values for x axis
@@ -126,7 +126,7 @@ Partial Public Class RadarForm
         Next
         x(23) = Format(rlcount(23) * multiplier, "##,##0.0")
         ' This is the uncovered area, so x(23) and x(24) always add up to t.
-        x(24) = Format(((300000 - rlcount(23)) * multiplier), "##,##0.0")
+        x(24) = Format(((330000 - rlcount(23)) * multiplier), "##,##0.0")
 
         ' The count is compared with "0" as a number. A level with zero pixels keeps whatever text
         ' its label already had.
@@ -377,7 +377,7 @@ Partial Public Class RadarForm
     Private Sub set_tg_values_trend_miles()
         'Find total rain square miles 
         Dim t As Double = map_square_miles()
-        Dim multiplier As Double = t / 300000
+        Dim multiplier As Double = t / 330000
         Dim x(7), tstart As Double        'values for x axis
         Dim place As Integer
         tstart = 0

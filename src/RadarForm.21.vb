@@ -12,14 +12,14 @@ Partial Public Class RadarForm
         Dim i As Integer
         Dim formattedrl() As String
         Dim imgMapSize As Double = map_square_km()
-        Dim tmap As Double = imgMapSize / 300000
+        Dim tmap As Double = imgMapSize / 330000
         ' Index use: 1 to 22 hold the levels, 23 the rain total and 24 the dry area.
         ReDim formattedrl(25)
         For i = 1 To 23
             formattedrl(i) = Format((rlcount(i) * tmap), "####0.0")
         Next
         formattedrl(23) = Format((rlcount(23) * tmap), "##,##0.0")
-        formattedrl(24) = Format(((300000 - rlcount(23)) * tmap), "##,##0.0")
+        formattedrl(24) = Format(((330000 - rlcount(23)) * tmap), "##,##0.0")
 
         ' Double compared with the string "0" is a numeric comparison. A level with no count
         ' leaves its label untouched, so it keeps any earlier text.
@@ -320,7 +320,7 @@ Partial Public Class RadarForm
         Dim k() As Integer
         Dim formattedrl() As String
         Dim imgMapSize As Double = map_square_miles()
-        Dim tmap As Double = imgMapSize / 300000
+        Dim tmap As Double = imgMapSize / 330000
 
         ReDim formattedrl(25)
         ReDim k(22)
@@ -339,7 +339,7 @@ Partial Public Class RadarForm
         Next
         ' The totals stay as areas in square miles, while levels 1 to 22 now hold percentages.
         formattedrl(23) = Format(((rlcount(23) * tmap)), "##,##0.0")
-        formattedrl(24) = Format(((300000 - rlcount(23)) * tmap), "##,##0.0")
+        formattedrl(24) = Format(((330000 - rlcount(23)) * tmap), "##,##0.0")
 
         If Not rlcount(1) = "0" Then
             TrendGraph.percoverage1.Text = formattedrl(1)

@@ -168,7 +168,8 @@ Partial Public Class RadarForm
                 ' Pixels whose ARGB is 16777215 or 0 carry no echo and are skipped.
                 If pixelnum <> 16777215 And pixelnum <> 0 Then
                     ' Maps each palette colour to a code from 1 to 22; the trailing numbers are
-                    ' the levels from the palette legend.
+                    ' the levels from the palette legend. Any other colour carries no echo and
+                    ' is skipped.
                     Select Case pixelnum
                         Case -131587
                             pixelnum = 1 '>20 (5)
@@ -214,6 +215,8 @@ Partial Public Class RadarForm
                             pixelnum = 21 '>70 (27)
                         Case -3342337
                             pixelnum = 22 '>75 (28)
+                        Case Else
+                            Continue For
                     End Select
                     xanalyze = Math.Abs(xspot - convpixelint)
                     yanalyze = Math.Abs(yspot - helperpixelint)
@@ -234,6 +237,7 @@ Partial Public Class RadarForm
                 End If
             Next helperpixelint
         Next convpixelint
+        workingrange.Dispose()
         'Loop to draw storm ring map for each plot point.
         For pixelnum = 1 To 22
             chartpenring = New Pen(Color.FromArgb(ColorPalette(pixelnum)), 1)
@@ -246,7 +250,11 @@ Partial Public Class RadarForm
                     szgraph.DrawLine(chartpenring, plotdistance, 120, plotdistance, CInt(120 - ((22 - pixelnum) * 4)))
                 End If
             Next plotdistance
+            szgraph.Dispose()
+            chartpenring.Dispose()
         Next pixelnum
+        newgraph.Dispose()
+        If RangeWindow.rg_pb.Image IsNot Nothing Then RangeWindow.rg_pb.Image.Dispose()
         RangeWindow.rg_pb.Image = mapBitmap
         RangeWindow.rg_pb.Show()
         ' Storm distance colours: over 100 green, 76 to 100 green-yellow, 51 to 75 yellow, 26 to
@@ -303,6 +311,7 @@ Partial Public Class RadarForm
         Dim mapBitmap As Bitmap
         ' A 1x1 bitmap blanks the picture box in place of the last chart.
         mapBitmap = New Bitmap(1, 1)
+        If RangeWindow.rg_pb.Image IsNot Nothing Then RangeWindow.rg_pb.Image.Dispose()
         RangeWindow.rg_pb.Image = mapBitmap
         RangeWindow.storm_distance.Text = ""
         RangeWindow.rg_linesize.Text = ""

@@ -43,6 +43,7 @@ Partial Public Class RadarForm
         Dim rawImage As Bitmap
         Dim rawGraphics As Graphics
         Dim crossPen As Pen
+        Dim oldLightningImage As Image
 
         Try
             If rtype = "HP" Then rtype = "N0R"
@@ -141,14 +142,14 @@ Partial Public Class RadarForm
                         parser.TextFieldType = FieldType.Delimited
                         parser.SetDelimiters(",")
                         While Not parser.EndOfData
-                            fields = parser.ReadFields()
-                            For Each field As String In fields
-                                Try
+                            Try
+                                fields = parser.ReadFields()
+                                For Each field As String In fields
                                     imageName = field
-                                Catch malformedEx As MalformedLineException
-                                    imageName = ""
-                                End Try
-                            Next
+                                Next
+                            Catch malformedEx As MalformedLineException
+                                imageName = ""
+                            End Try
                         End While
                     End Using
                     If imageName <> "" Then
@@ -160,18 +161,19 @@ Partial Public Class RadarForm
                         If Not My.Computer.FileSystem.FileExists(filename) Then
                             If dler.downloadfile(sourcename, filename, rs_city(siteIndexes(idx)), False) = True Then
                                 siteImage = Image.FromFile(filename)
-                                If Not raw Then ground_clutter()
+                                ' The clutter filter reads slot 3 and leaves the filtered picture in gc slot 0.
+                                If Not raw Then radarimage(3) = siteImage : gc_radar_images(0) = siteImage : ground_clutter() : siteImage = gc_radar_images(0)
                             Else
                                 siteImage = blankimage
                             End If
                         Else
                             siteImage = Image.FromFile(filename)
-                            If Not raw Then ground_clutter()
+                            If Not raw Then radarimage(3) = siteImage : gc_radar_images(0) = siteImage : ground_clutter() : siteImage = gc_radar_images(0)
                         End If
-                        RadarID.Text = _radarSites(Convert.ToInt16(RadarIDNum.Text))
                         siteImages(idx) = siteImage
                     End If
                     If imageName = "" Then siteImages(idx) = blankimage
+                    RadarID.Text = _radarSites(Convert.ToInt16(RadarIDNum.Text))
                     If idx <> 0 Then
                         ' The offset is in pixels of the chosen site's scale. For example, a 2.0
                         ' degree longitude gap at a pixel size of 0.01 gives 200 pixels to the
@@ -183,6 +185,9 @@ Partial Public Class RadarForm
                         shiftedImage = New Bitmap(600, 550)
                         shiftGraphics = Graphics.FromImage(shiftedImage)
                         shiftGraphics.DrawImage(siteImages(idx), offsetX(idx), offsetY(idx))
+                        ' A filtered site image is still in the clutter slot until the slots are
+                        ' put back, so only a raw merge's image is released here.
+                        If raw And siteImages(idx) IsNot blankimage Then siteImages(idx).Dispose()
                         siteImages(idx) = shiftedImage
                         shiftGraphics.Dispose()
                     End If
@@ -206,8 +211,8 @@ Partial Public Class RadarForm
                         For idx = 0 To siteCount
                             Try
                                 colorIndexes(idx) = siteImages(idx).GetPixel(px, py).ToArgb()
-                                ' A color that matches none of the 23 palette entries keeps its
-                                ' raw ARGB value and is not counted as non-zero.
+                                ' A color that matches none of the 23 palette entries counts as
+                                ' index 0, no echo.
                                 For colorIdx = 0 To 22
                                     If ColorPalette(colorIdx) = colorIndexes(idx) Then
                                         colorIndexes(idx) = colorIdx
@@ -215,6 +220,7 @@ Partial Public Class RadarForm
                                         Exit For
                                     End If
                                 Next
+                                If colorIdx > 22 Then colorIndexes(idx) = 0
                             Catch pixelEx As Exception
                                 Me.issue_error_message(pixelEx.Message)
                             End Try
@@ -241,6 +247,7 @@ Partial Public Class RadarForm
                 ' The sites are drawn from farthest to nearest, so the chosen site ends on top.
                 For idx = siteCount To 0 Step -1
                     rawGraphics.DrawImage(siteImages(idx), 0, 0)
+                    If siteImages(idx) IsNot blankimage Then siteImages(idx).Dispose()
                 Next
                 mergedImage = rawImage
                 rawGraphics.Dispose()
@@ -309,11 +316,17 @@ Partial Public Class RadarForm
         Catch memEx As OutOfMemoryException
             Me.issue_error_message(memEx.Message)
             ' The last site image path is deleted so that it is fetched again on the next merge.
-            My.Computer.FileSystem.DeleteFile(filename)
+            ' A file that is still open or was never downloaded stays, and the merge still
+            ' cleans up below.
+            Try
+                My.Computer.FileSystem.DeleteFile(filename)
+            Catch deleteEx As IO.IOException
+            End Try
         Catch drawEx As Exception
             Me.issue_error_message(drawEx.Message)
         End Try
         ' The lightning image on watch_text is switched to match the notice shown here.
+        oldLightningImage = My.Forms.watch_text.lightning_pb.Image
         If location_in_lightning_zone Then
             tab2_label1.Text = "Lightning Risk"
             tab2_label1.Show()
@@ -322,6 +335,7 @@ Partial Public Class RadarForm
             tab2_label1.Hide()
             My.Forms.watch_text.lightning_pb.Image = Image.FromFile(path & "/images/lrbw.jpg")
         End If
+        If oldLightningImage IsNot Nothing Then oldLightningImage.Dispose()
         finalGraphics.Dispose()
         RadarPictureBox.Image = finalImage
         gc_radar_images(0) = savedGcImage

@@ -296,6 +296,9 @@ Partial Public Class RadarForm
             Next
 
 
+            gr.Dispose()
+            myPen.Dispose()
+            bit11g.Dispose()
             gc_radar_images(0) = bit11
             dlpanel.BorderStyle = Windows.Forms.BorderStyle.Fixed3D
             dlpanel.Hide()
@@ -368,7 +371,8 @@ Partial Public Class RadarForm
         Dim ba(1023) As Byte
         ' Reset on every call so an earlier cancel does not stop this download.
         cancelled = False
-        Dim urlstream As IO.Stream
+        Dim urlstream As IO.Stream = Nothing
+        Dim localstream As IO.Stream = Nothing
         Try
             Application.DoEvents()
             Dim req As Net.WebRequest
@@ -385,7 +389,7 @@ Partial Public Class RadarForm
             ProgressBar1.Value = 0
             Dim totbytes As Integer = 0
 
-            Dim localstream As IO.Stream = IO.File.Create(fn)
+            localstream = IO.File.Create(fn)
 
             ProgressBar1.Show()
             downloadtext.Show()
@@ -427,6 +431,8 @@ Partial Public Class RadarForm
             End If
 
         Catch ex As Exception
+            If localstream IsNot Nothing Then localstream.Close()
+            If urlstream IsNot Nothing Then urlstream.Close()
             issue_error_message(ex.Message)
         End Try
     End Sub
@@ -513,8 +519,9 @@ Partial Public Class RadarForm
         dlpanel.Hide()
         Dim resizew As Integer
         Dim resizeh As Integer
-        resizew = Drawing.Image.FromFile(filename).Width
-        resizeh = Drawing.Image.FromFile(filename).Height
+        Dim wximage As Drawing.Image = Drawing.Image.FromFile(filename)
+        resizew = wximage.Width
+        resizeh = wximage.Height
         ' Each side is clamped on its own, so an 800 x 400 image is drawn at 600 x 400, and the
         ' aspect ratio is not kept.
         If resizew > 600 Then resizew = 600
@@ -526,7 +533,9 @@ Partial Public Class RadarForm
         bit = New Bitmap(resizew, resizeh)
         Dim gr As Graphics
         gr = Graphics.FromImage(bit)
-        gr.DrawImage(Drawing.Image.FromFile(filename), 0, 0, resizew, resizeh)
+        gr.DrawImage(wximage, 0, 0, resizew, resizeh)
+        gr.Dispose()
+        wximage.Dispose()
         RadarPictureBox.Image = bit
     End Sub
     ''' <summary>

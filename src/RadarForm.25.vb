@@ -42,7 +42,7 @@ Partial Public Class RadarForm
         ' previous year, and 0 for March to December. For example, (1 - 14) \ 12 = -1 and (3 - 14)
         ' \ 12 = 0.
         AdjustedYear = Aq + (MonthNumber - 14) \ 12
-        Dim julian As Double = (interval + Bq) + 365 * AdjustedYear + AdjustedYear / 4 - AdjustedYear / 100 + AdjustedYear / 400 + 1721118.5
+        Dim julian As Double = (interval + Bq) + 365 * AdjustedYear + AdjustedYear \ 4 - AdjustedYear \ 100 + AdjustedYear \ 400 + 1721118.5
         ' The cycle fraction is zero at day 2454119.71377. 29.530588853 days is one synodic month.
         Dim interval2 As Double = (julian - 2454119.71377) / 29.530588853
         ' Keeps only the fraction of the current cycle, in (0, 1]. For example, 10.25 gives 0.25,
@@ -128,7 +128,11 @@ Partial Public Class RadarForm
         Dim phasedisplay As String
         ' The rounded age runs from 0 to 30, so the images folder needs files 0.jpg to 30.jpg.
         phasedisplay = path & "images/" & Convert.ToString(Math.Round(RoundedMoonAge)) & ".jpg"
-        polg.DrawImage(System.Drawing.Image.FromFile(phasedisplay), 0, 0, 60, 60)
+        Dim phaseimage As System.Drawing.Image = System.Drawing.Image.FromFile(phasedisplay)
+        polg.DrawImage(phaseimage, 0, 0, 60, 60)
+        polg.Dispose()
+        phaseimage.Dispose()
+        If moonpb.Image IsNot Nothing Then moonpb.Image.Dispose()
         moonpb.Image = movephase
         moonpb.Top = 75
         moonpb.Left = 390

@@ -59,17 +59,18 @@ Partial Public Class RadarForm
             Dim temps As String = My.Computer.FileSystem.ReadAllText(path & "obweather.txt")
 
             ' Each pass reads one forecast hour into slot i. Slot 0 is never used, and the loop
-            ' stops after slot 48 or when fewer than three characters remain.
+            ' stops after slot 48, when no marker is left or when fewer than three characters remain.
             While temps.Length > 2
 
+                If InStr(temps, "onMouseOver=") = 0 Then Exit While
                 n = 1
 
                 While n < temps.Length
                     If Mid(temps, n, 12) = "onMouseOver=" Then
 
                         ' This drops everything through the marker plus 26 more characters, so the
-                        ' text should then start with a weekday name. If no marker is left, temps
-                        ' is not trimmed here.
+                        ' text should then start with a weekday name. A marker is always found,
+                        ' since the loop above ends when none is left.
                         temps = Microsoft.VisualBasic.Strings.Right(temps, temps.Length - n - 26)
                         Exit While
                     End If
@@ -228,8 +229,8 @@ Partial Public Class RadarForm
                         windir(i) = t
                 End Select
 
-                ' If no direction matched, windir(i) is Nothing and .Length throws.
-                Dim b As Integer = windir(i).Length
+                ' If no direction matched, as for a calm wind, windir(i) is Nothing and Len gives 0.
+                Dim b As Integer = Len(windir(i))
 
                 temps = Microsoft.VisualBasic.Right(temps, temps.Length - b)
 
@@ -383,9 +384,10 @@ Partial Public Class RadarForm
                 ' and 35 × 0.6445 = 22.56, which becomes 23.
                 tr = (100 - r - ((rainp(i) * 0.5) + (temp(i) * 0.3) + (cloud(i) * 0.2))) * andiff
 
-                ' Only the lower bound is clamped. A value above 100 matches no case below and
-                ' appends nothing.
+                ' Both bounds are clamped, so every hour appends one value below. A value above
+                ' 100 comes from a negative dewpoint and temperature.
                 If tr < 0 Then tr = 0
+                If tr > 100 Then tr = 100
 
                 seeing = tr
 

@@ -190,14 +190,19 @@ Partial Public Class RadarForm
                 graph.DrawLine(endcap1pen, home_x + 10, home_y, home_x - 10, home_y)
                 ' Each arm of the home crosshair reaches 10 pixels from the home point.
                 graph.DrawLine(endcap1pen, home_x, home_y + 10, home_x, home_y - 10)
+                endcap1pen.Dispose()
             End If
 
             graph.Dispose()
 
+            Dim oldImage As Image = RadarPictureBox.Image
             RadarPictureBox.Image = canvas
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             status.Text = "Ready"
 
         Catch Excep As Exception
+            graph.Dispose()
+            If RadarPictureBox.Image IsNot canvas Then canvas.Dispose()
             issue_error_message(Excep.Message)
         End Try
 

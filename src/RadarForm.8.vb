@@ -186,7 +186,7 @@ Partial Public Class RadarForm
             setsite(137, 334, 254)  ''"RiverfallsSW" 137 
             setsite(141, 229, 201)  ''"Sioux Falls" 141 
             setsite(131, 227, 143)  ''"Grand Forks" 131 
-            setsite(64, 575, 343)  ''"Matamoros"
+            setsite(65, 575, 343)  ''"Lake Charles" 65
         End If
         If active_regional_radar(7) = True Then
             setsite(126, 542, 225)  ''"TulsaOK"  126 
@@ -279,20 +279,24 @@ Partial Public Class RadarForm
         Try
             nimage = New Bitmap(iwidth, iheight)
             g = Graphics.FromImage(nimage)
-            g.DrawImage(Drawing.Image.FromFile(path + "images/nat.jpg"), 0, 0)
+            Dim background As Drawing.Image = Drawing.Image.FromFile(path + "images/nat.jpg")
+            g.DrawImage(background, 0, 0)
+            background.Dispose()
             RadarPictureBox.Width = iwidth
             RadarPictureBox.Height = iheight
             ' In loop mode the downloaded file is shown as it is, not drawn over the background.
             ' Markers are switched off first, so the block below is skipped and nothing is drawn
             ' into the bitmap that is not on screen.
             If loop_cb.Checked = True Then
-                RadarPictureBox.Image = Drawing.Image.FromFile(filename)
+                RadarPictureBox.Image = Drawing.Image.FromStream(New MemoryStream(My.Computer.FileSystem.ReadAllBytes(filename)))
                 RangeSelectCheckBox.Checked = False
             Else
                 ' If no radar file exists yet, the picture box keeps whatever image it already
                 ' had.
                 If My.Computer.FileSystem.FileExists(filename) Then
-                    g.DrawImage(Drawing.Image.FromFile(filename), 0, 0)
+                    Dim radarpic As Drawing.Image = Drawing.Image.FromFile(filename)
+                    g.DrawImage(radarpic, 0, 0)
+                    radarpic.Dispose()
                     RadarPictureBox.Image = nimage
                 End If
             End If
@@ -512,22 +516,26 @@ Partial Public Class RadarForm
             ' to download, and when it returns False the image is read from file_to_use instead.
             filename = folder + RadarID.Text + "_WRN_" + Convert.ToString(DateTime.UtcNow.Ticks) + ".gif"
             sourcename = "http://radar.weather.gov/ridge/Warnings/Short/" + RadarID.Text + "_Warnings_0.gif"
+            Dim oldWarning As Bitmap = radarimage(7)
             If radar_checkfile(RadarID.Text + "_WRN") = True Then
                 If dler.downloadfile(sourcename, filename, "Warning", False) Then radarimage(7) = Bitmap.FromFile(filename) Else radarimage(7) = blankimage
             Else
                 radarimage(7) = Bitmap.FromFile(file_to_use)
             End If
+            If oldWarning IsNot blankimage Then oldWarning.Dispose()
             If radar_overlays(7) = True Then g.DrawImage(radarimage(7), xpos, ypos, _zoomWidth, _zoomHeight)
             '//////////////////////////////////////////////////////////////////////////////////////
             '///////////            Legends                         ////////////
             '//////////////////////////////////////////////////////////////////////////////////////
             filename = folder + RadarID.Text + "_" + rtype + "_LGD_" + Convert.ToString(DateTime.UtcNow.Ticks) + ".gif"
             sourcename = "http://radar.weather.gov/ridge/Legend/" + rtype + "/" + RadarID.Text + "_" + rtype + "_Legend_0.gif"
+            Dim oldLegend As Bitmap = radarimage(8)
             If radar_checkfile(RadarID.Text + "_" + rtype + "_LGD") = True Then
                 If dler.downloadfile(sourcename, filename, "Legend", False) Then radarimage(8) = Bitmap.FromFile(filename) Else radarimage(8) = blankimage
             Else
                 radarimage(8) = Bitmap.FromFile(file_to_use)
             End If
+            If oldLegend IsNot blankimage Then oldLegend.Dispose()
             If radar_overlays(8) = True Then g.DrawImage(radarimage(8), xpos, ypos, _zoomWidth, _zoomHeight) 'show legends overlay
             ' A red cross 20 px wide, centred on home, is drawn only when home display and
             ' location are on, zoom is off and the target is on the map.
@@ -536,6 +544,7 @@ Partial Public Class RadarForm
                     Dim cPen As New Pen(Color.Red, 2)
                     g.DrawLine(cPen, home_x() + 10, home_y(), home_x() - 10, home_y())
                     g.DrawLine(cPen, home_x(), home_y() + 10, home_x(), home_y() - 10)
+                    cPen.Dispose()
                 End If
             End If
 

@@ -40,6 +40,7 @@ Partial Public Class RadarForm
                 Next
             Next
             lightningBrush.Dispose()
+            g.Dispose()
             ' drawradar reads this layer both for drawing and for the home-location test. If an
             ' exception occurs, the previous layer 9 is kept.
             radarimage(9) = bmp
@@ -125,6 +126,7 @@ Partial Public Class RadarForm
             End If
 
 
+            Dim oldLightning As Image = watch_text.lightning_pb.Image
             If location_in_lightning_zone = True Then
                 tab2_label1.Text = "Lightning Risk"
                 tab2_label1.Show()
@@ -133,11 +135,16 @@ Partial Public Class RadarForm
                 tab2_label1.Hide()
                 watch_text.lightning_pb.Image = Drawing.Image.FromFile(path & "/images/lrbw.jpg")
             End If
+            If oldLightning IsNot Nothing Then oldLightning.Dispose()
 
         Catch currentException As System.OutOfMemoryException
             issue_error_message("Out of Memory Error:" & filename & vbCr & "This error is typically caused by the file being corrupted.  Please wait a few moments and try again.")
-            ' The image that failed to load is removed so the next cycle fetches it again.
-            My.Computer.FileSystem.DeleteFile(filename)
+            ' The image that failed to load is removed, where it can be, so the next cycle fetches
+            ' it again.
+            Try
+                My.Computer.FileSystem.DeleteFile(filename)
+            Catch ex As Exception
+            End Try
         Catch currentException As System.Exception
             issue_error_message(currentException.Message)
         End Try
@@ -155,7 +162,9 @@ Partial Public Class RadarForm
             If My.Computer.FileSystem.FileExists(filename) Then
                 Dim bmp As New Bitmap(iwidth, iheight)
                 Dim g As Graphics = Graphics.FromImage(bmp)
-                g.DrawImage(Image.FromFile(filename), 0, 0, iwidth, iheight)
+                Dim sat As Image = Image.FromFile(filename)
+                g.DrawImage(sat, 0, 0, iwidth, iheight)
+                sat.Dispose()
                 ' Only the picture box is capped at 600x550. The bitmap keeps the full requested
                 ' size.
                 If iwidth > 600 Then iwidth = 600
@@ -199,33 +208,39 @@ Partial Public Class RadarForm
                 Try
                     My.Computer.FileSystem.DeleteFile(filename)
                 Catch currentException As System.Exception
-                    Dim bmp As New Bitmap(iwidth, iheight)
+                    Dim bmp As New Bitmap(600, 550)
                     Dim g As Graphics = Graphics.FromImage(bmp)
                     g.DrawImage(Image.FromFile(path & "images/nat.jpg"), 0, 0)
+                    RadarPictureBox.Image = bmp
+                    g.Dispose()
                 End Try
                 If dler.downloadfile(sourcename, filename, "Current Watchs", False) Then
                     RadarPictureBox.Width = 582
                     RadarPictureBox.Height = 408
-                    RadarPictureBox.Image = System.Drawing.Image.FromFile(filename)
+                    RadarPictureBox.Image = System.Drawing.Image.FromStream(New MemoryStream(My.Computer.FileSystem.ReadAllBytes(filename)))
                 Else
-                    Dim bmp As New Bitmap(iwidth, iheight)
+                    Dim bmp As New Bitmap(600, 550)
                     Dim g As Graphics = Graphics.FromImage(bmp)
                     g.DrawImage(Image.FromFile(path & "images/nat.jpg"), 0, 0)
+                    RadarPictureBox.Image = bmp
+                    g.Dispose()
                 End If
             Else
                 RadarPictureBox.Width = 582
                 RadarPictureBox.Height = 408
-                RadarPictureBox.Image = System.Drawing.Image.FromFile(filename)
+                RadarPictureBox.Image = System.Drawing.Image.FromStream(New MemoryStream(My.Computer.FileSystem.ReadAllBytes(filename)))
             End If
         Else
             If dler.downloadfile(sourcename, filename, "Current Watchs", False) Then
                 RadarPictureBox.Width = 582
                 RadarPictureBox.Height = 408
-                RadarPictureBox.Image = System.Drawing.Image.FromFile(filename)
+                RadarPictureBox.Image = System.Drawing.Image.FromStream(New MemoryStream(My.Computer.FileSystem.ReadAllBytes(filename)))
             Else
-                Dim bmp As New Bitmap(iwidth, iheight)
+                Dim bmp As New Bitmap(600, 550)
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.DrawImage(Image.FromFile(path & "images/nat.jpg"), 0, 0)
+                RadarPictureBox.Image = bmp
+                g.Dispose()
             End If
 
         End If
@@ -307,7 +322,7 @@ Partial Public Class RadarForm
                 If Not list_of_radar_images(i) = "" And list_of_radar_images(i - 1) = "" Then
                     list_of_radar_images(i - 1) = list_of_radar_images(i)
                     list_of_radar_images(i) = ""
-                    i = 50
+                    i = 51
                 End If
             Next
         Catch e1

@@ -51,8 +51,8 @@ Partial Public Class RadarForm
             ' Only raises updatetime to timenum and never lowers it, so a longer interval chosen
             ' from the menu stays in force.
             If timenum > updatetime Then updatetime = timenum
-            If strong_rain_distance(0) < 11 Then timenum = 4
-            If severe_rain_distance(0) < 11 Then timenum = 3
+            If strong_rain_distance(0) < 11 Then updatetime = 4
+            If severe_rain_distance(0) < 11 Then updatetime = 3
             ' An active warning in either slot forces a 2-minute refresh, whatever the distances
             ' are.
             If warning(0) = True Or warning(1) = True Then updatetime = 2
@@ -98,6 +98,8 @@ Partial Public Class RadarForm
             If severe_rain_distance(0) < 51 Then watch_show_radar = True
 
             Dim picPath As String = path & "images/"
+            ' The icons shown so far are disposed once all three have been replaced.
+            Dim oldIcons As Image() = {watch_text.rain_pb.Image, watch_text.strong_pb.Image, watch_text.severe_pb.Image}
 
             If watch_text.text1.Text <> "" Then
                 watch_text.rain_pb.Image = Image.FromFile(picPath & "rain.jpg")
@@ -116,6 +118,9 @@ Partial Public Class RadarForm
             Else
                 watch_text.severe_pb.Image = Image.FromFile(picPath & "severebw.jpg")
             End If
+            For Each oldIcon As Image In oldIcons
+                If oldIcon IsNot Nothing Then oldIcon.Dispose()
+            Next
 
             ' The tab labels use a 300-mile limit, wider than the 200-mile limit of the watch
             ' window.
@@ -178,16 +183,11 @@ Partial Public Class RadarForm
             ' The next update time counts from the current clock, not from the image time shown in
             ' the "As of" label.
             Dim time2 As DateTime = time1.AddMinutes(updatetime)
-            ' The "Next" label reuses the a.m./p.m. of the "As of" time. It is flipped only when
-            ' that hour shows as 12 and the next update falls in hour 1 or 13.
-            If hr = 12 Then
-                If time2.Hour = 1 Or time2.Hour = 13 Then
-                    If ampm = "p.m." Then
-                        ampm = "a.m."
-                    Else
-                        ampm = "p.m."
-                    End If
-                End If
+            ' The "Next" label takes its a.m./p.m. from the hour of the next update itself.
+            If time2.Hour > 11 Then
+                ampm = "p.m."
+            Else
+                ampm = "a.m."
             End If
 
             hr = time2.Hour
@@ -639,8 +639,8 @@ Partial Public Class RadarForm
 
     Private Sub SetProgramDefaultsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetProgramDefaultsToolStripMenuItem.Click
         default_form.Show()
-        For RadarIndex = 1 To 157
-            default_form.defaults_radardefault_cb.Items.Add(rs_state(RadarIndex) & " - " & rs_city(RadarIndex))
+        For site As Integer = 1 To 157
+            default_form.defaults_radardefault_cb.Items.Add(rs_state(site) & " - " & rs_city(site))
         Next
     End Sub
 

@@ -17,6 +17,7 @@ Public Class zoomform
         ' changes.
         RaiseEvent zoompbclick(zoomx, zoomy)
         RaiseEvent zoomchange()
+        Me.Text = "             Zoom Controls - " & Convert.ToString(zoombar.Value) & "%"
         RadarForm.zoom_cb.Checked = False
         Me.Hide()
     End Sub

@@ -160,6 +160,10 @@ Public Class LocalTests
                 Catch ex As Reflection.TargetInvocationException
                     Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
                 End Try
+                ' with no site chosen, the labels name the national picture
+                Main.RadarIDNum.Text = ""
+                Main.local_scene()
+                Assert.Equal("National - Radar", Main.Citycb.Text)
             End Sub)
     End Sub
 

@@ -61,6 +61,9 @@ Public Class LoopTests
                     lw.back_bt.PerformClick()
                 Next
                 Assert.Equal("1 of 7", lw.currentloop.Text)
+                ' the defaults dialog, opened and closed, leaves the paused loop where it was
+                Main.SetProgramDefaultsToolStripMenuItem.PerformClick()
+                Global.Radar.My.MyProject.Forms.default_form.Close()
                 lw.fore_bt.PerformClick()
                 Assert.Equal("2 of 7", lw.currentloop.Text)
                 lw.back_bt.PerformClick()
@@ -100,6 +103,21 @@ Public Class LoopTests
     End Sub
 
     <Fact>
+    Public Sub Local_loop_plays_the_frames_it_has_when_the_others_cannot_be_fetched()
+        Start("local", 1)
+        Dim names = Listed()
+        For Each f In names.Take(names.Length - 1)
+            File.Delete(Folder & f)
+        Next
+        RunFailing("/RadarImg/.*\.GIF$", Sub() Click(Main.loop_cb))
+        Run(Sub()
+                Assert.Contains("An error occured retrieving the file", Warn.warn_text.Text)
+                Assert.Equal(1, CInt(GetField("numbertoloop")))
+                Assert.True(CBool(GetField("looping")))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Weather_loop_runs_through_the_forecast_maps()
         Start("local", 1)
         Run(Sub()
@@ -127,6 +145,17 @@ Public Class LoopTests
                 Assert.Equal("Image: 2", Main.Label7.Text)
                 Loops.back_bt.PerformClick()
                 Assert.Equal("Image: 1", Main.Label7.Text)
+                Loops.back_bt.PerformClick()
+                Loops.back_bt.PerformClick()
+                Assert.Equal("Image: 6", Main.Label7.Text)
+                ' a missing map is passed over
+                File.Delete(Application.StartupPath & "/national/MaxT3_conus.png")
+                For i = 1 To 4
+                    Loops.fore_bt.PerformClick()
+                Next
+                Assert.Equal("Image: 2", Main.Label7.Text)
+                Loops.fore_bt.PerformClick()
+                Assert.Equal("Image: 4", Main.Label7.Text)
                 Assert.False(Warn.Visible)
             End Sub)
     End Sub

@@ -139,6 +139,19 @@ Public Class SceneTests
     End Sub
 
     <Fact>
+    Public Sub Picture_of_the_day_keeps_its_placeholder_when_the_download_fails()
+        Start("national", 0)
+        Dim today = Date.UtcNow, pod = Application.StartupPath & "/pod/" & today.Month & "_" & today.Day & "_" & today.Year & ".jpg"
+        IO.File.Delete(pod)
+        RunFailing("/potd/", Sub() Scene(Main.NavButton4))
+        Run(Sub()
+                Assert.Equal("pod", GetField("scene"))
+                Assert.False(IO.File.Exists(pod))
+                Assert.Equal(New Size(600, 550), Main.RadarPictureBox.Image.Size)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Weather_maps_outlooks_current_weather_and_watches_are_drawn()
         Start("national", 0)
         Run(Sub()

@@ -141,10 +141,14 @@ Public Class ToolTests
                 Assert.Equal("Square Miles", tg.tg_graph_title.Text)
                 Assert.EndsWith(" sq. miles", tg.tab1_totalrain.Text)
                 ' the share of the map under rain is the share of echo pixels in the scan
-                Dim share = Echoes(CType(GetField("radarimage"), Bitmap())(3)) / 300000
+                Dim share = Echoes(CType(GetField("radarimage"), Bitmap())(3)) / 330000
                 Assert.True(share > 0)
                 Dim miles = Num(tg.tab1_totalrain.Text)
                 Assert.Equal(share, miles / Num(tg.tab1_totalsquaremiles.Text), 0.001)
+                ' the map is 600 x 550 pixels, its width measured across its middle
+                Dim p = CType(GetField("PixelSizes"), Double())(1), rad = Math.PI / 180
+                Dim area = 3961 * 600 * p * rad * Math.Cos((CType(GetField("lat"), Double())(1) - 275 * p) * rad) * 3961 * 550 * p * rad
+                Assert.Equal(area, Num(tg.tab1_totalsquaremiles.Text), area * 0.001)
                 tg.kmbutton.PerformClick()
                 Assert.Equal("Square Kilometers", tg.tg_graph_title.Text)
                 Assert.EndsWith(" sq. km", tg.tab1_totalrain.Text)
@@ -177,7 +181,9 @@ Public Class ToolTests
                 Dim n = CInt(GetField("available_radar_images"))
                 Dim change = (Echoes(scans(n - 1)) - Echoes(scans(n - 3))) / 2
                 Dim t = Num(tg.tab1_totalsquaremiles.Text)
-                Assert.Equal(change * t / 300000, Num(tg.tab1_coverage.Text), 1.0)
+                Assert.Equal(change * t / 330000, Num(tg.tab1_coverage.Text), 1.0)
+                ' the rain total is the newest scan's, as its bars are
+                Assert.Equal(Echoes(scans(n - 1)) / 330000, Num(tg.tab1_totalrain.Text) / t, 0.0001)
                 Assert.Equal(If(change > 0, Color.OrangeRed, Color.LawnGreen), tg.tab1_coverage.ForeColor)
                 Assert.False(Warn.Visible)
             End Sub)
@@ -203,6 +209,12 @@ Public Class ToolTests
                 Assert.Equal("0 Miles", rw.rain_distance.Text)
                 ClickMap(12, 12)
                 Assert.NotEqual("0 Miles", rw.rain_distance.Text)
+                ' a colour of no palette is no echo
+                Dim white As New Bitmap(600, 550)
+                Graphics.FromImage(white).Clear(Color.White)
+                CType(GetField("radarimage"), Bitmap())(3) = white
+                ClickMap(300, 275)
+                Assert.Equal("None within 200 Miles", rw.storm_distance.Text)
                 Assert.Equal("Ready", Main.status.Text)
                 Main.NavButton3.PerformClick()
                 Assert.False(rw.Visible)
@@ -252,6 +264,49 @@ Public Class ToolTests
                 Assert.Equal(Color.Aquamarine, Main.NavButton5.BackColor)
                 Assert.False(Main.dlpanel.Visible)
                 Assert.False(Warn.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Merge_filters_each_site_and_passes_over_colours_of_no_palette_and_sites_with_no_picture()
+        Tools()
+        Run(Sub()
+                Dim local = Application.StartupPath & "/local/"
+                Main.NavButton5.PerformClick()             ' Merge, so the nearby lists are kept
+                Main.NavButton5.PerformClick()
+                ' nearby sites whose lists name no picture, and a lone echo on the chosen site's picture
+                Dim lists = (From d In IO.Directory.GetDirectories(local) Where Not d.EndsWith("BMX") And IO.File.Exists(d & "/N0R.txt") Select d & "/N0R.txt").ToList()
+                Assert.NotEmpty(lists)
+                lists.ForEach(Sub(l) IO.File.WriteAllText(l, Date.UtcNow.Ticks & ","))
+                Dim newest = local & "BMX/" & IO.File.ReadAllText(local & "BMX/N0R.txt").Split(","c).Last()
+                Dim scan As New Bitmap(CType(GetField("radarimage"), Bitmap())(3))
+                Dim spot = (From x In Enumerable.Range(100, 400) From y In Enumerable.Range(100, 350)
+                            Where Enumerable.Range(-3, 7).All(Function(d) Not Palette.Contains(scan.GetPixel(x + d, y).ToArgb()) And Not Palette.Contains(scan.GetPixel(x, y + d).ToArgb()))
+                            Select New Point(x, y)).First()
+                scan.SetPixel(spot.X, spot.Y, Color.FromArgb(Palette(2)))
+                scan.Save(newest, Imaging.ImageFormat.Png)
+                Dim overlays = CType(GetField("radar_overlays"), Boolean())
+                For Each i In {1, 2, 4, 5, 6, 7, 8, 9}
+                    overlays(i) = False
+                Next
+                Main.NavButton5.PerformClick()
+                lists.ForEach(AddressOf IO.File.Delete)
+                IO.File.Delete(newest)
+                Assert.Equal("BMX", Main.RadarID.Text)
+                Assert.Equal(0, CType(Main.RadarPictureBox.Image, Bitmap).GetPixel(spot.X, spot.Y).A)
+                Main.NavButton5.PerformClick()
+                ' storm total precipitation, its newest picture turned opaque white
+                Main.ToolButton2.PerformClick()
+                Main.OptionButton6.PerformClick()
+                Main.ToolButton3.PerformClick()
+                newest = local & "BMX/" & IO.File.ReadAllText(local & "BMX/NTP.txt").Split(","c).Last()
+                Dim white As New Bitmap(600, 550)
+                Graphics.FromImage(white).Clear(Color.White)
+                white.Save(newest)
+                Main.NavButton5.PerformClick()
+                IO.File.Delete(newest)
+                Assert.Equal(Color.Aquamarine, Main.NavButton5.BackColor)
+                Assert.False(Warn.Visible, Warn.warn_text.Text)
             End Sub)
     End Sub
 

@@ -71,6 +71,35 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>Sends requests whose path matches a pattern to a closed port, as a server that fails
+    ''' them, and the rest to the stand-in.</summary>
+    Private Class Failing
+        Implements Net.IWebProxy
+        Private ReadOnly standIn As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+        Private ReadOnly pattern As String
+        Public Sub New(ByVal pattern As String)
+            Me.pattern = pattern
+        End Sub
+        Public Function GetProxy(ByVal destination As Uri) As Uri Implements Net.IWebProxy.GetProxy
+            Return If(Text.RegularExpressions.Regex.IsMatch(destination.AbsolutePath, pattern), New Uri("http://127.0.0.1:9"), standIn.GetProxy(destination))
+        End Function
+        Public Function IsBypassed(ByVal host As Uri) As Boolean Implements Net.IWebProxy.IsBypassed
+            Return False
+        End Function
+        Public Property Credentials As Net.ICredentials Implements Net.IWebProxy.Credentials
+    End Class
+
+    ''' <summary>Runs an action as Run does while those requests fail; it must come back, not hang.</summary>
+    Public Sub RunFailing(ByVal pattern As String, ByVal action As Action)
+        Dim proxy = Net.WebRequest.DefaultWebProxy
+        Net.WebRequest.DefaultWebProxy = New Failing(pattern)
+        Try
+            Assert.True(Threading.Tasks.Task.Run(Sub() Run(action)).Wait(60000), "hangs")
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+    End Sub
+
     Public Function GetField(ByVal name As String) As Object
         Return GetType(Radar.RadarForm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Main)
     End Function
