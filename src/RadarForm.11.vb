@@ -316,7 +316,8 @@ Partial Public Class RadarForm
 
                     ' Large images are limited to 600 x 500 and stretched to fit; smaller ones
                     ' keep their size.
-                    Dim wximage As Image = System.Drawing.Image.FromFile(filename)
+                    ' A map that could not be fetched shows the national map in its place.
+                    Dim wximage As Image = System.Drawing.Image.FromFile(If(My.Computer.FileSystem.FileExists(filename), filename, path + "images/nat.jpg"))
                     Dim bmpwidth As Integer = wximage.Width
                     Dim bmpheight As Integer = wximage.Height
                     If bmpwidth > 600 Then bmpwidth = 600

@@ -222,7 +222,9 @@ Partial Public Class RadarForm
             drawradar()
         End If
         If scene = "weather" Then
-            RadarPictureBox.Image = Bitmap.FromFile(path & "/national/" & wxsource & System.Convert.ToString(1) & "_" & wxtype & ".png")
+            ' A first map that could not be fetched shows the national map in its place.
+            Dim firstmap As String = path & "/national/" & wxsource & System.Convert.ToString(1) & "_" & wxtype & ".png"
+            RadarPictureBox.Image = Bitmap.FromFile(If(My.Computer.FileSystem.FileExists(firstmap), firstmap, path & "images/nat.jpg"))
         End If
     End Sub
 

@@ -519,7 +519,8 @@ Partial Public Class RadarForm
         dlpanel.Hide()
         Dim resizew As Integer
         Dim resizeh As Integer
-        Dim wximage As Drawing.Image = Drawing.Image.FromFile(filename)
+        ' A map that could not be fetched shows the national map, as the watch map does.
+        Dim wximage As Drawing.Image = Drawing.Image.FromFile(If(My.Computer.FileSystem.FileExists(filename), filename, path & "images/nat.jpg"))
         resizew = wximage.Width
         resizeh = wximage.Height
         ' Each side is clamped on its own, so an 800 x 400 image is drawn at 600 x 400, and the

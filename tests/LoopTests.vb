@@ -156,6 +156,9 @@ Public Class LoopTests
                 Assert.Equal("Image: 2", Main.Label7.Text)
                 Loops.fore_bt.PerformClick()
                 Assert.Equal("Image: 4", Main.Label7.Text)
+                File.Delete(Application.StartupPath & "/national/MaxT1_conus.png")
+                Click(Main.loop_cb)
+                Assert.False(Loops.Visible)
                 Assert.False(Warn.Visible)
             End Sub)
     End Sub

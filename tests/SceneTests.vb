@@ -186,6 +186,19 @@ Public Class SceneTests
                 Assert.Equal(New Size(582, 408), Main.RadarPictureBox.Size)
                 Assert.False(Warn.Visible, Warn.warn_text.Text)
             End Sub)
+        ' maps that can't be fetched leave the national map in their place
+        Dim national = Application.StartupPath & "/national/"
+        For Each f In IO.Directory.GetFiles(national, "*_alabama.png").Concat({national & "watch.png"})
+            IO.File.Delete(f)
+        Next
+        RunFailing("/graphical/images/|/watch/", Sub()
+                                                     Main.ToolButton2.PerformClick()
+                                                     For Each show As Action In {Sub() Main.CoverageButton.PerformClick(), Sub() ClickMap(335, 244), Sub() Main.ToolButton5.PerformClick()}
+                                                         Main.RadarPictureBox.Image = Nothing
+                                                         show()
+                                                         Assert.True(Main.RadarPictureBox.Image IsNot Nothing, Warn.warn_text.Text & GetField("wxsource"))
+                                                     Next
+                                                 End Sub)
     End Sub
 
     <Fact>
