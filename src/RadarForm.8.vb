@@ -547,6 +547,7 @@ Partial Public Class RadarForm
                     cPen.Dispose()
                 End If
             End If
+            g.Dispose()
 
             RadarPictureBox.Image = rimage
             ProgressBar1.Hide()
