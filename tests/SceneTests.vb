@@ -8,6 +8,14 @@ Public Class SceneTests
         button.PerformClick()
     End Sub
 
+    ''' <summary>Where the picture of the day is kept: pod/month_day_year.jpg, by the UTC date.</summary>
+    Private ReadOnly Property TodaysPicture As String
+        Get
+            Dim today = Date.UtcNow
+            Return Application.StartupPath & "/pod/" & today.Month & "_" & today.Day & "_" & today.Year & ".jpg"
+        End Get
+    End Property
+
     ''' <summary>A click on the picture at (x, y): the mouse goes down there, then the click.</summary>
     Private Sub ClickMap(ByVal x As Integer, ByVal y As Integer)
         CallSub("pb1_MouseMove", Main.RadarPictureBox, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
@@ -120,7 +128,7 @@ Public Class SceneTests
     <Fact>
     Public Sub Picture_of_the_day_shows_today_s_photo_and_Set_saves_it_as_wallpaper()
         Start("national", 0)
-        Dim today = Date.UtcNow, pod = Application.StartupPath & "/pod/" & today.Month & "_" & today.Day & "_" & today.Year & ".jpg"
+        Dim pod = TodaysPicture
         IO.File.Delete(pod)
         Dim pics = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures)
         IO.Directory.CreateDirectory(pics) ' a user's Pictures folder
@@ -141,7 +149,7 @@ Public Class SceneTests
     <Fact>
     Public Sub Picture_of_the_day_keeps_its_placeholder_when_the_download_fails()
         Start("national", 0)
-        Dim today = Date.UtcNow, pod = Application.StartupPath & "/pod/" & today.Month & "_" & today.Day & "_" & today.Year & ".jpg"
+        Dim pod = TodaysPicture
         IO.File.Delete(pod)
         RunFailing("/potd/", Sub() Scene(Main.NavButton4))
         Run(Sub()

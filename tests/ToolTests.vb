@@ -56,6 +56,13 @@ Public Class ToolTests
         Next
     End Function
 
+    ''' <summary>A 600 x 550 picture of opaque white, a colour of no palette.</summary>
+    Private Shared Function White() As Bitmap
+        Dim bmp As New Bitmap(600, 550)
+        Graphics.FromImage(bmp).Clear(Color.White)
+        Return bmp
+    End Function
+
     Private Shared Function Num(ByVal s As String) As Double
         Return Double.Parse(s.Split(" "c)(0).TrimEnd("%"c), Globalization.NumberStyles.Any)
     End Function
@@ -210,9 +217,7 @@ Public Class ToolTests
                 ClickMap(12, 12)
                 Assert.NotEqual("0 Miles", rw.rain_distance.Text)
                 ' a colour of no palette is no echo
-                Dim white As New Bitmap(600, 550)
-                Graphics.FromImage(white).Clear(Color.White)
-                CType(GetField("radarimage"), Bitmap())(3) = white
+                CType(GetField("radarimage"), Bitmap())(3) = White()
                 ClickMap(300, 275)
                 Assert.Equal("None within 200 Miles", rw.storm_distance.Text)
                 Assert.Equal("Ready", Main.status.Text)
@@ -300,9 +305,7 @@ Public Class ToolTests
                 Main.OptionButton6.PerformClick()
                 Main.ToolButton3.PerformClick()
                 newest = local & "BMX/" & IO.File.ReadAllText(local & "BMX/NTP.txt").Split(","c).Last()
-                Dim white As New Bitmap(600, 550)
-                Graphics.FromImage(white).Clear(Color.White)
-                white.Save(newest)
+                White().Save(newest)
                 Main.NavButton5.PerformClick()
                 IO.File.Delete(newest)
                 Assert.Equal(Color.Aquamarine, Main.NavButton5.BackColor)
