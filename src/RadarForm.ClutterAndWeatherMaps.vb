@@ -314,13 +314,13 @@ Partial Public Class RadarForm
     End Sub
     ''' <summary>
     ''' Toggles the map-pick prompt. While the prompt is visible, a call only hides it and shows
-    ''' CoverageButton again.
+    ''' sub1 again.
     ''' </summary>
     Private Sub forecast()
         If tab2_label1.Visible = True Then
-            CoverageButton.Show()
+            sub1.Show()
             tab2_label1.Hide()
-            CoverageButton.BackColor = Color.LightSteelBlue
+            sub1.BackColor = Color.LightSteelBlue
 
         Else
             zoom_cb.Checked = False
@@ -340,21 +340,21 @@ Partial Public Class RadarForm
                 tab2_label1.Top = 270
                 tab2_label1.Left = 840
                 tab2_label1.Show()
-                LightningZoneButton.Hide()
-                OptionButton8.Hide()
-                TrendButton.Hide()
-                NavButton3.Hide()
-                NavButton4.Hide()
-                NavButton5.Hide()
-                OptionButton6.Hide()
-                SubButton7.Hide()
+                sub9.Hide()
+                sub8.Hide()
+                sub2.Hide()
+                sub3.Hide()
+                sub4.Hide()
+                sub5.Hide()
+                sub6.Hide()
+                sub7.Hide()
                 Panel1.Show()
             End If
 
             If astrocal.Visible = True Then
-                CoverageButton.BackColor = Color.LightSteelBlue
-                CoverageButton.Text = "Forecast"
-                CoverageButton.Show()
+                sub1.BackColor = Color.LightSteelBlue
+                sub1.Text = "Forecast"
+                sub1.Show()
                 Panel1.Hide()
             End If
             astrocal.Hide()
@@ -449,7 +449,7 @@ Partial Public Class RadarForm
             End If
             get_wximage("Wave Height")
             button_reset()
-            SubButton7.BackColor = Color.Aqua
+            sub7.BackColor = Color.Aqua
         End If
         If scene = "astronomy" Then
         End If

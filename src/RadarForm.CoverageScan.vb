@@ -131,7 +131,7 @@ Partial Public Class RadarForm
                     If rtype = "HP" Then rtype = "N0R"
                     If zoom_cb.Checked = True Then Call zoom_reset()
                     If looping = True Then Call loop_reset()
-                    CoverageButton.Text = "Scanning"
+                    sub1.Text = "Scanning"
                     Try
                         status.Text = "Scanning"
                     Catch ex As Exception
@@ -162,7 +162,7 @@ Partial Public Class RadarForm
                 If zoom_cb.Checked = True Then Call zoom_reset()
                 If looping = True Then Call loop_reset()
 
-                TrendButton.Text = "Scanning"
+                sub2.Text = "Scanning"
                 status.Text = "Preparing"
                 TrendGraph.Text = "Coverage Area - Short Term Trend"
                 Call set_tg_buttons()

@@ -5,17 +5,17 @@ Partial Class RadarForm
     Friend WithEvents RadarIDNum As System.Windows.Forms.Label
     Friend WithEvents Citycb As System.Windows.Forms.ComboBox
     Friend WithEvents RadarPictureBox As System.Windows.Forms.PictureBox
-    Friend WithEvents RangeSelectCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents rs_bt As System.Windows.Forms.CheckBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents CityLabel1 As System.Windows.Forms.Label
-    Friend WithEvents ToolButton1 As System.Windows.Forms.Button
-    Friend WithEvents ToolButton2 As System.Windows.Forms.Button
-    Friend WithEvents ToolButton3 As System.Windows.Forms.Button
+    Friend WithEvents b1 As System.Windows.Forms.Button
+    Friend WithEvents b2 As System.Windows.Forms.Button
+    Friend WithEvents b3 As System.Windows.Forms.Button
+    Friend WithEvents SiteNumLabel As System.Windows.Forms.Label
     Friend WithEvents SiteIDLabel As System.Windows.Forms.Label
-    Friend WithEvents SiteLabel As System.Windows.Forms.Label
     Friend WithEvents CityLabel As System.Windows.Forms.Label
     Friend WithEvents StateLabel As System.Windows.Forms.Label
-    Friend WithEvents ToolButton4 As System.Windows.Forms.Button
+    Friend WithEvents b4 As System.Windows.Forms.Button
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Link1 As System.Windows.Forms.LinkLabel

@@ -90,8 +90,8 @@ Partial Public Class RadarForm
             If radar_overlays(6) = True Then
                 g.DrawImage(radarimage(6), xpos, ypos, _zoomWidth, _zoomHeight)
             End If
-            ' The range ring follows its checkbox, not radar_overlays.
-            If RangeSelectCheckBox.Checked = True Then
+            ' The radar-site markers follow their checkbox, not radar_overlays.
+            If rs_bt.Checked = True Then
                 g.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight)
             End If
             If radar_overlays(7) = True Then

@@ -393,42 +393,42 @@ Partial Public Class RadarForm
         ' A button is shown only when its label is non-empty. In VB a Nothing label also equals
         ' "", so it hides the button too.
         If button_label(index, 1) <> "" Then
-            ToolButton1.Show()
-        Else : ToolButton1.Hide()
+            b1.Show()
+        Else : b1.Hide()
         End If
         If button_label(index, 2) <> "" Then
-            ToolButton2.Show()
-        Else : ToolButton2.Hide()
+            b2.Show()
+        Else : b2.Hide()
         End If
         If button_label(index, 3) <> "" Then
-            ToolButton3.Show()
-        Else : ToolButton3.Hide()
+            b3.Show()
+        Else : b3.Hide()
         End If
         If button_label(index, 4) <> "" Then
-            ToolButton4.Show()
-        Else : ToolButton4.Hide()
+            b4.Show()
+        Else : b4.Hide()
         End If
         If button_label(index, 5) <> "" Then
-            ToolButton5.Show()
-        Else : ToolButton5.Hide()
+            b5.Show()
+        Else : b5.Hide()
         End If
         If button_label(index, 6) <> "" Then
-            ToolButton6.Show()
-        Else : ToolButton6.Hide()
+            b6.Show()
+        Else : b6.Hide()
         End If
 
-        ToolButton1.Text = button_label(index, 1)
-        ToolButton2.Text = button_label(index, 2)
-        ToolButton3.Text = button_label(index, 3)
-        ToolButton4.Text = button_label(index, 4)
-        ToolButton5.Text = button_label(index, 5)
-        ToolButton6.Text = button_label(index, 6)
+        b1.Text = button_label(index, 1)
+        b2.Text = button_label(index, 2)
+        b3.Text = button_label(index, 3)
+        b4.Text = button_label(index, 4)
+        b5.Text = button_label(index, 5)
+        b6.Text = button_label(index, 6)
     End Sub
     Private Sub set_sub_buttons(ByVal n As Integer)
         ' The row is the one set_main_buttons picks for the scene; "watch" shares row 6.
         Dim index As Integer = Math.Max(0, Array.IndexOf(New String() {"", "national", "local", "satellite", "pod", "weather", "astronomy", "watch"}, scene))
         If index = 7 Then index = 6
-        Dim subbuttons() As Button = {CoverageButton, TrendButton, NavButton3, NavButton4, NavButton5, OptionButton6, SubButton7, OptionButton8, LightningZoneButton, SubMenuButton10, SubMenuButton11, _subSceneButton12, _subSceneButton13}
+        Dim subbuttons() As Button = {sub1, sub2, sub3, sub4, sub5, sub6, sub7, sub8, sub9, sub10, sub11, sub12, sub13}
         For k As Integer = 1 To 13
             ' As with the main buttons, a sub-button shows only when its label is non-empty.
             subbuttons(k - 1).Text = sub_button_label(index, n, k)

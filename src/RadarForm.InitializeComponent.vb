@@ -6,20 +6,20 @@ Partial Public Class RadarForm
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(RadarForm))
+        Me.SiteNumLabel = New System.Windows.Forms.Label
         Me.SiteIDLabel = New System.Windows.Forms.Label
-        Me.SiteLabel = New System.Windows.Forms.Label
         Me.CityLabel = New System.Windows.Forms.Label
         Me.StateLabel = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
-        Me.RangeSelectCheckBox = New System.Windows.Forms.CheckBox
+        Me.rs_bt = New System.Windows.Forms.CheckBox
         Me.CityLabel1 = New System.Windows.Forms.Label
         Me.GoButton = New System.Windows.Forms.Button
         Me.RadarIDNum = New System.Windows.Forms.Label
         Me.Citycb = New System.Windows.Forms.ComboBox
-        Me.ToolButton1 = New System.Windows.Forms.Button
-        Me.ToolButton2 = New System.Windows.Forms.Button
-        Me.ToolButton3 = New System.Windows.Forms.Button
-        Me.ToolButton4 = New System.Windows.Forms.Button
+        Me.b1 = New System.Windows.Forms.Button
+        Me.b2 = New System.Windows.Forms.Button
+        Me.b3 = New System.Windows.Forms.Button
+        Me.b4 = New System.Windows.Forms.Button
         Me.Label6 = New System.Windows.Forms.Label
         Me.Label7 = New System.Windows.Forms.Label
         Me.Link1 = New System.Windows.Forms.LinkLabel
@@ -102,7 +102,7 @@ Partial Public Class RadarForm
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.RegisterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Linklogo = New System.Windows.Forms.LinkLabel
-        Me.ToolButton5 = New System.Windows.Forms.Button
+        Me.b5 = New System.Windows.Forms.Button
         Me.moonpb = New System.Windows.Forms.PictureBox
         Me.weathertimer = New System.Windows.Forms.Timer(Me.components)
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar
@@ -110,31 +110,31 @@ Partial Public Class RadarForm
         Me.cancel_bt = New System.Windows.Forms.Button
         Me.astrocal = New System.Windows.Forms.WebBrowser
         Me.dlpanel = New System.Windows.Forms.Panel
-        Me.ToolButton6 = New System.Windows.Forms.Button
+        Me.b6 = New System.Windows.Forms.Button
         Me.refreshtime = New System.Windows.Forms.Label
         Me.location_cb = New System.Windows.Forms.CheckBox
-        Me.TrendButton = New System.Windows.Forms.Button
-        Me.CoverageButton = New System.Windows.Forms.Button
+        Me.sub2 = New System.Windows.Forms.Button
+        Me.sub1 = New System.Windows.Forms.Button
         Me.delaytimer = New System.Windows.Forms.Timer(Me.components)
-        Me.NavButton4 = New System.Windows.Forms.Button
-        Me.NavButton3 = New System.Windows.Forms.Button
+        Me.sub4 = New System.Windows.Forms.Button
+        Me.sub3 = New System.Windows.Forms.Button
         Me.tab2_label1 = New System.Windows.Forms.Label
         Me.tab2_label2 = New System.Windows.Forms.Label
         Me.tab2_label3 = New System.Windows.Forms.Label
         Me.tab2_label6 = New System.Windows.Forms.Label
         Me.tab2_label5 = New System.Windows.Forms.Label
         Me.tab2_label4 = New System.Windows.Forms.Label
-        Me.NavButton5 = New System.Windows.Forms.Button
-        Me.OptionButton8 = New System.Windows.Forms.Button
-        Me.LightningZoneButton = New System.Windows.Forms.Button
-        Me.SubMenuButton11 = New System.Windows.Forms.Button
-        Me.SubMenuButton10 = New System.Windows.Forms.Button
-        Me._subSceneButton12 = New System.Windows.Forms.Button
-        Me._subSceneButton13 = New System.Windows.Forms.Button
-        Me.OptionButton6 = New System.Windows.Forms.Button
-        Me.SubButton7 = New System.Windows.Forms.Button
+        Me.sub5 = New System.Windows.Forms.Button
+        Me.sub8 = New System.Windows.Forms.Button
+        Me.sub9 = New System.Windows.Forms.Button
+        Me.sub11 = New System.Windows.Forms.Button
+        Me.sub10 = New System.Windows.Forms.Button
+        Me.sub12 = New System.Windows.Forms.Button
+        Me.sub13 = New System.Windows.Forms.Button
+        Me.sub6 = New System.Windows.Forms.Button
+        Me.sub7 = New System.Windows.Forms.Button
         Me.TrackBar1 = New System.Windows.Forms.TrackBar
-        Me.ToolButton7 = New System.Windows.Forms.Button
+        Me.b7 = New System.Windows.Forms.Button
         Me.watch_timer = New System.Windows.Forms.Timer(Me.components)
         Me.HomeButton = New System.Windows.Forms.Button
         Me.satlabel = New System.Windows.Forms.Label
@@ -150,28 +150,28 @@ Partial Public Class RadarForm
         CType(Me.TrackBar1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
+        'SiteNumLabel
+        '
+        Me.SiteNumLabel.AutoSize = True
+        Me.SiteNumLabel.BackColor = System.Drawing.Color.Transparent
+        Me.SiteNumLabel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.SiteNumLabel.Location = New System.Drawing.Point(232, 3)
+        Me.SiteNumLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.SiteNumLabel.Name = "SiteNumLabel"
+        Me.SiteNumLabel.Size = New System.Drawing.Size(45, 15)
+        Me.SiteNumLabel.TabIndex = 16
+        Me.SiteNumLabel.Text = "Site # :"
+        '
         'SiteIDLabel
         '
-        Me.SiteIDLabel.AutoSize = True
         Me.SiteIDLabel.BackColor = System.Drawing.Color.Transparent
         Me.SiteIDLabel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.SiteIDLabel.Location = New System.Drawing.Point(232, 3)
+        Me.SiteIDLabel.Location = New System.Drawing.Point(18, 3)
         Me.SiteIDLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.SiteIDLabel.Name = "SiteIDLabel"
-        Me.SiteIDLabel.Size = New System.Drawing.Size(45, 15)
-        Me.SiteIDLabel.TabIndex = 16
-        Me.SiteIDLabel.Text = "Site # :"
-        '
-        'SiteLabel
-        '
-        Me.SiteLabel.BackColor = System.Drawing.Color.Transparent
-        Me.SiteLabel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold)
-        Me.SiteLabel.Location = New System.Drawing.Point(18, 3)
-        Me.SiteLabel.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-        Me.SiteLabel.Name = "SiteLabel"
-        Me.SiteLabel.Size = New System.Drawing.Size(49, 15)
-        Me.SiteLabel.TabIndex = 18
-        Me.SiteLabel.Text = "Site ID :"
+        Me.SiteIDLabel.Size = New System.Drawing.Size(49, 15)
+        Me.SiteIDLabel.TabIndex = 18
+        Me.SiteIDLabel.Text = "Site ID :"
         '
         'CityLabel
         '
@@ -210,19 +210,19 @@ Partial Public Class RadarForm
         Me.Label2.TabIndex = 0
         Me.Label2.Text = "  Regional Radar  "
         '
-        'RangeSelectCheckBox
+        'rs_bt
         '
-        Me.RangeSelectCheckBox.AutoSize = True
-        Me.RangeSelectCheckBox.BackColor = System.Drawing.Color.Transparent
-        Me.RangeSelectCheckBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.RangeSelectCheckBox.ForeColor = System.Drawing.Color.LightSkyBlue
-        Me.RangeSelectCheckBox.Location = New System.Drawing.Point(839, 488)
-        Me.RangeSelectCheckBox.Margin = New System.Windows.Forms.Padding(4)
-        Me.RangeSelectCheckBox.Name = "rs_bt"
-        Me.RangeSelectCheckBox.Size = New System.Drawing.Size(92, 17)
-        Me.RangeSelectCheckBox.TabIndex = 11
-        Me.RangeSelectCheckBox.Text = "Radar Sites"
-        Me.RangeSelectCheckBox.UseVisualStyleBackColor = False
+        Me.rs_bt.AutoSize = True
+        Me.rs_bt.BackColor = System.Drawing.Color.Transparent
+        Me.rs_bt.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.rs_bt.ForeColor = System.Drawing.Color.LightSkyBlue
+        Me.rs_bt.Location = New System.Drawing.Point(839, 488)
+        Me.rs_bt.Margin = New System.Windows.Forms.Padding(4)
+        Me.rs_bt.Name = "rs_bt"
+        Me.rs_bt.Size = New System.Drawing.Size(92, 17)
+        Me.rs_bt.TabIndex = 11
+        Me.rs_bt.Text = "Radar Sites"
+        Me.rs_bt.UseVisualStyleBackColor = False
         '
         'CityLabel1
         '
@@ -278,73 +278,73 @@ Partial Public Class RadarForm
         Me.Citycb.TabIndex = 6
         Me.Citycb.ValueMember = "City"
         '
-        'ToolButton1
+        'b1
         '
-        Me.ToolButton1.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton1.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton1.FlatAppearance.BorderSize = 0
-        Me.ToolButton1.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton1.Location = New System.Drawing.Point(628, 132)
-        Me.ToolButton1.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton1.Name = "b1"
-        Me.ToolButton1.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton1.TabIndex = 1
-        Me.ToolButton1.Text = "National Radar"
-        Me.ToolButton1.UseVisualStyleBackColor = False
+        Me.b1.BackColor = System.Drawing.Color.Beige
+        Me.b1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b1.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b1.FlatAppearance.BorderSize = 0
+        Me.b1.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b1.Location = New System.Drawing.Point(628, 132)
+        Me.b1.Margin = New System.Windows.Forms.Padding(4)
+        Me.b1.Name = "b1"
+        Me.b1.Size = New System.Drawing.Size(160, 25)
+        Me.b1.TabIndex = 1
+        Me.b1.Text = "National Radar"
+        Me.b1.UseVisualStyleBackColor = False
         '
-        'ToolButton2
+        'b2
         '
-        Me.ToolButton2.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton2.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton2.FlatAppearance.BorderSize = 0
-        Me.ToolButton2.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton2.Location = New System.Drawing.Point(628, 162)
-        Me.ToolButton2.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton2.Name = "b2"
-        Me.ToolButton2.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton2.TabIndex = 2
-        Me.ToolButton2.Text = "Local "
-        Me.ToolButton2.UseVisualStyleBackColor = False
+        Me.b2.BackColor = System.Drawing.Color.Beige
+        Me.b2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b2.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b2.FlatAppearance.BorderSize = 0
+        Me.b2.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b2.Location = New System.Drawing.Point(628, 162)
+        Me.b2.Margin = New System.Windows.Forms.Padding(4)
+        Me.b2.Name = "b2"
+        Me.b2.Size = New System.Drawing.Size(160, 25)
+        Me.b2.TabIndex = 2
+        Me.b2.Text = "Local "
+        Me.b2.UseVisualStyleBackColor = False
         '
-        'ToolButton3
+        'b3
         '
-        Me.ToolButton3.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton3.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton3.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton3.FlatAppearance.BorderSize = 0
-        Me.ToolButton3.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton3.Location = New System.Drawing.Point(628, 192)
-        Me.ToolButton3.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton3.Name = "b3"
-        Me.ToolButton3.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton3.TabIndex = 3
-        Me.ToolButton3.Text = "Satellite"
-        Me.ToolButton3.UseVisualStyleBackColor = False
+        Me.b3.BackColor = System.Drawing.Color.Beige
+        Me.b3.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b3.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b3.FlatAppearance.BorderSize = 0
+        Me.b3.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b3.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b3.Location = New System.Drawing.Point(628, 192)
+        Me.b3.Margin = New System.Windows.Forms.Padding(4)
+        Me.b3.Name = "b3"
+        Me.b3.Size = New System.Drawing.Size(160, 25)
+        Me.b3.TabIndex = 3
+        Me.b3.Text = "Satellite"
+        Me.b3.UseVisualStyleBackColor = False
         '
-        'ToolButton4
+        'b4
         '
-        Me.ToolButton4.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton4.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton4.FlatAppearance.BorderSize = 0
-        Me.ToolButton4.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton4.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton4.Location = New System.Drawing.Point(628, 223)
-        Me.ToolButton4.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton4.Name = "b4"
-        Me.ToolButton4.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton4.TabIndex = 4
-        Me.ToolButton4.Text = "Photo"
-        Me.ToolButton4.UseVisualStyleBackColor = False
+        Me.b4.BackColor = System.Drawing.Color.Beige
+        Me.b4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b4.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b4.FlatAppearance.BorderSize = 0
+        Me.b4.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b4.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b4.Location = New System.Drawing.Point(628, 223)
+        Me.b4.Margin = New System.Windows.Forms.Padding(4)
+        Me.b4.Name = "b4"
+        Me.b4.Size = New System.Drawing.Size(160, 25)
+        Me.b4.TabIndex = 4
+        Me.b4.Text = "Photo"
+        Me.b4.UseVisualStyleBackColor = False
         '
         'Label6
         '
@@ -599,11 +599,11 @@ Partial Public Class RadarForm
         Me.Panel1.Controls.Add(Me.Latitude_label)
         Me.Panel1.Controls.Add(Me.StateLabel)
         Me.Panel1.Controls.Add(Me.CityLabel)
-        Me.Panel1.Controls.Add(Me.SiteLabel)
+        Me.Panel1.Controls.Add(Me.SiteIDLabel)
         Me.Panel1.Controls.Add(Me.ele_label)
         Me.Panel1.Controls.Add(Me.StateLabel1)
         Me.Panel1.Controls.Add(Me.ElevationLabel)
-        Me.Panel1.Controls.Add(Me.SiteIDLabel)
+        Me.Panel1.Controls.Add(Me.SiteNumLabel)
         Me.Panel1.Controls.Add(Me.RadarIDNum)
         Me.Panel1.Location = New System.Drawing.Point(628, 33)
         Me.Panel1.Name = "Panel1"
@@ -1039,22 +1039,22 @@ Partial Public Class RadarForm
         Me.Linklogo.TabStop = True
         Me.Linklogo.Text = "ElriVel Media"
         '
-        'ToolButton5
+        'b5
         '
-        Me.ToolButton5.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton5.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton5.FlatAppearance.BorderSize = 0
-        Me.ToolButton5.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton5.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton5.Location = New System.Drawing.Point(628, 253)
-        Me.ToolButton5.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton5.Name = "b5"
-        Me.ToolButton5.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton5.TabIndex = 5
-        Me.ToolButton5.Text = "Weather"
-        Me.ToolButton5.UseVisualStyleBackColor = False
+        Me.b5.BackColor = System.Drawing.Color.Beige
+        Me.b5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b5.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b5.FlatAppearance.BorderSize = 0
+        Me.b5.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b5.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b5.Location = New System.Drawing.Point(628, 253)
+        Me.b5.Margin = New System.Windows.Forms.Padding(4)
+        Me.b5.Name = "b5"
+        Me.b5.Size = New System.Drawing.Size(160, 25)
+        Me.b5.TabIndex = 5
+        Me.b5.Text = "Weather"
+        Me.b5.UseVisualStyleBackColor = False
         '
         'moonpb
         '
@@ -1126,22 +1126,22 @@ Partial Public Class RadarForm
         Me.dlpanel.TabIndex = 0
         Me.dlpanel.Visible = False
         '
-        'ToolButton6
+        'b6
         '
-        Me.ToolButton6.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton6.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton6.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton6.FlatAppearance.BorderSize = 0
-        Me.ToolButton6.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton6.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton6.Location = New System.Drawing.Point(628, 283)
-        Me.ToolButton6.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton6.Name = "b6"
-        Me.ToolButton6.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton6.TabIndex = 236
-        Me.ToolButton6.Text = "Astronomy"
-        Me.ToolButton6.UseVisualStyleBackColor = False
+        Me.b6.BackColor = System.Drawing.Color.Beige
+        Me.b6.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b6.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b6.FlatAppearance.BorderSize = 0
+        Me.b6.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b6.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b6.Location = New System.Drawing.Point(628, 283)
+        Me.b6.Margin = New System.Windows.Forms.Padding(4)
+        Me.b6.Name = "b6"
+        Me.b6.Size = New System.Drawing.Size(160, 25)
+        Me.b6.TabIndex = 236
+        Me.b6.Text = "Astronomy"
+        Me.b6.UseVisualStyleBackColor = False
         '
         'refreshtime
         '
@@ -1171,53 +1171,53 @@ Partial Public Class RadarForm
         Me.location_cb.Text = "Location"
         Me.location_cb.UseVisualStyleBackColor = False
         '
-        'TrendButton
+        'sub2
         '
-        Me.TrendButton.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.TrendButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TrendButton.Location = New System.Drawing.Point(839, 154)
-        Me.TrendButton.Name = "sub2"
-        Me.TrendButton.Size = New System.Drawing.Size(160, 22)
-        Me.TrendButton.TabIndex = 242
-        Me.TrendButton.Text = "Trend"
-        Me.TrendButton.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.TrendButton.UseVisualStyleBackColor = True
+        Me.sub2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub2.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub2.Location = New System.Drawing.Point(839, 154)
+        Me.sub2.Name = "sub2"
+        Me.sub2.Size = New System.Drawing.Size(160, 22)
+        Me.sub2.TabIndex = 242
+        Me.sub2.Text = "Trend"
+        Me.sub2.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub2.UseVisualStyleBackColor = True
         '
-        'CoverageButton
+        'sub1
         '
-        Me.CoverageButton.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.CoverageButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CoverageButton.Location = New System.Drawing.Point(839, 132)
-        Me.CoverageButton.Name = "sub1"
-        Me.CoverageButton.Size = New System.Drawing.Size(160, 22)
-        Me.CoverageButton.TabIndex = 241
-        Me.CoverageButton.Text = "Coverage"
-        Me.CoverageButton.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.CoverageButton.UseVisualStyleBackColor = True
+        Me.sub1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub1.Location = New System.Drawing.Point(839, 132)
+        Me.sub1.Name = "sub1"
+        Me.sub1.Size = New System.Drawing.Size(160, 22)
+        Me.sub1.TabIndex = 241
+        Me.sub1.Text = "Coverage"
+        Me.sub1.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub1.UseVisualStyleBackColor = True
         '
-        'NavButton4
+        'sub4
         '
-        Me.NavButton4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.NavButton4.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.NavButton4.Location = New System.Drawing.Point(839, 198)
-        Me.NavButton4.Name = "sub4"
-        Me.NavButton4.Size = New System.Drawing.Size(160, 22)
-        Me.NavButton4.TabIndex = 243
-        Me.NavButton4.Text = "sub4"
-        Me.NavButton4.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.NavButton4.UseVisualStyleBackColor = True
+        Me.sub4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub4.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub4.Location = New System.Drawing.Point(839, 198)
+        Me.sub4.Name = "sub4"
+        Me.sub4.Size = New System.Drawing.Size(160, 22)
+        Me.sub4.TabIndex = 243
+        Me.sub4.Text = "sub4"
+        Me.sub4.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub4.UseVisualStyleBackColor = True
         '
-        'NavButton3
+        'sub3
         '
-        Me.NavButton3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.NavButton3.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.NavButton3.Location = New System.Drawing.Point(839, 176)
-        Me.NavButton3.Name = "sub3"
-        Me.NavButton3.Size = New System.Drawing.Size(160, 22)
-        Me.NavButton3.TabIndex = 244
-        Me.NavButton3.Text = "Range"
-        Me.NavButton3.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.NavButton3.UseVisualStyleBackColor = True
+        Me.sub3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub3.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub3.Location = New System.Drawing.Point(839, 176)
+        Me.sub3.Name = "sub3"
+        Me.sub3.Size = New System.Drawing.Size(160, 22)
+        Me.sub3.TabIndex = 244
+        Me.sub3.Text = "Range"
+        Me.sub3.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub3.UseVisualStyleBackColor = True
         '
         'tab2_label1
         '
@@ -1291,113 +1291,113 @@ Partial Public Class RadarForm
         Me.tab2_label4.TabIndex = 250
         Me.tab2_label4.Text = "Label3"
         '
-        'NavButton5
+        'sub5
         '
-        Me.NavButton5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.NavButton5.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.NavButton5.Location = New System.Drawing.Point(839, 220)
-        Me.NavButton5.Name = "sub5"
-        Me.NavButton5.Size = New System.Drawing.Size(160, 22)
-        Me.NavButton5.TabIndex = 251
-        Me.NavButton5.Text = "Merge"
-        Me.NavButton5.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.NavButton5.UseVisualStyleBackColor = True
+        Me.sub5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub5.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub5.Location = New System.Drawing.Point(839, 220)
+        Me.sub5.Name = "sub5"
+        Me.sub5.Size = New System.Drawing.Size(160, 22)
+        Me.sub5.TabIndex = 251
+        Me.sub5.Text = "Merge"
+        Me.sub5.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub5.UseVisualStyleBackColor = True
         '
-        'OptionButton8
+        'sub8
         '
-        Me.OptionButton8.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.OptionButton8.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.OptionButton8.Location = New System.Drawing.Point(839, 286)
-        Me.OptionButton8.Name = "sub8"
-        Me.OptionButton8.Size = New System.Drawing.Size(160, 22)
-        Me.OptionButton8.TabIndex = 252
-        Me.OptionButton8.Text = "Visible"
-        Me.OptionButton8.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.OptionButton8.UseVisualStyleBackColor = True
+        Me.sub8.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub8.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub8.Location = New System.Drawing.Point(839, 286)
+        Me.sub8.Name = "sub8"
+        Me.sub8.Size = New System.Drawing.Size(160, 22)
+        Me.sub8.TabIndex = 252
+        Me.sub8.Text = "Visible"
+        Me.sub8.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub8.UseVisualStyleBackColor = True
         '
-        'LightningZoneButton
+        'sub9
         '
-        Me.LightningZoneButton.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.LightningZoneButton.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LightningZoneButton.Location = New System.Drawing.Point(839, 308)
-        Me.LightningZoneButton.Name = "sub9"
-        Me.LightningZoneButton.Size = New System.Drawing.Size(160, 22)
-        Me.LightningZoneButton.TabIndex = 253
-        Me.LightningZoneButton.Text = "Infrared"
-        Me.LightningZoneButton.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.LightningZoneButton.UseVisualStyleBackColor = True
+        Me.sub9.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub9.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub9.Location = New System.Drawing.Point(839, 308)
+        Me.sub9.Name = "sub9"
+        Me.sub9.Size = New System.Drawing.Size(160, 22)
+        Me.sub9.TabIndex = 253
+        Me.sub9.Text = "Infrared"
+        Me.sub9.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub9.UseVisualStyleBackColor = True
         '
-        'SubMenuButton11
+        'sub11
         '
-        Me.SubMenuButton11.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.SubMenuButton11.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SubMenuButton11.Location = New System.Drawing.Point(839, 352)
-        Me.SubMenuButton11.Name = "sub11"
-        Me.SubMenuButton11.Size = New System.Drawing.Size(160, 22)
-        Me.SubMenuButton11.TabIndex = 254
-        Me.SubMenuButton11.Text = "Water Vapor"
-        Me.SubMenuButton11.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.SubMenuButton11.UseVisualStyleBackColor = True
+        Me.sub11.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub11.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub11.Location = New System.Drawing.Point(839, 352)
+        Me.sub11.Name = "sub11"
+        Me.sub11.Size = New System.Drawing.Size(160, 22)
+        Me.sub11.TabIndex = 254
+        Me.sub11.Text = "Water Vapor"
+        Me.sub11.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub11.UseVisualStyleBackColor = True
         '
-        'SubMenuButton10
+        'sub10
         '
-        Me.SubMenuButton10.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.SubMenuButton10.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SubMenuButton10.Location = New System.Drawing.Point(839, 330)
-        Me.SubMenuButton10.Name = "sub10"
-        Me.SubMenuButton10.Size = New System.Drawing.Size(160, 22)
-        Me.SubMenuButton10.TabIndex = 255
-        Me.SubMenuButton10.Text = "IR - Color"
-        Me.SubMenuButton10.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.SubMenuButton10.UseVisualStyleBackColor = True
+        Me.sub10.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub10.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub10.Location = New System.Drawing.Point(839, 330)
+        Me.sub10.Name = "sub10"
+        Me.sub10.Size = New System.Drawing.Size(160, 22)
+        Me.sub10.TabIndex = 255
+        Me.sub10.Text = "IR - Color"
+        Me.sub10.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub10.UseVisualStyleBackColor = True
         '
-        '_subSceneButton12
+        'sub12
         '
-        Me._subSceneButton12.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me._subSceneButton12.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me._subSceneButton12.Location = New System.Drawing.Point(839, 374)
-        Me._subSceneButton12.Name = "sub12"
-        Me._subSceneButton12.Size = New System.Drawing.Size(160, 22)
-        Me._subSceneButton12.TabIndex = 256
-        Me._subSceneButton12.Text = "Loop"
-        Me._subSceneButton12.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me._subSceneButton12.UseVisualStyleBackColor = True
+        Me.sub12.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub12.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub12.Location = New System.Drawing.Point(839, 374)
+        Me.sub12.Name = "sub12"
+        Me.sub12.Size = New System.Drawing.Size(160, 22)
+        Me.sub12.TabIndex = 256
+        Me.sub12.Text = "Loop"
+        Me.sub12.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub12.UseVisualStyleBackColor = True
         '
-        '_subSceneButton13
+        'sub13
         '
-        Me._subSceneButton13.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me._subSceneButton13.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me._subSceneButton13.Location = New System.Drawing.Point(839, 396)
-        Me._subSceneButton13.Name = "sub13"
-        Me._subSceneButton13.Size = New System.Drawing.Size(160, 22)
-        Me._subSceneButton13.TabIndex = 261
-        Me._subSceneButton13.Text = "Forecast"
-        Me._subSceneButton13.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me._subSceneButton13.UseVisualStyleBackColor = True
+        Me.sub13.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub13.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub13.Location = New System.Drawing.Point(839, 396)
+        Me.sub13.Name = "sub13"
+        Me.sub13.Size = New System.Drawing.Size(160, 22)
+        Me.sub13.TabIndex = 261
+        Me.sub13.Text = "Forecast"
+        Me.sub13.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub13.UseVisualStyleBackColor = True
         '
-        'OptionButton6
+        'sub6
         '
-        Me.OptionButton6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.OptionButton6.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.OptionButton6.Location = New System.Drawing.Point(839, 242)
-        Me.OptionButton6.Name = "sub6"
-        Me.OptionButton6.Size = New System.Drawing.Size(160, 22)
-        Me.OptionButton6.TabIndex = 262
-        Me.OptionButton6.Text = "Merge Raw"
-        Me.OptionButton6.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.OptionButton6.UseVisualStyleBackColor = True
+        Me.sub6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub6.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub6.Location = New System.Drawing.Point(839, 242)
+        Me.sub6.Name = "sub6"
+        Me.sub6.Size = New System.Drawing.Size(160, 22)
+        Me.sub6.TabIndex = 262
+        Me.sub6.Text = "Merge Raw"
+        Me.sub6.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub6.UseVisualStyleBackColor = True
         '
-        'SubButton7
+        'sub7
         '
-        Me.SubButton7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.SubButton7.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SubButton7.Location = New System.Drawing.Point(839, 264)
-        Me.SubButton7.Name = "sub7"
-        Me.SubButton7.Size = New System.Drawing.Size(160, 22)
-        Me.SubButton7.TabIndex = 263
-        Me.SubButton7.Text = "GC Filter"
-        Me.SubButton7.TextAlign = System.Drawing.ContentAlignment.TopLeft
-        Me.SubButton7.UseVisualStyleBackColor = True
+        Me.sub7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.sub7.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.sub7.Location = New System.Drawing.Point(839, 264)
+        Me.sub7.Name = "sub7"
+        Me.sub7.Size = New System.Drawing.Size(160, 22)
+        Me.sub7.TabIndex = 263
+        Me.sub7.Text = "GC Filter"
+        Me.sub7.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.sub7.UseVisualStyleBackColor = True
         '
         'TrackBar1
         '
@@ -1411,22 +1411,22 @@ Partial Public Class RadarForm
         Me.TrackBar1.Value = 1
         Me.TrackBar1.Visible = False
         '
-        'ToolButton7
+        'b7
         '
-        Me.ToolButton7.BackColor = System.Drawing.Color.Beige
-        Me.ToolButton7.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
-        Me.ToolButton7.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
-        Me.ToolButton7.FlatAppearance.BorderSize = 0
-        Me.ToolButton7.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
-        Me.ToolButton7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
-        Me.ToolButton7.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ToolButton7.Location = New System.Drawing.Point(628, 316)
-        Me.ToolButton7.Margin = New System.Windows.Forms.Padding(4)
-        Me.ToolButton7.Name = "b7"
-        Me.ToolButton7.Size = New System.Drawing.Size(160, 25)
-        Me.ToolButton7.TabIndex = 265
-        Me.ToolButton7.Text = "Storm Watch"
-        Me.ToolButton7.UseVisualStyleBackColor = False
+        Me.b7.BackColor = System.Drawing.Color.Beige
+        Me.b7.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.b7.FlatAppearance.BorderColor = System.Drawing.Color.SteelBlue
+        Me.b7.FlatAppearance.BorderSize = 0
+        Me.b7.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Turquoise
+        Me.b7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.b7.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.b7.Location = New System.Drawing.Point(628, 316)
+        Me.b7.Margin = New System.Windows.Forms.Padding(4)
+        Me.b7.Name = "b7"
+        Me.b7.Size = New System.Drawing.Size(160, 25)
+        Me.b7.TabIndex = 265
+        Me.b7.Text = "Storm Watch"
+        Me.b7.UseVisualStyleBackColor = False
         '
         'HomeButton
         '
@@ -1497,34 +1497,34 @@ Partial Public Class RadarForm
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ClientSize = New System.Drawing.Size(1014, 614)
         Me.Controls.Add(Me.HomeButton)
-        Me.Controls.Add(Me.ToolButton7)
+        Me.Controls.Add(Me.b7)
         Me.Controls.Add(Me.TrackBar1)
-        Me.Controls.Add(Me.SubButton7)
-        Me.Controls.Add(Me.OptionButton6)
-        Me.Controls.Add(Me._subSceneButton13)
+        Me.Controls.Add(Me.sub7)
+        Me.Controls.Add(Me.sub6)
+        Me.Controls.Add(Me.sub13)
         Me.Controls.Add(Me.wxlabel)
         Me.Controls.Add(Me.satlabel)
         Me.Controls.Add(Me.radarlabel)
-        Me.Controls.Add(Me._subSceneButton12)
-        Me.Controls.Add(Me.SubMenuButton11)
-        Me.Controls.Add(Me.SubMenuButton10)
-        Me.Controls.Add(Me.LightningZoneButton)
-        Me.Controls.Add(Me.OptionButton8)
-        Me.Controls.Add(Me.NavButton5)
+        Me.Controls.Add(Me.sub12)
+        Me.Controls.Add(Me.sub11)
+        Me.Controls.Add(Me.sub10)
+        Me.Controls.Add(Me.sub9)
+        Me.Controls.Add(Me.sub8)
+        Me.Controls.Add(Me.sub5)
         Me.Controls.Add(Me.tab2_label4)
         Me.Controls.Add(Me.tab2_label5)
         Me.Controls.Add(Me.tab2_label6)
         Me.Controls.Add(Me.tab2_label3)
         Me.Controls.Add(Me.tab2_label2)
         Me.Controls.Add(Me.tab2_label1)
-        Me.Controls.Add(Me.NavButton4)
-        Me.Controls.Add(Me.NavButton3)
-        Me.Controls.Add(Me.TrendButton)
-        Me.Controls.Add(Me.CoverageButton)
+        Me.Controls.Add(Me.sub4)
+        Me.Controls.Add(Me.sub3)
+        Me.Controls.Add(Me.sub2)
+        Me.Controls.Add(Me.sub1)
         Me.Controls.Add(Me.location_cb)
         Me.Controls.Add(Me.StatusStrip1)
-        Me.Controls.Add(Me.ToolButton6)
-        Me.Controls.Add(Me.ToolButton5)
+        Me.Controls.Add(Me.b6)
+        Me.Controls.Add(Me.b5)
         Me.Controls.Add(Me.Linklogo)
         Me.Controls.Add(Me.zoom_cb)
         Me.Controls.Add(Me.loop_cb)
@@ -1532,13 +1532,13 @@ Partial Public Class RadarForm
         Me.Controls.Add(Me.refreshtime)
         Me.Controls.Add(Me.refresh)
         Me.Controls.Add(Me.Label6)
-        Me.Controls.Add(Me.ToolButton4)
-        Me.Controls.Add(Me.ToolButton3)
-        Me.Controls.Add(Me.ToolButton2)
-        Me.Controls.Add(Me.ToolButton1)
+        Me.Controls.Add(Me.b4)
+        Me.Controls.Add(Me.b3)
+        Me.Controls.Add(Me.b2)
+        Me.Controls.Add(Me.b1)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.GoButton)
-        Me.Controls.Add(Me.RangeSelectCheckBox)
+        Me.Controls.Add(Me.rs_bt)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.dlpanel)
         Me.Controls.Add(Me.Label7)

@@ -57,7 +57,7 @@ Partial Public Class RadarForm
 
         'Set UI
 
-        ToolButton1.BackColor = Color.Aquamarine  'Set first button to be pressed as selected (Changed from default red color)
+        b1.BackColor = Color.Aquamarine  'Set first button to be pressed as selected (Changed from default red color)
         ' The window is shown before the scene loads, so it stays on screen while slow downloads
         ' run.
         Me.Show() 'Push window to forefront until all processes have completed
@@ -66,12 +66,12 @@ Partial Public Class RadarForm
 
         If scene = "national" Or scene = "default" Then
             national_radar()
-            CoverageButton.BackColor = Color.Aquamarine
+            sub1.BackColor = Color.Aquamarine
         End If
         If scene = "local" Then
             local_scene()
             local_radar_base()
-            TrendButton.BackColor = Color.Aquamarine
+            sub2.BackColor = Color.Aquamarine
         End If
 
         If scene = "satellite" Then
@@ -81,13 +81,13 @@ Partial Public Class RadarForm
             astrocal.Url = goes
             strip_city.Text = "GOES Weather Satellite"
             strip_id.Text = ""
-            NavButton3.BackColor = Color.Aquamarine
+            sub3.BackColor = Color.Aquamarine
         End If
 
         If scene = "pod" Then
             pod_scene()
             ShowPictureOfTheDay()
-            NavButton4.BackColor = Color.Aquamarine
+            sub4.BackColor = Color.Aquamarine
         End If
 
         If scene = "weather" Then
@@ -110,18 +110,18 @@ Partial Public Class RadarForm
                 issue_error_message(ex.Message)
                 End
             End Try
-            NavButton5.BackColor = Color.Aquamarine
+            sub5.BackColor = Color.Aquamarine
         End If
 
         If scene = "astronomy" Then
             astronomy_scene()
             moonphase()
             planetposition()
-            OptionButton6.BackColor = Color.Aquamarine 'Set first button to be pressed as selected (Changed from default red color)
+            sub6.BackColor = Color.Aquamarine 'Set first button to be pressed as selected (Changed from default red color)
         End If
         If scene = "watch" Then
             'set watch mode and button
-            ToolButton7.BackColor = Color.Aquamarine 'Set first button to be pressed as selected (Changed from default red color)
+            b7.BackColor = Color.Aquamarine 'Set first button to be pressed as selected (Changed from default red color)
             set_sub_buttons(7)
             scene_clean()
             watch_mode = True

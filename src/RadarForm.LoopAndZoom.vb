@@ -152,8 +152,8 @@ Partial Public Class RadarForm
         Array.Clear(loopimage, 0, 35 + 10 + 10)
         sub_button_label(2, 6, 9) = "Lightning Zone"
         If scene = "local" Then
-            If ToolButton6.BackColor = Color.Aquamarine Then
-                LightningZoneButton.Show()
+            If b6.BackColor = Color.Aquamarine Then
+                sub9.Show()
             End If
         End If
         strip_city.Text = CityLabel1.Text
@@ -467,8 +467,8 @@ Partial Public Class RadarForm
             If radar_overlays(7) Then
                 g.DrawImage(radarimage(7), xpos, ypos, _zoomWidth, _zoomHeight)
             End If
-            ' The range layer is drawn last so it stays above every other overlay.
-            If RangeSelectCheckBox.Checked Then
+            ' The radar-site layer is drawn last so it stays above every other overlay.
+            If rs_bt.Checked Then
                 g.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight)
             End If
         Catch ex As Exception

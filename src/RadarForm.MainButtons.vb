@@ -4,17 +4,17 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub b3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolButton3.Click
+    Private Sub b3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles b3.Click
 
         ' Called when 2nd main button "Precipitation" is clicked
 
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Aquamarine
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Beige
-        ToolButton7.BackColor = Color.Beige
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Aquamarine
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
 
         set_sub_buttons(3)
         button_reset()
@@ -26,7 +26,7 @@ Partial Public Class RadarForm
 
             If registered = False Then
 
-                ToolButton3.BackColor = Color.Gray
+                b3.BackColor = Color.Gray
 
                 warnbox.Text = "Radar Tools"
 
@@ -58,12 +58,12 @@ Partial Public Class RadarForm
 
                 warnbox.TopMost = True
                 warnbox.Show()
-                CoverageButton.BackColor = Color.Gray
-                TrendButton.BackColor = Color.Gray
-                NavButton3.BackColor = Color.Gray
-                NavButton4.BackColor = Color.Gray
-                NavButton5.BackColor = Color.Gray
-                OptionButton6.BackColor = Color.Gray
+                sub1.BackColor = Color.Gray
+                sub2.BackColor = Color.Gray
+                sub3.BackColor = Color.Gray
+                sub4.BackColor = Color.Gray
+                sub5.BackColor = Color.Gray
+                sub6.BackColor = Color.Gray
                 ' Free users stop here. The button reset and scene cleanup above have already run,
                 ' and the grayed sub buttons mark the tools as locked.
                 Exit Sub
@@ -74,11 +74,11 @@ Partial Public Class RadarForm
             ' stay visible.
             If rtype = "N0S" Or rtype = "N0V" Then
 
-                NavButton3.Hide()
-                NavButton4.Hide()
-                NavButton5.Hide()
-                OptionButton6.Hide()
-                SubButton7.Hide()
+                sub3.Hide()
+                sub4.Hide()
+                sub5.Hide()
+                sub6.Hide()
+                sub7.Hide()
 
             End If
 
@@ -88,8 +88,8 @@ Partial Public Class RadarForm
 
             If registered = False Then
 
-                ToolButton3.BackColor = Color.Gray
-                ToolButton4.BackColor = Color.Gray
+                b3.BackColor = Color.Gray
+                b4.BackColor = Color.Gray
 
                 warnbox.Text = "Color Satellite Images"
 
@@ -165,17 +165,17 @@ Partial Public Class RadarForm
     ''' <summary>
     ''' Also handles tool_b4.Click.
     ''' </summary>
-    Private Sub b4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolButton4.Click, tool_b4.Click
+    Private Sub b4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles b4.Click, tool_b4.Click
 
         ' Called when 3rd main button "Special Scenes" is clicked
 
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Aquamarine
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Beige
-        ToolButton7.BackColor = Color.Beige
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Aquamarine
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
 
         set_sub_buttons(4)
 
@@ -200,8 +200,8 @@ Partial Public Class RadarForm
 
             If registered = False Then
 
-                ToolButton3.BackColor = Color.Gray
-                ToolButton4.BackColor = Color.Gray
+                b3.BackColor = Color.Gray
+                b4.BackColor = Color.Gray
 
                 warnbox.Text = "Color Satellite Images"
 
@@ -270,17 +270,17 @@ Partial Public Class RadarForm
 
     End Sub
 
-    Private Sub b5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolButton5.Click
+    Private Sub b5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles b5.Click
 
         ' Called when 4th main button "Forecast/Outlook" is clicked
 
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Aquamarine
-        ToolButton6.BackColor = Color.Beige
-        ToolButton7.BackColor = Color.Beige
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Aquamarine
+        b6.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
 
         set_sub_buttons(5)
 
@@ -310,17 +310,17 @@ Partial Public Class RadarForm
 
     End Sub
 
-    Private Sub B6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolButton6.Click
+    Private Sub B6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles b6.Click
 
         ' Called when 5th main button "Overlays" is clicked
 
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Aquamarine
-        ToolButton7.BackColor = Color.Beige
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Aquamarine
+        b7.BackColor = Color.Beige
 
         set_sub_buttons(6)
 
@@ -334,20 +334,20 @@ Partial Public Class RadarForm
 
     End Sub
 
-    Private Sub b7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolButton7.Click
+    Private Sub b7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles b7.Click
 
         ' Called when 1st weather tab button "Storm Watch" is clicked
 
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Beige
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Beige
 
         If registered = False Then
 
-            ToolButton7.BackColor = Color.Gray
+            b7.BackColor = Color.Gray
 
             warnbox.Text = "Storm Watch"
 
@@ -383,7 +383,7 @@ Partial Public Class RadarForm
 
         End If
 
-        ToolButton7.BackColor = Color.Aquamarine
+        b7.BackColor = Color.Aquamarine
 
         set_sub_buttons(7)
 
@@ -548,22 +548,22 @@ Partial Public Class RadarForm
         End If
 
         watch_mode = False
-        ToolButton7.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
         watch_timer.Enabled = False 'Timer to bring back screen
         watch_text.Hide()
         watch.Hide()
         ' Only the first main button is highlighted here. Its sub buttons are not rebuilt.
-        ToolButton1.BackColor = Color.Aquamarine
+        b1.BackColor = Color.Aquamarine
 
     End Sub
 
 #Region "Sub Buttons"
 
-    Private Sub sub1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CoverageButton.Click
+    Private Sub sub1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub1.Click
 
         ' Called when 1st sub button is clicked
 
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             ' SCENE "National"
 
@@ -640,7 +640,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             ' SUB 1 = Conventional or H360
 
@@ -673,7 +673,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
 
             ' SUB 1 = Coverage
 
@@ -682,9 +682,9 @@ Partial Public Class RadarForm
                 ' A second click on an active Coverage turns it off. LightSteelBlue is the off
                 ' color, and the early exit keeps the highlight code at the end from turning it
                 ' back on.
-                If CoverageButton.BackColor = Color.Aquamarine Then
+                If sub1.BackColor = Color.Aquamarine Then
 
-                    CoverageButton.BackColor = Color.LightSteelBlue
+                    sub1.BackColor = Color.LightSteelBlue
                     TrendGraph.Hide()
                     scene_clean()
                     Exit Sub
@@ -708,7 +708,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton4.BackColor = Color.Aquamarine Then
+        If b4.BackColor = Color.Aquamarine Then
 
             ' SUB 1 = Return to Radar
 
@@ -716,7 +716,7 @@ Partial Public Class RadarForm
 
                 ' The button text chooses between restoring the radar view and showing the visible
                 ' satellite image in its place.
-                If CoverageButton.Text = "Return to Radar" Then
+                If sub1.Text = "Return to Radar" Then
 
                     set_sub_buttons(4)
                     astrocal.Hide()
@@ -751,7 +751,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton5.BackColor = Color.Aquamarine Then
+        If b5.BackColor = Color.Aquamarine Then
 
             ' SUB 1 = Official Weather Forecast
 
@@ -763,7 +763,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
 
@@ -815,25 +815,25 @@ Partial Public Class RadarForm
 
         ' Locked gray buttons keep their color. Any other sub button becomes the only highlighted
         ' one.
-        If CoverageButton.BackColor <> Color.Gray Then
+        If sub1.BackColor <> Color.Gray Then
 
             button_reset()
 
         End If
 
-        If CoverageButton.BackColor <> Color.Gray Then
+        If sub1.BackColor <> Color.Gray Then
 
-            CoverageButton.BackColor = Color.Aquamarine
+            sub1.BackColor = Color.Aquamarine
 
         End If
 
     End Sub
 
-    Private Sub sub2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrendButton.Click
+    Private Sub sub2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub2.Click
 
         ' Called when 2nd sub button is clicked
 
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             ' SCENE "Local"
 
@@ -854,7 +854,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             ' SUB 2 = Northeast or Enhanced IR
 
@@ -887,7 +887,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
 
             ' SUB 2 = Precipitation Trends
 
@@ -895,9 +895,9 @@ Partial Public Class RadarForm
 
                 ' Same toggle as Coverage. A second click hides the trend graph and clears the
                 ' scene.
-                If TrendButton.BackColor = Color.Aquamarine Then
+                If sub2.BackColor = Color.Aquamarine Then
 
-                    TrendButton.BackColor = Color.LightSteelBlue
+                    sub2.BackColor = Color.LightSteelBlue
                     TrendGraph.Hide()
                     scene_clean()
                     Exit Sub
@@ -921,7 +921,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton4.BackColor = Color.Aquamarine Then
+        If b4.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
 
@@ -942,7 +942,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             ' SUB 2 = Cities
 
@@ -991,15 +991,15 @@ Partial Public Class RadarForm
 
         End If
 
-        If TrendButton.BackColor <> Color.Gray Then
+        If sub2.BackColor <> Color.Gray Then
 
             button_reset()
 
         End If
 
-        If TrendButton.BackColor <> Color.Gray Then
+        If sub2.BackColor <> Color.Gray Then
 
-            TrendButton.BackColor = Color.Aquamarine
+            sub2.BackColor = Color.Aquamarine
 
         End If
 

@@ -134,19 +134,19 @@ Partial Public Class RadarForm
                 check_for_radar_overlay_images()
                 checkforradarimages()
 
-                ToolButton1.BackColor = Color.Aquamarine
-                ToolButton2.BackColor = Color.Beige
-                ToolButton3.BackColor = Color.Beige
-                ToolButton4.BackColor = Color.Beige
-                ToolButton5.BackColor = Color.Beige
-                ToolButton6.BackColor = Color.Beige
+                b1.BackColor = Color.Aquamarine
+                b2.BackColor = Color.Beige
+                b3.BackColor = Color.Beige
+                b4.BackColor = Color.Beige
+                b5.BackColor = Color.Beige
+                b6.BackColor = Color.Beige
                 set_main_buttons()
                 set_sub_buttons(1)
 
                 button_reset()
-                TrendButton.BackColor = Color.Aquamarine
-            ElseIf scene = "local" And CoverageButton.BackColor = Color.Aquamarine And ToolButton5.BackColor = Color.Aquamarine Then
-                CoverageButton.Text = "Return to Local Radar"
+                sub2.BackColor = Color.Aquamarine
+            ElseIf scene = "local" And sub1.BackColor = Color.Aquamarine And b5.BackColor = Color.Aquamarine Then
+                sub1.Text = "Return to Local Radar"
                 RadarIndex = Convert.ToInt16(RadarIDNum.Text)
                 ' Screen y grows downward, so it is negated to get latitude; sx holds latitude and
                 ' sy longitude, matching textField1 and textField2 below.
@@ -273,7 +273,7 @@ Partial Public Class RadarForm
                 ' through wxsites, and the next click goes back to the national map.
                 If scene = "weather" Then
                     'Website Code
-                    If ToolButton1.BackColor = Color.Aquamarine Or ToolButton5.BackColor = Color.Aquamarine Then Exit Sub
+                    If b1.BackColor = Color.Aquamarine Or b5.BackColor = Color.Aquamarine Then Exit Sub
                     If TrackBar1.Visible = True Then loop_reset()
                     If wxtype = "conus" Then
                         wxtype = wxsites(xmouse, ymouse, False)
@@ -343,13 +343,13 @@ Partial Public Class RadarForm
         xmouse = e.X
         ymouse = e.Y
         ' While Analyze is on, the pointer reads its six scans.
-        If scene = "local" And ToolButton3.BackColor = Color.Aquamarine And NavButton4.BackColor = Color.Aquamarine Then analyze_readout()
+        If scene = "local" And b3.BackColor = Color.Aquamarine And sub4.BackColor = Color.Aquamarine Then analyze_readout()
     End Sub
 
     Private Sub pb1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RadarPictureBox.MouseWheel
         If scene = "local" Then
             ' Wheel zoom is ignored while both of these buttons are highlighted.
-            If ToolButton3.BackColor = Color.Aquamarine And NavButton4.BackColor = Color.Aquamarine Then Exit Sub
+            If b3.BackColor = Color.Aquamarine And sub4.BackColor = Color.Aquamarine Then Exit Sub
             Dim xs As Integer = ZoomWindow.zoombar.Value
             ' The zoom factor in effect before this wheel step, read from the current drawn width.
             Dim zoommath As Double = _zoomWidth / 600
@@ -410,37 +410,37 @@ Partial Public Class RadarForm
         End If
     End Sub
     ''' <summary>
-    ''' Highlights the first tool button and, for the current scene, the default product button.
+    ''' Highlights the first main button and, for the current scene, the default product button.
     ''' </summary>
-    Private Sub b1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolButton1.Click, tool_b1.Click, CleanUpToolStripMenuItem.Click
-        ToolButton1.BackColor = Color.Aquamarine
-        ToolButton2.BackColor = Color.Beige
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Beige
-        ToolButton7.BackColor = Color.Beige
+    Private Sub b1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b1.Click, tool_b1.Click, CleanUpToolStripMenuItem.Click
+        b1.BackColor = Color.Aquamarine
+        b2.BackColor = Color.Beige
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
         set_sub_buttons(1)
         button_reset()
         scene_clean()
-        If scene = "national" Then CoverageButton.BackColor = Color.Aquamarine
-        If scene = "local" Then TrendButton.BackColor = Color.Aquamarine
-        If scene = "satellite" Then NavButton3.BackColor = Color.Aquamarine
-        If scene = "pod" Then NavButton4.BackColor = Color.Aquamarine
-        If scene = "weather" Then NavButton5.BackColor = Color.Aquamarine
-        If scene = "astronomy" Then OptionButton6.BackColor = Color.Aquamarine
+        If scene = "national" Then sub1.BackColor = Color.Aquamarine
+        If scene = "local" Then sub2.BackColor = Color.Aquamarine
+        If scene = "satellite" Then sub3.BackColor = Color.Aquamarine
+        If scene = "pod" Then sub4.BackColor = Color.Aquamarine
+        If scene = "weather" Then sub5.BackColor = Color.Aquamarine
+        If scene = "astronomy" Then sub6.BackColor = Color.Aquamarine
         If scene = "weather" Then loop_reset()
         If scene = "weather" Then loop_cb.Hide()
     End Sub
 
-    Private Sub b2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolButton2.Click, tool_b2.Click
-        ToolButton1.BackColor = Color.Beige
-        ToolButton2.BackColor = Color.Aquamarine
-        ToolButton3.BackColor = Color.Beige
-        ToolButton4.BackColor = Color.Beige
-        ToolButton5.BackColor = Color.Beige
-        ToolButton6.BackColor = Color.Beige
-        ToolButton7.BackColor = Color.Beige
+    Private Sub b2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b2.Click, tool_b2.Click
+        b1.BackColor = Color.Beige
+        b2.BackColor = Color.Aquamarine
+        b3.BackColor = Color.Beige
+        b4.BackColor = Color.Beige
+        b5.BackColor = Color.Beige
+        b6.BackColor = Color.Beige
+        b7.BackColor = Color.Beige
         set_sub_buttons(2)
         button_reset()
         scene_clean()
@@ -448,30 +448,30 @@ Partial Public Class RadarForm
         ' indices 0 to 10 in button order.
         If scene = "national" Then
             'check boxes to decide what's available
-            If active_regional_radar(0) = True Then CoverageButton.BackColor = Color.Aquamarine
-            If active_regional_radar(1) = True Then TrendButton.BackColor = Color.Aquamarine
-            If active_regional_radar(2) = True Then NavButton3.BackColor = Color.Aquamarine
-            If active_regional_radar(3) = True Then NavButton4.BackColor = Color.Aquamarine
-            If active_regional_radar(4) = True Then NavButton5.BackColor = Color.Aquamarine
-            If active_regional_radar(5) = True Then OptionButton6.BackColor = Color.Aquamarine
-            If active_regional_radar(6) = True Then SubButton7.BackColor = Color.Aquamarine
-            If active_regional_radar(7) = True Then OptionButton8.BackColor = Color.Aquamarine
-            If active_regional_radar(8) = True Then LightningZoneButton.BackColor = Color.Aquamarine
-            If active_regional_radar(9) = True Then SubMenuButton10.BackColor = Color.Aquamarine
-            If active_regional_radar(10) = True Then SubMenuButton11.BackColor = Color.Aquamarine
+            If active_regional_radar(0) = True Then sub1.BackColor = Color.Aquamarine
+            If active_regional_radar(1) = True Then sub2.BackColor = Color.Aquamarine
+            If active_regional_radar(2) = True Then sub3.BackColor = Color.Aquamarine
+            If active_regional_radar(3) = True Then sub4.BackColor = Color.Aquamarine
+            If active_regional_radar(4) = True Then sub5.BackColor = Color.Aquamarine
+            If active_regional_radar(5) = True Then sub6.BackColor = Color.Aquamarine
+            If active_regional_radar(6) = True Then sub7.BackColor = Color.Aquamarine
+            If active_regional_radar(7) = True Then sub8.BackColor = Color.Aquamarine
+            If active_regional_radar(8) = True Then sub9.BackColor = Color.Aquamarine
+            If active_regional_radar(9) = True Then sub10.BackColor = Color.Aquamarine
+            If active_regional_radar(10) = True Then sub11.BackColor = Color.Aquamarine
         End If
         If scene = "local" Then
             ' On a local map only the button matching the current rtype is highlighted; other
             ' rtype values leave all of them unhighlighted.
-            If rtype = "N0R" Then CoverageButton.BackColor = Color.Aquamarine
-            If rtype = "NCR" Then TrendButton.BackColor = Color.Aquamarine
-            If rtype = "N0S" Then NavButton3.BackColor = Color.Aquamarine
-            If rtype = "N0V" Then NavButton4.BackColor = Color.Aquamarine
-            If rtype = "N1P" Then NavButton5.BackColor = Color.Aquamarine
-            If rtype = "NTP" Then OptionButton6.BackColor = Color.Aquamarine
-            If rtype = "NET" Then SubButton7.BackColor = Color.Aquamarine
-            If rtype = "NVL" Then OptionButton8.BackColor = Color.Aquamarine
-            If rtype = "HP" Then LightningZoneButton.BackColor = Color.Aquamarine
+            If rtype = "N0R" Then sub1.BackColor = Color.Aquamarine
+            If rtype = "NCR" Then sub2.BackColor = Color.Aquamarine
+            If rtype = "N0S" Then sub3.BackColor = Color.Aquamarine
+            If rtype = "N0V" Then sub4.BackColor = Color.Aquamarine
+            If rtype = "N1P" Then sub5.BackColor = Color.Aquamarine
+            If rtype = "NTP" Then sub6.BackColor = Color.Aquamarine
+            If rtype = "NET" Then sub7.BackColor = Color.Aquamarine
+            If rtype = "NVL" Then sub8.BackColor = Color.Aquamarine
+            If rtype = "HP" Then sub9.BackColor = Color.Aquamarine
 
         End If
         If scene = "satellite" Then

@@ -9,7 +9,7 @@ Partial Class RadarForm
     Friend WithEvents WeatherGuidesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SetProgramDefaultsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Linklogo As System.Windows.Forms.LinkLabel
-    Friend WithEvents ToolButton5 As System.Windows.Forms.Button
+    Friend WithEvents b5 As System.Windows.Forms.Button
     Friend WithEvents SoftwareInfoLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents moonpb As System.Windows.Forms.PictureBox
     Friend WithEvents weathertimer As System.Windows.Forms.Timer
@@ -37,20 +37,20 @@ Partial Class RadarForm
     Friend WithEvents sitelon_text As System.Windows.Forms.Label
     Friend WithEvents Latitude_label As System.Windows.Forms.Label
     Friend WithEvents Longitude_Label As System.Windows.Forms.Label
-    Friend WithEvents ToolButton6 As System.Windows.Forms.Button
+    Friend WithEvents b6 As System.Windows.Forms.Button
     Friend WithEvents scanpanel As System.Windows.Forms.Panel
     Friend WithEvents refreshtime As System.Windows.Forms.Label
     Friend WithEvents location_cb As System.Windows.Forms.CheckBox
-    Friend WithEvents TrendButton As System.Windows.Forms.Button
-    Friend WithEvents CoverageButton As System.Windows.Forms.Button
+    Friend WithEvents sub2 As System.Windows.Forms.Button
+    Friend WithEvents sub1 As System.Windows.Forms.Button
     Friend WithEvents delaytimer As System.Windows.Forms.Timer
-    Friend WithEvents NavButton4 As System.Windows.Forms.Button
-    Friend WithEvents NavButton3 As System.Windows.Forms.Button
+    Friend WithEvents sub4 As System.Windows.Forms.Button
+    Friend WithEvents sub3 As System.Windows.Forms.Button
     Friend WithEvents tab2_label1 As System.Windows.Forms.Label
     Friend WithEvents tab2_label2 As System.Windows.Forms.Label
     Friend WithEvents tab2_label3 As System.Windows.Forms.Label
     Friend WithEvents tab2_label6 As System.Windows.Forms.Label
     Friend WithEvents tab2_label5 As System.Windows.Forms.Label
     Friend WithEvents tab2_label4 As System.Windows.Forms.Label
-    Friend WithEvents NavButton5 As System.Windows.Forms.Button
+    Friend WithEvents sub5 As System.Windows.Forms.Button
 End Class

@@ -260,8 +260,8 @@ Partial Public Class RadarForm
         Catch ex As Exception
             Me.issue_error_message(ex.Message)
             checkforradarimages()
-            NavButton5.BackColor = Color.LightSteelBlue
-            OptionButton6.BackColor = Color.LightSteelBlue
+            sub5.BackColor = Color.LightSteelBlue
+            sub6.BackColor = Color.LightSteelBlue
             dlpanel.BorderStyle = BorderStyle.Fixed3D
             dlpanel.Hide()
             ProgressBar1.Hide()
@@ -278,7 +278,7 @@ Partial Public Class RadarForm
         End Try
 
         ' The draw order sets the layering: overlays 1, 2 and 9, the merged radar, 4 to 6, the
-        ' range image 11, then 7 and the home cross, with 8 drawn last.
+        ' radar-site image 11, then 7 and the home cross, with 8 drawn last.
         finalImage = New Bitmap(600, 550)
         finalGraphics = Graphics.FromImage(finalImage)
         Try
@@ -289,7 +289,7 @@ Partial Public Class RadarForm
             If radar_overlays(4) Then finalGraphics.DrawImage(radarimage(4), xpos, ypos, _zoomWidth, _zoomHeight)
             If radar_overlays(5) Then finalGraphics.DrawImage(radarimage(5), xpos, ypos, _zoomWidth, _zoomHeight)
             If radar_overlays(6) Then finalGraphics.DrawImage(radarimage(6), xpos, ypos, _zoomWidth, _zoomHeight)
-            If RangeSelectCheckBox.Checked Then finalGraphics.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight)
+            If rs_bt.Checked Then finalGraphics.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight)
             If radar_overlays(7) Then finalGraphics.DrawImage(radarimage(7), xpos, ypos, _zoomWidth, _zoomHeight)
             ' The home pixel counts as inside a lightning zone when its alpha in overlay 9 is
             ' above 100. When home is off the map, the previous result stays.

@@ -7,8 +7,8 @@ Partial Public Class RadarForm
             Dim URL1 As New Uri(("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv"))
             astrocal.Url = URL1
 
-            SubMenuButton11.BackColor = Color.Aqua
-            _subSceneButton12.BackColor = Color.LightSteelBlue
+            sub11.BackColor = Color.Aqua
+            sub12.BackColor = Color.LightSteelBlue
         End If
 
         If scene = "weather" Then
@@ -16,7 +16,7 @@ Partial Public Class RadarForm
             get_wximage("34knt Wind Speed")
             ' button_reset runs before the highlight is set, so the highlight is not cleared.
             button_reset()
-            SubMenuButton11.BackColor = Color.Aqua
+            sub11.BackColor = Color.Aqua
         End If
 
     End Sub
@@ -26,7 +26,7 @@ Partial Public Class RadarForm
             wxsource = "ConvOutlook"
             get_wximage("Convection")
             button_reset()
-            _subSceneButton12.BackColor = Color.Aqua
+            sub12.BackColor = Color.Aqua
         End If
     End Sub
     '
@@ -63,7 +63,7 @@ Partial Public Class RadarForm
         If sourcename = "http://radar.weather.gov/ridge/Conus/Loop/NatLoop_Small.gif" Then
             loop_cb.Checked = True
         End If
-        CoverageButton.BackColor = Color.Aquamarine
+        sub1.BackColor = Color.Aquamarine
     End Sub
 
     Private Sub regional_radar_northeast()
@@ -84,7 +84,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        TrendButton.BackColor = Color.Aquamarine
+        sub2.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        NavButton3.BackColor = Color.Aquamarine
+        sub3.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -128,7 +128,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        NavButton4.BackColor = Color.Aquamarine
+        sub4.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -149,7 +149,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        NavButton5.BackColor = Color.Aquamarine
+        sub5.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -170,7 +170,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        OptionButton6.BackColor = Color.Aquamarine
+        sub6.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -191,7 +191,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        SubButton7.BackColor = Color.Aquamarine
+        sub7.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        OptionButton8.BackColor = Color.Aquamarine
+        sub8.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -235,7 +235,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        LightningZoneButton.BackColor = Color.Aquamarine
+        sub9.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -256,7 +256,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        SubMenuButton10.BackColor = Color.Aquamarine
+        sub10.BackColor = Color.Aquamarine
 
     End Sub
 
@@ -278,7 +278,7 @@ Partial Public Class RadarForm
 
         radar_site_locations()
         drawnational(600, 550)
-        SubMenuButton11.BackColor = Color.Aquamarine
+        sub11.BackColor = Color.Aquamarine
     End Sub
 
     '

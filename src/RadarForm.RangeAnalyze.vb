@@ -325,8 +325,8 @@ Partial Public Class RadarForm
         ' they had before.
         save_type = rtype
         If Citycb.Text = "National - Radar" Then Exit Sub
-        ' An Aquamarine NavButton4 means the scene is cleared and no scans are downloaded.
-        If NavButton4.BackColor = Color.Aquamarine Then
+        ' An Aquamarine sub4 means the scene is cleared and no scans are downloaded.
+        If sub4.BackColor = Color.Aquamarine Then
             scene_clean()
         Else
             '******************If overlay images selected and radar site changes, then the single image must match to be displayed. E.g.  50 mile

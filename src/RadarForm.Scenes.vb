@@ -4,64 +4,64 @@ Partial Public Class RadarForm
     Private Sub radar_overlay_buttons()
         'Change the radar overlay buttons from blue to aqua to indicate which overlays are on
         If radar_overlays(1) = True Then
-            CoverageButton.BackColor = Color.Aquamarine
+            sub1.BackColor = Color.Aquamarine
         End If
         If radar_overlays(2) = True Then
-            TrendButton.BackColor = Color.Aquamarine
+            sub2.BackColor = Color.Aquamarine
         End If
         If radar_overlays(3) = True Then
-            NavButton3.BackColor = Color.Aquamarine
+            sub3.BackColor = Color.Aquamarine
         End If
         If radar_overlays(4) = True Then
-            NavButton4.BackColor = Color.Aquamarine
+            sub4.BackColor = Color.Aquamarine
         End If
         If radar_overlays(5) = True Then
-            NavButton5.BackColor = Color.Aquamarine
+            sub5.BackColor = Color.Aquamarine
         End If
         If radar_overlays(6) = True Then
-            OptionButton6.BackColor = Color.Aquamarine
+            sub6.BackColor = Color.Aquamarine
         End If
         If radar_overlays(7) = True Then
-            SubButton7.BackColor = Color.Aquamarine
+            sub7.BackColor = Color.Aquamarine
         End If
         If radar_overlays(8) = True Then
-            OptionButton8.BackColor = Color.Aquamarine
+            sub8.BackColor = Color.Aquamarine
         End If
         If radar_overlays(9) = True Then
-            LightningZoneButton.BackColor = Color.Aquamarine
+            sub9.BackColor = Color.Aquamarine
         End If
         If radar_overlays(10) = True Then
-            SubMenuButton10.BackColor = Color.Aquamarine
+            sub10.BackColor = Color.Aquamarine
         End If
         If radar_overlays(1) = False Then
-            CoverageButton.BackColor = Color.LightSteelBlue
+            sub1.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(2) = False Then
-            TrendButton.BackColor = Color.LightSteelBlue
+            sub2.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(3) = False Then
-            NavButton3.BackColor = Color.LightSteelBlue
+            sub3.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(4) = False Then
-            NavButton4.BackColor = Color.LightSteelBlue
+            sub4.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(5) = False Then
-            NavButton5.BackColor = Color.LightSteelBlue
+            sub5.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(6) = False Then
-            OptionButton6.BackColor = Color.LightSteelBlue
+            sub6.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(7) = False Then
-            SubButton7.BackColor = Color.LightSteelBlue
+            sub7.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(8) = False Then
-            OptionButton8.BackColor = Color.LightSteelBlue
+            sub8.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(9) = False Then
-            LightningZoneButton.BackColor = Color.LightSteelBlue
+            sub9.BackColor = Color.LightSteelBlue
         End If
         If radar_overlays(10) = False Then
-            SubMenuButton10.BackColor = Color.LightSteelBlue
+            sub10.BackColor = Color.LightSteelBlue
         End If
     End Sub
     Public Sub national_scene()
@@ -86,10 +86,10 @@ Partial Public Class RadarForm
         GoButton.Left = 877
         GoButton.Top = 0
         GoButton.Show()
-        RangeSelectCheckBox.Show()
+        rs_bt.Show()
         Panel1.Show()
+        SiteNumLabel.Hide()
         SiteIDLabel.Hide()
-        SiteLabel.Hide()
         RadarIDNum.Hide()
         RadarID.Hide()
         StateLabel.Show()
@@ -160,7 +160,7 @@ Partial Public Class RadarForm
         RadarPictureBox.Width = 600
         RadarPictureBox.Height = 550
         If RangeWindow.Visible = True Then range_clean()
-        RangeSelectCheckBox.Show()
+        rs_bt.Show()
         Citycb.Left = 629
         Citycb.Top = 0
         Citycb.Show()
@@ -169,8 +169,8 @@ Partial Public Class RadarForm
         GoButton.Top = 0
         GoButton.Show()
         Panel1.Show()
+        SiteNumLabel.Show()
         SiteIDLabel.Show()
-        SiteLabel.Show()
         StateLabel.Show()
         CityLabel.Show()
         RadarIDNum.Show()
@@ -242,7 +242,7 @@ Partial Public Class RadarForm
         astrocal.ScrollBarsEnabled = False
         astrocal.Show()
         location_cb.Hide()
-        RangeSelectCheckBox.Hide()
+        rs_bt.Hide()
         Citycb.Left = 629
         Citycb.Top = 33
         Citycb.Show()
@@ -252,8 +252,8 @@ Partial Public Class RadarForm
         Label1.Text = "Select Location above.  Then select Channel."
         GoButton.Hide()
         Panel1.Hide()
+        SiteNumLabel.Hide()
         SiteIDLabel.Hide()
-        SiteLabel.Hide()
         StateLabel.Hide()
         CityLabel.Hide()
         RadarIDNum.Hide()
@@ -293,15 +293,15 @@ Partial Public Class RadarForm
         RadarPictureBox.Show()
         If RangeWindow.Visible = True Then range_clean()
         location_cb.Hide()
-        RangeSelectCheckBox.Hide()
+        rs_bt.Hide()
         Citycb.Hide()
         GoButton.Left = 877
         GoButton.Top = 0
         GoButton.Text = "Set"
         GoButton.Show()
         Panel1.Hide()
+        SiteNumLabel.Hide()
         SiteIDLabel.Hide()
-        SiteLabel.Hide()
         StateLabel.Hide()
         CityLabel.Hide()
         RadarIDNum.Hide()
@@ -367,14 +367,14 @@ Partial Public Class RadarForm
         zoom_cb.Hide()
         Label2.Hide()
         location_cb.Hide()
-        RangeSelectCheckBox.Hide()
+        rs_bt.Hide()
         Citycb.Hide()
         GoButton.Hide()
         regionlabel.Hide()
         regionid.Hide()
         Panel1.Hide()
+        SiteNumLabel.Hide()
         SiteIDLabel.Hide()
-        SiteLabel.Hide()
         StateLabel.Show()
         CityLabel.Hide()
         RadarIDNum.Hide()
@@ -435,12 +435,12 @@ Partial Public Class RadarForm
         RadarPictureBox.Show()
         If RangeWindow.Visible = True Then range_clean()
         location_cb.Hide()
-        RangeSelectCheckBox.Hide()
+        rs_bt.Hide()
         Citycb.Hide()
         GoButton.Hide()
         Panel1.Hide()
+        SiteNumLabel.Hide()
         SiteIDLabel.Hide()
-        SiteLabel.Hide()
         StateLabel.Hide()
         CityLabel.Hide()
         RadarIDNum.Hide()
@@ -504,19 +504,19 @@ Partial Public Class RadarForm
         astrocal.Show()
     End Sub
     Private Sub button_reset()
-        CoverageButton.BackColor = Color.LightSteelBlue
-        TrendButton.BackColor = Color.LightSteelBlue
-        NavButton3.BackColor = Color.LightSteelBlue
-        NavButton4.BackColor = Color.LightSteelBlue
-        NavButton5.BackColor = Color.LightSteelBlue
-        OptionButton6.BackColor = Color.LightSteelBlue
-        SubButton7.BackColor = Color.LightSteelBlue
-        OptionButton8.BackColor = Color.LightSteelBlue
-        LightningZoneButton.BackColor = Color.LightSteelBlue
-        SubMenuButton10.BackColor = Color.LightSteelBlue
-        SubMenuButton11.BackColor = Color.LightSteelBlue
-        _subSceneButton12.BackColor = Color.LightSteelBlue
-        _subSceneButton13.BackColor = Color.LightSteelBlue
+        sub1.BackColor = Color.LightSteelBlue
+        sub2.BackColor = Color.LightSteelBlue
+        sub3.BackColor = Color.LightSteelBlue
+        sub4.BackColor = Color.LightSteelBlue
+        sub5.BackColor = Color.LightSteelBlue
+        sub6.BackColor = Color.LightSteelBlue
+        sub7.BackColor = Color.LightSteelBlue
+        sub8.BackColor = Color.LightSteelBlue
+        sub9.BackColor = Color.LightSteelBlue
+        sub10.BackColor = Color.LightSteelBlue
+        sub11.BackColor = Color.LightSteelBlue
+        sub12.BackColor = Color.LightSteelBlue
+        sub13.BackColor = Color.LightSteelBlue
     End Sub
     ''' <summary>
     ''' Any timed refresh is stopped first so that it cannot redraw the old scene after the switch.
@@ -527,14 +527,14 @@ Partial Public Class RadarForm
         refreshtime.Hide()
         refresh.Checked = False
         ' Leaving the local scene restores the radar view. The loop, zoom and refresh controls
-        ' stay hidden while ToolButton4 or ToolButton5 is lit.
+        ' stay hidden while b4 or b5 is lit.
         If scene = "local" Then
             astrocal.Hide()
             RadarPictureBox.Show()
             ' The buttons' colour serves as their on/off state. Color equality also compares the
             ' known-colour name, so only a colour set with Color.Aquamarine counts as on; an equal
             ' FromArgb value would not.
-            If ToolButton4.BackColor = Color.Aquamarine Or ToolButton5.BackColor = Color.Aquamarine Then
+            If b4.BackColor = Color.Aquamarine Or b5.BackColor = Color.Aquamarine Then
                 loop_cb.Hide()
                 zoom_cb.Hide()
                 refresh.Hide()
@@ -611,31 +611,31 @@ Partial Public Class RadarForm
             RadarPictureBox.Hide()
             ' In the local scene the satellite view takes over the radar area. Only the return
             ' button stays, and its caption changes to "Return to Radar".
-            CoverageButton.Text = "Return to Radar"
-            CoverageButton.Show()
-            TrendButton.Hide()
-            NavButton3.Hide()
-            NavButton4.Hide()
-            NavButton5.Hide()
-            OptionButton6.Hide()
-            SubButton7.Hide()
-            OptionButton8.Hide()
-            LightningZoneButton.Hide()
+            sub1.Text = "Return to Radar"
+            sub1.Show()
+            sub2.Hide()
+            sub3.Hide()
+            sub4.Hide()
+            sub5.Hide()
+            sub6.Hide()
+            sub7.Hide()
+            sub8.Hide()
+            sub9.Hide()
             tab2_label2.Hide()
             tab2_label3.Hide()
             tab2_label4.Hide()
             tab2_label5.Hide()
             tab2_label6.Hide()
-            If _subSceneButton12.BackColor = Color.Aquamarine Then
+            If sub12.BackColor = Color.Aquamarine Then
                 ' The width of 580 fits inside the 600-wide astrocal. The height is 485 when
-                ' _subSceneButton12 is lit and 527 otherwise.
+                ' sub12 is lit and 527 otherwise.
                 Addtext = Addtext + "&width=580&height=485"
             Else
                 Addtext = Addtext + "&width=580&height=527"
             End If
             astrocal.Width = 600
             astrocal.Height = 550
-            _subSceneButton13.BackColor = Color.LightSteelBlue
+            sub13.BackColor = Color.LightSteelBlue
         End If
         If scene = "satellite" Then
             For RadarIndex = 0 To 34
@@ -682,10 +682,10 @@ Partial Public Class RadarForm
             If RadarIndex = 33 Then Addtext = "GMS-5&x=150&y=200&zoom=2"
             If RadarIndex = 34 Then Addtext = "GMS-5&x=200&y=50&zoom=2"
             If RadarIndex = 35 Then Addtext = "GMS-5&x=200&y=150&zoom=2"
-            ' local_sat reads _subSceneButton12's colour to pick the image height, so it has to
+            ' local_sat reads sub12's colour to pick the image height, so it has to
             ' run before the next line resets that button. Reversing the order would build the
             ' address from the cleared state.
-            If _subSceneButton12.BackColor = Color.Aquamarine Then
+            If sub12.BackColor = Color.Aquamarine Then
                 Addtext = Addtext + "&width=580&height=485"
             Else
                 Addtext = Addtext + "&width=580&height=527"
@@ -707,8 +707,8 @@ Partial Public Class RadarForm
             ' must stay encoded.
             Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=vis")
             astrocal.Url = satUri
-            OptionButton8.BackColor = Color.Aqua
-            _subSceneButton12.BackColor = Color.LightSteelBlue
+            sub8.BackColor = Color.Aqua
+            sub12.BackColor = Color.LightSteelBlue
         End If
         ' In the weather scene the same button loads a forecast map instead of satellite imagery.
         ' button_reset clears the others so that only this one stays lit.
@@ -717,7 +717,7 @@ Partial Public Class RadarForm
             If looping = True Then loop_reset()
             get_wximage("6hr Precip. Amt")
             button_reset()
-            OptionButton8.BackColor = Color.Aqua
+            sub8.BackColor = Color.Aqua
         End If
     End Sub
     Private Sub sat_ir()
@@ -725,15 +725,15 @@ Partial Public Class RadarForm
         If scene = "local" Or scene = "satellite" Then
             Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir")
             astrocal.Url = satUri
-            LightningZoneButton.BackColor = Color.Aqua
-            _subSceneButton12.BackColor = Color.LightSteelBlue
+            sub9.BackColor = Color.Aqua
+            sub12.BackColor = Color.LightSteelBlue
         End If
         If scene = "weather" Then
             If looping = True Then loop_reset()
             wxsource = "SnowAmt"
             get_wximage("6hr Snow Amt")
             button_reset()
-            LightningZoneButton.BackColor = Color.Aqua
+            sub9.BackColor = Color.Aqua
         End If
     End Sub
     Private Sub sat_ircolor()
@@ -741,14 +741,14 @@ Partial Public Class RadarForm
         If scene <> "weather" Then
             Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir&palette=spect.pal")
             astrocal.Url = satUri
-            SubMenuButton10.BackColor = Color.Aqua
-            _subSceneButton12.BackColor = Color.LightSteelBlue
+            sub10.BackColor = Color.Aqua
+            sub12.BackColor = Color.LightSteelBlue
         End If
         If scene = "weather" Then
             wxsource = "PoP12"
             get_wximage("12hr Precip. Chance")
             button_reset()
-            SubMenuButton10.BackColor = Color.Aqua
+            sub10.BackColor = Color.Aqua
         End If
     End Sub
     Private Sub GoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GoButton.Click

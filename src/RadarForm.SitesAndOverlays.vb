@@ -6,7 +6,7 @@ Partial Public Class RadarForm
     Private Sub radar_site_locations()
         butrange = 15
         offset = 0.8
-        RangeSelectCheckBox.Show()
+        rs_bt.Show()
         _panX = 0
         _panY = 0
         RadarIndex = 0
@@ -289,7 +289,7 @@ Partial Public Class RadarForm
             ' into the bitmap that is not on screen.
             If loop_cb.Checked = True Then
                 RadarPictureBox.Image = Drawing.Image.FromStream(New MemoryStream(My.Computer.FileSystem.ReadAllBytes(filename)))
-                RangeSelectCheckBox.Checked = False
+                rs_bt.Checked = False
             Else
                 ' If no radar file exists yet, the picture box keeps whatever image it already
                 ' had.
@@ -300,7 +300,7 @@ Partial Public Class RadarForm
                     RadarPictureBox.Image = nimage
                 End If
             End If
-            If RangeSelectCheckBox.Checked = True Then
+            If rs_bt.Checked = True Then
                 topBrush = New SolidBrush(Color.Red)
                 inBrush = New SolidBrush(Color.DarkGray)
                 For RadarIndex = 1 To 157
@@ -504,8 +504,8 @@ Partial Public Class RadarForm
             If radar_overlays(4) = True Then g.DrawImage(radarimage(4), xpos, ypos, _zoomWidth, _zoomHeight) 'county images
             If radar_overlays(5) = True Then g.DrawImage(radarimage(5), xpos, ypos, _zoomWidth, _zoomHeight) 'shows highways if selected
             If radar_overlays(6) = True Then g.DrawImage(radarimage(6), xpos, ypos, _zoomWidth, _zoomHeight)
-            If RangeSelectCheckBox.Checked = True Then drawsites() 'show sites if selected
-            If RangeSelectCheckBox.Checked = True Then g.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight) ' show target only if show sites is selected'
+            If rs_bt.Checked = True Then drawsites() 'show sites if selected
+            If rs_bt.Checked = True Then g.DrawImage(radarimage(11), xpos, ypos, _zoomWidth, _zoomHeight) ' show target only if show sites is selected'
             RadarPictureBox.Image = rimage
             '********************************
             '//////////////////////////////////////////////////////////////////////////////////////

@@ -2,15 +2,15 @@ Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Handles NavButton3. What it does depends on which tool button is Aquamarine: ToolButton1
-    ''' picks a scene, ToolButton2 a current product, ToolButton3 a near tool, ToolButton4 a far
-    ''' product and ToolButton6 an overlay. Each check is separate, so if more than one tool button
+    ''' Handles sub3. What it does depends on which main button is Aquamarine: b1
+    ''' picks a scene, b2 a current product, b3 a near tool, b4 a far
+    ''' product and b6 an overlay. Each check is separate, so if more than one main button
     ''' were Aquamarine, several blocks would run in one click.
     ''' </summary>
-    Private Sub sub3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NavButton3.Click
+    Private Sub sub3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub3.Click
 
         'b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             scene = "satellite"
             set_main_buttons()
@@ -45,7 +45,7 @@ Partial Public Class RadarForm
         End If
 
         'b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 regional_radar_southeast()
@@ -69,13 +69,13 @@ Partial Public Class RadarForm
         End If
 
         ' b3 - near button
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
             If scene = "local" Then
                 ' A second click on an active near tool turns it off. The button goes back to
                 ' LightSteelBlue, the range window closes, and Exit Sub skips the final reset so
                 ' the button is not highlighted again.
-                If NavButton3.BackColor = Color.Aquamarine Then
-                    NavButton3.BackColor = Color.LightSteelBlue
+                If sub3.BackColor = Color.Aquamarine Then
+                    sub3.BackColor = Color.LightSteelBlue
                     RangeWindow.Hide()
                     scene_clean()
                     Exit Sub
@@ -96,7 +96,7 @@ Partial Public Class RadarForm
         End If
 
         ' b4 - far button
-        If ToolButton4.BackColor = Color.Aquamarine Then
+        If b4.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 'reset images
@@ -113,11 +113,11 @@ Partial Public Class RadarForm
         End If
 
         ' b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 ' Each overlay button toggles the radar_overlays entry of its own number, from 3
-                ' for NavButton3 to 10 for SubMenuButton10.
+                ' for sub3 to 10 for sub10.
                 If radar_overlays(3) = True Then
                     radar_overlays(3) = False
                 Else
@@ -153,24 +153,24 @@ Partial Public Class RadarForm
         ' Gray marks a locked button. A locked button keeps its colour and leaves the other
         ' buttons alone. Otherwise all buttons are reset and this one is highlighted as the
         ' selection.
-        If NavButton3.BackColor <> Color.Gray Then
+        If sub3.BackColor <> Color.Gray Then
             button_reset()
         End If
 
-        If NavButton3.BackColor <> Color.Gray Then
-            NavButton3.BackColor = Color.Aquamarine
+        If sub3.BackColor <> Color.Gray Then
+            sub3.BackColor = Color.Aquamarine
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Handles NavButton4 with the same dispatch on the highlighted tool button as NavButton3. Its
+    ''' Handles sub4 with the same dispatch on the highlighted main button as sub3. Its
     ''' overlay entry is radar_overlays(4).
     ''' </summary>
-    Private Sub sub4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NavButton4.Click
+    Private Sub sub4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub4.Click
 
         'b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             scene = "pod"
             set_main_buttons()
@@ -179,7 +179,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 regional_radar_greatlakes()
@@ -201,12 +201,12 @@ Partial Public Class RadarForm
         End If
 
         ' b3 - near button
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
             If scene = "local" Then
-                ' A second click turns the tool off. Unlike NavButton3, there is no window to
+                ' A second click turns the tool off. Unlike sub3, there is no window to
                 ' hide, only scene_clean.
-                If NavButton4.BackColor = Color.Aquamarine Then
-                    NavButton4.BackColor = Color.LightSteelBlue
+                If sub4.BackColor = Color.Aquamarine Then
+                    sub4.BackColor = Color.LightSteelBlue
                     scene_clean()
                     Exit Sub
                 Else
@@ -223,7 +223,7 @@ Partial Public Class RadarForm
         End If
 
         ' b4 - far button
-        If ToolButton4.BackColor = Color.Aquamarine Then
+        If b4.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 'reset images
@@ -240,7 +240,7 @@ Partial Public Class RadarForm
         End If
 
         ' b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(4) = True Then
@@ -269,23 +269,23 @@ Partial Public Class RadarForm
 
         End If
 
-        If NavButton4.BackColor <> Color.Gray Then
+        If sub4.BackColor <> Color.Gray Then
             button_reset()
         End If
 
-        If NavButton4.BackColor <> Color.Gray Then
-            NavButton4.BackColor = Color.Aquamarine
+        If sub4.BackColor <> Color.Gray Then
+            sub4.BackColor = Color.Aquamarine
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Handles NavButton5 with the same dispatch. Its overlay entry is radar_overlays(5).
+    ''' Handles sub5 with the same dispatch. Its overlay entry is radar_overlays(5).
     ''' </summary>
-    Private Sub sub5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NavButton5.Click
+    Private Sub sub5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub5.Click
 
         'b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             scene = "weather"
             weather_scene()
@@ -314,7 +314,7 @@ Partial Public Class RadarForm
 
         End If
 
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 regional_radar_southmiss()
@@ -332,20 +332,20 @@ Partial Public Class RadarForm
         End If
 
         ' b3 - near button
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
             If scene = "local" Then
 
                 ' In the active case, checkforradarimages runs before the scene is cleared.
-                If NavButton5.BackColor = Color.Aquamarine Then
+                If sub5.BackColor = Color.Aquamarine Then
                     checkforradarimages()
-                    NavButton5.BackColor = Color.LightSteelBlue
+                    sub5.BackColor = Color.LightSteelBlue
                     scene_clean()
                     Exit Sub
                 Else
                     ' The inactive case highlights this button directly and exits without
                     ' button_reset, so other highlighted buttons keep their state. merge_images is
                     ' skipped when the city box reads "National - Radar".
-                    NavButton5.BackColor = Color.Aquamarine
+                    sub5.BackColor = Color.Aquamarine
                     If Citycb.Text <> "National - Radar" Then
                         merge_images(0)
                     End If
@@ -364,7 +364,7 @@ Partial Public Class RadarForm
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(5) = True Then
@@ -393,30 +393,30 @@ Partial Public Class RadarForm
 
         End If
 
-        If NavButton5.BackColor <> Color.Gray Then
+        If sub5.BackColor <> Color.Gray Then
             button_reset()
         End If
 
-        If NavButton5.BackColor <> Color.Gray Then
-            NavButton5.BackColor = Color.Aquamarine
+        If sub5.BackColor <> Color.Gray Then
+            sub5.BackColor = Color.Aquamarine
         End If
 
     End Sub
 
     ''' <summary>
-    ''' Handles OptionButton6. With ToolButton1 it opens astronomy, which only registered users can
+    ''' Handles sub6. With b1 it opens astronomy, which only registered users can
     ''' reach.
     ''' </summary>
-    Private Sub sub6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionButton6.Click
+    Private Sub sub6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub6.Click
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
 
             ' For an unregistered user the button turns Gray and a notice box is shown instead.
             ' From then on the Gray checks at the end of this method skip button_reset and the
             ' highlight.
             If registered = False Then
-                OptionButton6.BackColor = Color.Gray
+                sub6.BackColor = Color.Gray
 
                 With warnbox
                     .Text = "Astronomy"
@@ -452,7 +452,7 @@ Partial Public Class RadarForm
             planetposition()
         End If
 
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 regional_radar_northmiss()
@@ -470,15 +470,15 @@ Partial Public Class RadarForm
         End If
 
         'b3 - near button
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
 
-                ' There is no Else here, unlike NavButton5. A first click runs merge_images(1) and
+                ' There is no Else here, unlike sub5. A first click runs merge_images(1) and
                 ' falls through to button_reset, which clears the other highlights.
-                If OptionButton6.BackColor = Color.Aquamarine Then
+                If sub6.BackColor = Color.Aquamarine Then
                     checkforradarimages()
-                    OptionButton6.BackColor = Color.LightSteelBlue
+                    sub6.BackColor = Color.LightSteelBlue
                     scene_clean()
                     Exit Sub
                 End If
@@ -501,7 +501,7 @@ Partial Public Class RadarForm
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(6) = True Then
@@ -530,32 +530,32 @@ Partial Public Class RadarForm
 
         End If
 
-        If OptionButton6.BackColor <> Color.Gray Then
+        If sub6.BackColor <> Color.Gray Then
             button_reset()
         End If
 
-        If OptionButton6.BackColor <> Color.Gray Then
-            OptionButton6.BackColor = Color.Aquamarine
+        If sub6.BackColor <> Color.Gray Then
+            sub6.BackColor = Color.Aquamarine
         End If
 
 
     End Sub
 
     ''' <summary>
-    ''' Handles SubButton7. This handler and the later ones reset and highlight at the end without
+    ''' Handles sub7. This handler and the later ones reset and highlight at the end without
     ''' the Gray check.
     ''' </summary>
-    Private Sub sub7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubButton7.Click
+    Private Sub sub7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub7.Click
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 regional_radar_southplains()
@@ -573,7 +573,7 @@ Partial Public Class RadarForm
         End If
 
         'b3 - near button
-        If ToolButton3.BackColor = Color.Aquamarine Then
+        If b3.BackColor = Color.Aquamarine Then
 
             ' Ground clutter processing is skipped when the city box reads "National - Radar".
             If scene = "local" And Citycb.Text <> "National - Radar" Then
@@ -590,7 +590,7 @@ Partial Public Class RadarForm
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(7) = True Then
@@ -621,22 +621,22 @@ Partial Public Class RadarForm
         End If
 
         button_reset()
-        SubButton7.BackColor = Color.Aquamarine
+        sub7.BackColor = Color.Aquamarine
 
     End Sub
 
-    Private Sub sub8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionButton8.Click
+    Private Sub sub8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub8.Click
 
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
             If scene = "national" Then
                 regional_radar_northrockies()
             End If
@@ -652,7 +652,7 @@ Partial Public Class RadarForm
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(8) = True Then
@@ -681,25 +681,25 @@ Partial Public Class RadarForm
         End If
 
         button_reset()
-        OptionButton8.BackColor = Color.Aquamarine
+        sub8.BackColor = Color.Aquamarine
     End Sub
 
     ''' <summary>
-    ''' Handles LightningZoneButton. In the local scene its current product is the hail map, which
+    ''' Handles sub9. In the local scene its current product is the hail map, which
     ''' only registered users can reach.
     ''' </summary>
-    Private Sub sub9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LightningZoneButton.Click
+    Private Sub sub9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub9.Click
 
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
             If scene = "national" Then
                 regional_radar_southrockies()
             End If
@@ -708,7 +708,7 @@ Partial Public Class RadarForm
                 ' before hail_map runs.
                 If registered = False Then
 
-                    LightningZoneButton.BackColor = Color.Gray
+                    sub9.BackColor = Color.Gray
                     With warnbox
                         .Text = "Hail Map"
                         If My.Computer.FileSystem.FileExists(path & "/images/warn_strong.jpg") Then
@@ -738,7 +738,7 @@ Partial Public Class RadarForm
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 If radar_overlays(9) = True Then
@@ -767,31 +767,31 @@ Partial Public Class RadarForm
         End If
 
         button_reset()
-        LightningZoneButton.BackColor = Color.Aquamarine
+        sub9.BackColor = Color.Aquamarine
 
     End Sub
 
     ''' <summary>
-    ''' Handles SubMenuButton10, which toggles radar_overlays(10).
+    ''' Handles sub10, which toggles radar_overlays(10).
     ''' </summary>
-    Private Sub sub10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubMenuButton10.Click
+    Private Sub sub10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub10.Click
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
             If scene = "national" Then
                 regional_radar_northpacific()
             End If
         End If
 
         'b6 - option button
-        If ToolButton6.BackColor = Color.Aquamarine Then
+        If b6.BackColor = Color.Aquamarine Then
 
             If scene = "local" Then
                 ' Unlike the other overlay handlers, this one does not rebuild the image loop. The
@@ -811,51 +811,51 @@ Partial Public Class RadarForm
         End If
 
         button_reset()
-        SubMenuButton10.BackColor = Color.Aquamarine
+        sub10.BackColor = Color.Aquamarine
 
     End Sub
 
     ''' <summary>
-    ''' SubMenuButton11 acts only when ToolButton1 or ToolButton2 is active.
+    ''' sub11 acts only when b1 or b2 is active.
     ''' </summary>
-    Private Sub sub11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubMenuButton11.Click
+    Private Sub sub11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub11.Click
 
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
             If scene = "national" Then
                 regional_radar_southpacific()
             End If
         End If
 
         button_reset()
-        SubMenuButton11.BackColor = Color.Aquamarine
+        sub11.BackColor = Color.Aquamarine
 
     End Sub
 
     ''' <summary>
-    ''' Handles _subSceneButton12. In the satellite scene its colour is the animation switch:
+    ''' Handles sub12. In the satellite scene its colour is the animation switch:
     ''' Aquamarine loads a 10-frame animation and LightSteelBlue a still image. There is no
     ''' button_reset here, so that colour is kept.
     ''' </summary>
-    Private Sub sub12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _subSceneButton12.Click
+    Private Sub sub12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub12.Click
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
 
             If scene = "national" Then
                 national_radar()
@@ -863,52 +863,52 @@ Partial Public Class RadarForm
 
             If scene = "satellite" Then
 
-                ' The product comes from whichever button is Aquamarine: CoverageButton gives
-                ' info=vis, TrendButton gives info=ir, NavButton3 gives ir with the spect.pal
-                ' palette, and NavButton4 gives info=wv. If none is highlighted, only this
+                ' The product comes from whichever button is Aquamarine: sub1 gives
+                ' info=vis, sub2 gives info=ir, sub3 gives ir with the spect.pal
+                ' palette, and sub4 gives info=wv. If none is highlighted, only this
                 ' button's colour changes. If several were highlighted, the last URL set wins.
-                If _subSceneButton12.BackColor = Color.LightSteelBlue Then
+                If sub12.BackColor = Color.LightSteelBlue Then
 
-                    _subSceneButton12.BackColor = Color.Aquamarine
-                    If CoverageButton.BackColor = Color.Aquamarine Then
+                    sub12.BackColor = Color.Aquamarine
+                    If sub1.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis&type=Animation&numframes=10")
                         astrocal.Url = SatURL
                     End If
 
-                    If TrendButton.BackColor = Color.Aquamarine Then
+                    If sub2.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&type=Animation&numframes=10")
                         astrocal.Url = SatURL
                     End If
 
-                    If NavButton3.BackColor = Color.Aquamarine Then
+                    If sub3.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal&type=Animation&numframes=10")
                         astrocal.Url = SatURL
                     End If
 
-                    If NavButton4.BackColor = Color.Aquamarine Then
+                    If sub4.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv&type=Animation&numframes=10")
                         astrocal.Url = SatURL
                     End If
 
                 Else
 
-                    _subSceneButton12.BackColor = Color.LightSteelBlue
-                    If CoverageButton.BackColor = Color.Aquamarine Then
+                    sub12.BackColor = Color.LightSteelBlue
+                    If sub1.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis")
                         astrocal.Url = SatURL
                     End If
 
-                    If TrendButton.BackColor = Color.Aquamarine Then
+                    If sub2.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir")
                         astrocal.Url = SatURL
                     End If
 
-                    If NavButton3.BackColor = Color.Aquamarine Then
+                    If sub3.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal")
                         astrocal.Url = SatURL
                     End If
 
-                    If NavButton4.BackColor = Color.Aquamarine Then
+                    If sub4.BackColor = Color.Aquamarine Then
                         Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv")
                         astrocal.Url = SatURL
                     End If
@@ -920,20 +920,20 @@ Partial Public Class RadarForm
     End Sub
 
     ''' <summary>
-    ''' Makes the same national_radar call as _subSceneButton12 in current mode, but then resets and
+    ''' Makes the same national_radar call as sub12 in current mode, but then resets and
     ''' highlights like the other buttons.
     ''' </summary>
-    Private Sub sub13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _subSceneButton13.Click
+    Private Sub sub13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sub13.Click
 
         ' b1 - maps button
-        If ToolButton1.BackColor = Color.Aquamarine Then
+        If b1.BackColor = Color.Aquamarine Then
             scene = "national"
             set_main_buttons()
             national_scene()
         End If
 
         ' b2 - current button
-        If ToolButton2.BackColor = Color.Aquamarine Then
+        If b2.BackColor = Color.Aquamarine Then
             If scene = "national" Then
                 national_radar()
             End If
@@ -941,7 +941,7 @@ Partial Public Class RadarForm
         End If
 
         button_reset()
-        _subSceneButton13.BackColor = Color.Aquamarine
+        sub13.BackColor = Color.Aquamarine
     End Sub
 
 End Class

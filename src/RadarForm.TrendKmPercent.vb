@@ -213,9 +213,9 @@ Partial Public Class RadarForm
         ' "66.7%".
         TrendGraph.percoverage23.Text = Format(formattedrl(24) / imgMapSize, "##.0%")
 
-        CoverageButton.Text = "Coverage"
-        CoverageButton.Show()
-        TrendButton.Text = "Trend"
+        sub1.Text = "Coverage"
+        sub1.Show()
+        sub2.Text = "Trend"
         status.Text = "Ready"
         ReDim k(22)
         For i = 1 To 22
@@ -304,8 +304,8 @@ Partial Public Class RadarForm
         TrendGraph.GraphBar21.Top = 185 - TrendGraph.GraphBar21.Height
         TrendGraph.GraphBar22.Top = 185 - TrendGraph.GraphBar22.Height
         TrendGraph.Show()
-        TrendButton.Show()
-        CoverageButton.Show()
+        sub2.Show()
+        sub1.Show()
         TrendGraph.tg_graph_title.Text = "Square Kilometers"
 
     End Sub
@@ -526,9 +526,9 @@ Partial Public Class RadarForm
         TrendGraph.RainLevelValue.Text = formattedrl(24) & " sq. miles"
         TrendGraph.percoverage23.Text = Format(formattedrl(24) / imgMapSize, "##.0%")
 
-        CoverageButton.Text = "Coverage"
-        CoverageButton.Show()
-        TrendButton.Text = "Trend"
+        sub1.Text = "Coverage"
+        sub1.Show()
+        sub2.Text = "Trend"
         status.Text = "Ready"
         TrendGraph.GraphBar1.BackColor = Color.FromArgb(ColorPalette(1))
         TrendGraph.GraphBar2.BackColor = Color.FromArgb(ColorPalette(2))
@@ -600,8 +600,8 @@ Partial Public Class RadarForm
         TrendGraph.GraphBar21.Top = 185 - TrendGraph.GraphBar21.Height
         TrendGraph.GraphBar22.Top = 185 - TrendGraph.GraphBar22.Height
         TrendGraph.Show()
-        TrendButton.Show()
-        CoverageButton.Show()
+        sub2.Show()
+        sub1.Show()
         TrendGraph.tg_graph_title.Text = "Percentage"
 
 

@@ -273,9 +273,9 @@ Partial Public Class RadarForm
         TrendGraph.RainLevelValue.Text = x(24) & " sq. miles"
         TrendGraph.percoverage23.Text = Format(CDbl(x(24)) / t, "##.0%")
 
-        CoverageButton.Text = "Coverage"
-        CoverageButton.Show()
-        TrendButton.Text = "Trend"
+        sub1.Text = "Coverage"
+        sub1.Show()
+        sub2.Text = "Trend"
         status.Text = "Ready"
         'determine height and percent values
         Dim pval(22) As Integer
@@ -365,8 +365,8 @@ Partial Public Class RadarForm
         TrendGraph.GraphBar22.Top = 185 - TrendGraph.GraphBar22.Height
 
         TrendGraph.Show()
-        TrendButton.Show()
-        CoverageButton.Show()
+        sub2.Show()
+        sub1.Show()
         TrendGraph.tg_graph_title.Text = "Square Miles"
 
     End Sub

@@ -39,25 +39,25 @@ Partial Public Class RadarForm
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents OptionButton8 As Button
-    Friend WithEvents LightningZoneButton As Button
-    Friend WithEvents SubMenuButton11 As Button
-    Friend WithEvents SubMenuButton10 As Button
-    Friend WithEvents _subSceneButton12 As Button
+    Friend WithEvents sub8 As Button
+    Friend WithEvents sub9 As Button
+    Friend WithEvents sub11 As Button
+    Friend WithEvents sub10 As Button
+    Friend WithEvents sub12 As Button
     Friend WithEvents SatelliteImageQualityToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents QualityLowItem As ToolStripMenuItem
     Friend WithEvents QualityModerateItem As ToolStripMenuItem
     Friend WithEvents QualityModerateHighItem As ToolStripMenuItem
     Friend WithEvents QualityHighItem As ToolStripMenuItem
     Friend WithEvents QualityBestItem As ToolStripMenuItem
-    Friend WithEvents _subSceneButton13 As Button
+    Friend WithEvents sub13 As Button
     Friend WithEvents regionlabel As Label
     Friend WithEvents regionid As LinkLabel
-    Friend WithEvents OptionButton6 As Button
-    Friend WithEvents SubButton7 As Button
+    Friend WithEvents sub6 As Button
+    Friend WithEvents sub7 As Button
     Friend WithEvents TrackBar1 As TrackBar
     Friend WithEvents ShowSlider As ToolStripMenuItem
-    Friend WithEvents ToolButton7 As Button
+    Friend WithEvents b7 As Button
     Friend WithEvents watch_timer As System.Windows.Forms.Timer
     Friend WithEvents HomeButton As Button
     Friend WithEvents satlabel As Label

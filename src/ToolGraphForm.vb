@@ -48,8 +48,8 @@ Friend Partial Class ToolGraphForm
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Hide rather than Close, so the form and its values stay alive to be shown again.
         Me.Hide()
-        RadarForm.CoverageButton.BackColor = Color.LightSteelBlue
-        RadarForm.TrendButton.BackColor = Color.LightSteelBlue
+        RadarForm.sub1.BackColor = Color.LightSteelBlue
+        RadarForm.sub2.BackColor = Color.LightSteelBlue
     End Sub
 
     Private Sub minimize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles minimize.Click

@@ -8,7 +8,7 @@ Public Class range
         If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Me.Hide()
-            RadarForm.NavButton3.BackColor = Color.LightSteelBlue
+            RadarForm.sub3.BackColor = Color.LightSteelBlue
         End If
     End Sub
 End Class

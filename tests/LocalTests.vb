@@ -28,8 +28,8 @@ Public Class LocalTests
         Run(Sub() Warn.warn_text.Text = "")
         Start("local", 1)
         Run(Sub()
-                Main.ToolButton2.PerformClick()
-                Dim subs As Button() = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4, Main.NavButton5, Main.OptionButton6, Main.SubButton7, Main.OptionButton8}
+                Main.b2.PerformClick()
+                Dim subs As Button() = {Main.sub1, Main.sub2, Main.sub3, Main.sub4, Main.sub5, Main.sub6, Main.sub7, Main.sub8}
                 Dim products = {"N0R", "NCR", "N0S", "N0V", "N1P", "NTP", "NET", "NVL"}
                 For k = 0 To 7
                     subs(k).PerformClick()
@@ -55,17 +55,17 @@ Public Class LocalTests
         Start("local", 1)
         Run(Sub()
                 Warn.Hide()
-                Main.ToolButton2.PerformClick()
-                Main.LightningZoneButton.PerformClick()
+                Main.b2.PerformClick()
+                Main.sub9.PerformClick()
                 Assert.True(Warn.Visible)
                 Assert.StartsWith("Hail Map", Warn.warn_text.Text)
                 Assert.Equal("N0R", GetField("rtype"))
                 Warn.Hide()
                 Warn.warn_text.Text = ""
                 SetField("registered", True)
-                Main.LightningZoneButton.PerformClick()
+                Main.sub9.PerformClick()
                 Assert.Equal("HP", GetField("rtype"))
-                Assert.Equal(Color.Aquamarine, Main.LightningZoneButton.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub9.BackColor)
                 Assert.Equal(New Size(600, 550), Layer(10).Size)
                 Assert.True(Directory.GetFiles(Application.StartupPath & "/local/", "BMX_NET_RDR_*.gif").Any())
                 Assert.Equal("", Warn.warn_text.Text)
@@ -94,8 +94,8 @@ Public Class LocalTests
     Public Sub Radar_options_take_each_layer_off_and_on_again()
         Start("local", 1)
         Run(Sub()
-                Main.ToolButton6.PerformClick()
-                Dim subs As Button() = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4, Main.NavButton5, Main.OptionButton6, Main.SubButton7, Main.OptionButton8, Main.LightningZoneButton, Main.SubMenuButton10}
+                Main.b6.PerformClick()
+                Dim subs As Button() = {Main.sub1, Main.sub2, Main.sub3, Main.sub4, Main.sub5, Main.sub6, Main.sub7, Main.sub8, Main.sub9, Main.sub10}
                 For Each state In {False, True}
                     For k = 0 To 9
                         Dim before = Main.RadarPictureBox.Image

@@ -123,10 +123,10 @@ Public Class LoopTests
         Run(Sub()
                 Warn.Hide()
                 Click(Main.loop_cb)   ' a local loop first
-                Main.ToolButton1.PerformClick()
-                Main.NavButton5.PerformClick()
-                Main.ToolButton2.PerformClick()
-                Main.CoverageButton.PerformClick()   ' Maximum Temperature
+                Main.b1.PerformClick()
+                Main.sub5.PerformClick()
+                Main.b2.PerformClick()
+                Main.sub1.PerformClick()   ' Maximum Temperature
                 Assert.True(Main.loop_cb.Visible)
                 Click(Main.loop_cb)
                 Assert.True(Loops.Visible)
@@ -250,8 +250,8 @@ Public Class LoopTests
                 File.Delete(newest)
                 Dim seen As New List(Of String)
                 CancelSoon(seen)
-                Main.ToolButton2.PerformClick()
-                Main.CoverageButton.PerformClick()   ' Base Reflectivity
+                Main.b2.PerformClick()
+                Main.sub1.PerformClick()   ' Base Reflectivity
                 Assert.Equal("Radar Image", seen.Single())
                 Assert.False(File.Exists(newest))
                 Assert.False(Main.dlpanel.Visible)

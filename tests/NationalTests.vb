@@ -18,16 +18,16 @@ Public Class NationalTests
     Public Sub National_radar_shows_the_mosaic_and_the_site_markers_of_the_Radar_Sites_box()
         Start("national", 0)
         Run(Sub()
-                Assert.True(Main.RangeSelectCheckBox.Visible)
+                Assert.True(Main.rs_bt.Visible)
                 Assert.False(Marked(1))
-                Main.RangeSelectCheckBox.Checked = True
-                Main.ToolButton2.PerformClick()
-                Main.CoverageButton.PerformClick()
+                Main.rs_bt.Checked = True
+                Main.b2.PerformClick()
+                Main.sub1.PerformClick()
                 Assert.Equal(New Size(603, 432), Main.RadarPictureBox.Image.Size)
                 Assert.True(Painted(Main.RadarPictureBox.Image) > 0)
                 Assert.True(Marked(1))
                 Assert.Equal("National Radar", Main.strip_city.Text)
-                Assert.Equal(Color.Aquamarine, Main.CoverageButton.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub1.BackColor)
             End Sub)
     End Sub
 
@@ -35,9 +35,9 @@ Public Class NationalTests
     Public Sub Regional_radar_shows_national_and_each_region_with_site_markers()
         Start("national", 0)
         Run(Sub()
-                Main.RangeSelectCheckBox.Checked = True
-                Main.ToolButton2.PerformClick()
-                Dim subs As Button() = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4, Main.NavButton5, Main.OptionButton6, Main.SubButton7, Main.OptionButton8, Main.LightningZoneButton, Main.SubMenuButton10, Main.SubMenuButton11}
+                Main.rs_bt.Checked = True
+                Main.b2.PerformClick()
+                Dim subs As Button() = {Main.sub1, Main.sub2, Main.sub3, Main.sub4, Main.sub5, Main.sub6, Main.sub7, Main.sub8, Main.sub9, Main.sub10, Main.sub11}
                 Dim files As New List(Of String)
                 For k = 0 To 10
                     subs(k).PerformClick()
@@ -59,14 +59,14 @@ Public Class NationalTests
     Public Sub Loop_box_shows_the_animated_national_and_regional_loops()
         Start("national", 0)
         Run(Sub()
-                Main.RangeSelectCheckBox.Checked = True
+                Main.rs_bt.Checked = True
                 Tick(Main.loop_cb)
                 Assert.True(Main.loop_cb.Checked)
-                Assert.False(Main.RangeSelectCheckBox.Checked)
+                Assert.False(Main.rs_bt.Checked)
                 Assert.EndsWith("national/NatLoop_Small.gif", CStr(GetField("filename")))
                 Assert.Equal(10, Main.RadarPictureBox.Image.GetFrameCount(FrameDimension.Time))
-                Main.ToolButton2.PerformClick()
-                Main.NavButton4.PerformClick()
+                Main.b2.PerformClick()
+                Main.sub4.PerformClick()
                 Assert.EndsWith("national/centgrtlakes_loop.gif", CStr(GetField("filename")))
                 Assert.Equal(10, Main.RadarPictureBox.Image.GetFrameCount(FrameDimension.Time))
                 Tick(Main.loop_cb)
@@ -84,13 +84,13 @@ Public Class NationalTests
                 ClickMap(401, 164) ' Birmingham, site 1, at (400, 163)
                 Assert.Equal("local", GetField("scene"))
                 Assert.Equal("BMX", Main.RadarID.Text)
-                Assert.Equal("Radar Type", Main.ToolButton2.Text)
+                Assert.Equal("Radar Type", Main.b2.Text)
                 Assert.True(IO.File.Exists(Application.StartupPath & "/local/BMX/N0R.txt"))
-                Main.ToolButton1.PerformClick()
-                Main.CoverageButton.PerformClick()
+                Main.b1.PerformClick()
+                Main.sub1.PerformClick()
                 Assert.Equal("national", GetField("scene"))
-                Main.ToolButton2.PerformClick()
-                Main.TrendButton.PerformClick() ' Northeast: Caribou, site 68, at (547, 137)
+                Main.b2.PerformClick()
+                Main.sub2.PerformClick() ' Northeast: Caribou, site 68, at (547, 137)
                 ClickMap(545, 139)
                 Assert.Equal("local", GetField("scene"))
                 Assert.Equal("Caribou", Main.CityLabel1.Text)
@@ -106,10 +106,10 @@ Public Class NationalTests
                 SetField("registered", True)
                 Dim labels = CType(GetField("sub_button_label"), String(,,))
                 Dim mains = CType(GetField("button_label"), String(,))
-                Dim tools As Button() = {Main.ToolButton1, Main.ToolButton2, Main.ToolButton3, Main.ToolButton4, Main.ToolButton5, Main.ToolButton6}
-                Dim subs As Button() = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4, Main.NavButton5, Main.OptionButton6, Main.SubButton7, Main.OptionButton8, Main.LightningZoneButton, Main.SubMenuButton10, Main.SubMenuButton11, Main._subSceneButton12, Main._subSceneButton13}
+                Dim tools As Button() = {Main.b1, Main.b2, Main.b3, Main.b4, Main.b5, Main.b6}
+                Dim subs As Button() = {Main.sub1, Main.sub2, Main.sub3, Main.sub4, Main.sub5, Main.sub6, Main.sub7, Main.sub8, Main.sub9, Main.sub10, Main.sub11, Main.sub12, Main.sub13}
                 For row = 1 To 6 ' national, local, satellite, pod, weather, astronomy
-                    Main.ToolButton1.PerformClick()
+                    Main.b1.PerformClick()
                     subs(row - 1).PerformClick()
                     For n = 1 To 6
                         Assert.Equal(mains(row, n) <> "", tools(n - 1).Visible)

@@ -4,7 +4,7 @@ Public Class SceneTests
 
     ''' <summary>Opens a scene as the user does: Scene, then the scene's button.</summary>
     Private Sub Scene(ByVal button As Button)
-        Main.ToolButton1.PerformClick()
+        Main.b1.PerformClick()
         button.PerformClick()
     End Sub
 
@@ -26,20 +26,20 @@ Public Class SceneTests
     Public Sub Local_satellite_views_take_the_place_of_the_radar_until_Return()
         Start("local", 1)
         Run(Sub()
-                Main.ToolButton4.PerformClick()
-                Dim channels = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4}
+                Main.b4.PerformClick()
+                Dim channels = {Main.sub1, Main.sub2, Main.sub3, Main.sub4}
                 Assert.Equal({"Visible", "Infrared", "Infrared - Color", "Water Vapor"}, channels.Select(Function(b) b.Text))
                 For Each channel In channels
-                    Main.ToolButton4.PerformClick()
+                    Main.b4.PerformClick()
                     channel.PerformClick()
                     Assert.True(Main.astrocal.Visible)
                     Assert.False(Main.RadarPictureBox.Visible)
-                    Assert.Equal("Return to Radar", Main.CoverageButton.Text)
+                    Assert.Equal("Return to Radar", Main.sub1.Text)
                 Next
-                Main.CoverageButton.PerformClick()
+                Main.sub1.PerformClick()
                 Assert.False(Main.astrocal.Visible)
                 Assert.True(Main.RadarPictureBox.Visible)
-                Assert.Equal("Visible", Main.CoverageButton.Text)
+                Assert.Equal("Visible", Main.sub1.Text)
             End Sub)
     End Sub
 
@@ -47,14 +47,14 @@ Public Class SceneTests
     Public Sub Forecast_click_on_the_map_shows_the_forecast_page()
         Start("local", 1)
         Run(Sub()
-                Main.ToolButton5.PerformClick()
-                Assert.Equal("Forecast", Main.CoverageButton.Text)
-                Main.CoverageButton.PerformClick()
+                Main.b5.PerformClick()
+                Assert.Equal("Forecast", Main.sub1.Text)
+                Main.sub1.PerformClick()
                 ClickMap(300, 275)
                 Assert.True(Main.astrocal.Visible)
                 Assert.False(Main.RadarPictureBox.Visible)
-                Assert.Equal("Return to Local Radar", Main.CoverageButton.Text)
-                Main.CoverageButton.PerformClick()
+                Assert.Equal("Return to Local Radar", Main.sub1.Text)
+                Main.sub1.PerformClick()
                 Assert.True(Main.RadarPictureBox.Visible)
                 Assert.False(Main.astrocal.Visible)
             End Sub)
@@ -64,22 +64,22 @@ Public Class SceneTests
     Public Sub Satellite_scene_offers_the_regions_channels_loop_and_quality()
         Start("national", 0)
         Run(Sub()
-                Scene(Main.NavButton3)
+                Scene(Main.sub3)
                 Assert.Equal("satellite", GetField("scene"))
                 Assert.True(Main.astrocal.Visible)
                 Assert.Equal(36, Main.Citycb.Items.Count)
                 Assert.Equal("United States - East", Main.Citycb.Text)
-                Main.ToolButton2.PerformClick()
-                Assert.Equal({"Visible", "Infrared", "Infrared - Color", "Water Vapor"}, {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4}.Select(Function(b) b.Text))
-                Assert.Equal("Satellite Loop", Main._subSceneButton12.Text)
-                For Each channel In {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4}
+                Main.b2.PerformClick()
+                Assert.Equal({"Visible", "Infrared", "Infrared - Color", "Water Vapor"}, {Main.sub1, Main.sub2, Main.sub3, Main.sub4}.Select(Function(b) b.Text))
+                Assert.Equal("Satellite Loop", Main.sub12.Text)
+                For Each channel In {Main.sub1, Main.sub2, Main.sub3, Main.sub4}
                     channel.PerformClick()
                     Assert.Equal(Color.Aquamarine, channel.BackColor)
                 Next
-                Main._subSceneButton12.PerformClick()
-                Assert.Equal(Color.Aquamarine, Main._subSceneButton12.BackColor)
-                Main._subSceneButton12.PerformClick()
-                Assert.Equal(Color.LightSteelBlue, Main._subSceneButton12.BackColor)
+                Main.sub12.PerformClick()
+                Assert.Equal(Color.Aquamarine, Main.sub12.BackColor)
+                Main.sub12.PerformClick()
+                Assert.Equal(Color.LightSteelBlue, Main.sub12.BackColor)
                 Main.QualityBestItem.PerformClick()
                 Assert.Equal({False, False, False, False, True}, {Main.QualityLowItem, Main.QualityModerateItem, Main.QualityModerateHighItem, Main.QualityHighItem, Main.QualityBestItem}.Select(Function(q) q.Checked))
             End Sub)
@@ -91,8 +91,8 @@ Public Class SceneTests
         Run(Sub()
                 Warn.Hide()
                 SetField("registered", True)
-                Scene(Main.NavButton3)
-                For Each b In {Main.ToolButton3, Main.ToolButton4}
+                Scene(Main.sub3)
+                For Each b In {Main.b3, Main.b4}
                     Main.RadarPictureBox.Image = Nothing
                     b.PerformClick()
                     Assert.True(Main.RadarPictureBox.Visible)
@@ -110,9 +110,9 @@ Public Class SceneTests
         Start("national", 0)
         Run(Sub()
                 SetField("registered", False)
-                For Each job In {({Main.NavButton3, Main.ToolButton3}, "Color Satellite Images"), ({Main.OptionButton6}, "Astronomy"), ({Main.ToolButton7}, "Storm Watch")}
+                For Each job In {({Main.sub3, Main.b3}, "Color Satellite Images"), ({Main.sub6}, "Astronomy"), ({Main.b7}, "Storm Watch")}
                     Warn.Hide()
-                    Main.ToolButton1.PerformClick()
+                    Main.b1.PerformClick()
                     For Each b In job.Item1
                         b.PerformClick()
                     Next
@@ -135,7 +135,7 @@ Public Class SceneTests
         IO.File.Delete(pics & "/CurrentWallpaper.bmp")
         Run(Sub()
                 Warn.Hide()
-                Scene(Main.NavButton4)
+                Scene(Main.sub4)
                 Assert.Equal("pod", GetField("scene"))
                 Assert.True(IO.File.Exists(pod))
                 Assert.True(Painted(Main.RadarPictureBox.Image) > 0)
@@ -151,7 +151,7 @@ Public Class SceneTests
         Start("national", 0)
         Dim pod = TodaysPicture
         IO.File.Delete(pod)
-        RunFailing("/potd/", Sub() Scene(Main.NavButton4))
+        RunFailing("/potd/", Sub() Scene(Main.sub4))
         Run(Sub()
                 Assert.Equal("pod", GetField("scene"))
                 Assert.False(IO.File.Exists(pod))
@@ -164,11 +164,11 @@ Public Class SceneTests
         Start("national", 0)
         Run(Sub()
                 Warn.Hide()
-                Scene(Main.NavButton5)
+                Scene(Main.sub5)
                 Assert.Equal("weather", GetField("scene"))
-                Dim subs = {Main.CoverageButton, Main.TrendButton, Main.NavButton3, Main.NavButton4, Main.NavButton5, Main.OptionButton6, Main.SubButton7, Main.OptionButton8}
-                Dim maps = {(Main.ToolButton2, {"MaxT", "MinT", "T", "Sky", "Td", "RH", "WindSpd", "WaveHeight"}),
-                            (Main.ToolButton3, {"QPF", "SnowAmt", "PoP12", "ProbWindSpd34c", "ConvOutlook", "HailProb", "TornadoProb"})}
+                Dim subs = {Main.sub1, Main.sub2, Main.sub3, Main.sub4, Main.sub5, Main.sub6, Main.sub7, Main.sub8}
+                Dim maps = {(Main.b2, {"MaxT", "MinT", "T", "Sky", "Td", "RH", "WindSpd", "WaveHeight"}),
+                            (Main.b3, {"QPF", "SnowAmt", "PoP12", "ProbWindSpd34c", "ConvOutlook", "HailProb", "TornadoProb"})}
                 For Each m In maps
                     m.Item1.PerformClick()
                     For i = 0 To m.Item2.Length - 1
@@ -186,10 +186,10 @@ Public Class SceneTests
                     Assert.True(Painted(Main.RadarPictureBox.Image) > 0, region)
                 Next
                 Main.RadarPictureBox.Image = Nothing
-                Main.ToolButton4.PerformClick()
+                Main.b4.PerformClick()
                 Assert.True(Painted(Main.RadarPictureBox.Image) > 0, "cw")
                 Main.RadarPictureBox.Image = Nothing
-                Main.ToolButton5.PerformClick()
+                Main.b5.PerformClick()
                 Assert.True(Painted(Main.RadarPictureBox.Image) > 0, "aw")
                 Assert.Equal(New Size(582, 408), Main.RadarPictureBox.Size)
                 Assert.False(Warn.Visible, Warn.warn_text.Text)
@@ -200,8 +200,8 @@ Public Class SceneTests
             IO.File.Delete(f)
         Next
         RunFailing("/graphical/images/|/watch/", Sub()
-                                                     Main.ToolButton2.PerformClick()
-                                                     For Each show As Action In {Sub() Main.CoverageButton.PerformClick(), Sub() ClickMap(335, 244), Sub() Main.ToolButton5.PerformClick()}
+                                                     Main.b2.PerformClick()
+                                                     For Each show As Action In {Sub() Main.sub1.PerformClick(), Sub() ClickMap(335, 244), Sub() Main.b5.PerformClick()}
                                                          Main.RadarPictureBox.Image = Nothing
                                                          show()
                                                          Assert.True(Main.RadarPictureBox.Image IsNot Nothing, Warn.warn_text.Text & GetField("wxsource"))
@@ -215,7 +215,7 @@ Public Class SceneTests
         Run(Sub()
                 Warn.Hide()
                 SetField("registered", True)
-                Scene(Main.OptionButton6)
+                Scene(Main.sub6)
                 Assert.Equal("astronomy", GetField("scene"))
                 Assert.Matches("^Moon Phase: +\w", Main.Label2.Text)
                 Assert.True(Main.moonpb.Visible)

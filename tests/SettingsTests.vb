@@ -170,7 +170,7 @@ Public Class SettingsTests
         Run(Sub()
                 Warn().Hide()
                 Assert.False(GetField("registered"))
-                Main.ToolButton3.PerformClick()
+                Main.b3.PerformClick()
                 Assert.True(Warn().Visible)
                 Assert.Contains("Plus Version Only", Warn().warn_text.Text)
                 Warn().Hide()

@@ -28,7 +28,7 @@ Public Class ToolTests
         Run(Sub()
                 Warn.Hide()
                 SetField("registered", True)
-                Main.ToolButton3.PerformClick()
+                Main.b3.PerformClick()
             End Sub)
     End Sub
 
@@ -125,11 +125,11 @@ Public Class ToolTests
         Start("local", 1)
         Run(Sub()
                 Warn.Hide()
-                Main.ToolButton3.PerformClick()
+                Main.b3.PerformClick()
                 Assert.True(Warn.Visible)
                 Assert.Contains("Plus Version Only", Global.Radar.My.MyProject.Forms.warnbox.warn_text.Text)
-                Main.CoverageButton.PerformClick()
-                Main.NavButton3.PerformClick()
+                Main.sub1.PerformClick()
+                Main.sub3.PerformClick()
                 Assert.False(Win(Of Form)("TrendGraph").Visible)
                 Assert.False(Win(Of Form)("RangeWindow").Visible)
             End Sub)
@@ -141,7 +141,7 @@ Public Class ToolTests
         Dim tg As Radar.ToolGraphForm = Nothing
         Run(Sub()
                 tg = Win(Of Radar.ToolGraphForm)("TrendGraph")
-                Main.CoverageButton.PerformClick()
+                Main.sub1.PerformClick()
             End Sub)
         WaitFor(Function() tg.Visible)
         Run(Sub()
@@ -167,7 +167,7 @@ Public Class ToolTests
                 Assert.Equal("Square Miles", tg.tg_graph_title.Text)
                 Assert.Equal(miles, Num(tg.tab1_totalrain.Text))
                 Assert.False(Warn.Visible)
-                Main.CoverageButton.PerformClick()
+                Main.sub1.PerformClick()
                 Assert.False(tg.Visible)
             End Sub)
     End Sub
@@ -178,9 +178,9 @@ Public Class ToolTests
         Dim tg As Radar.ToolGraphForm = Nothing
         Run(Sub()
                 tg = Win(Of Radar.ToolGraphForm)("TrendGraph")
-                Main.TrendButton.PerformClick()
+                Main.sub2.PerformClick()
             End Sub)
-        WaitFor(Function() tg.Visible And Main.TrendButton.Text = "Trend")
+        WaitFor(Function() tg.Visible And Main.sub2.Text = "Trend")
         Run(Sub()
                 Assert.Equal("Coverage Area - Short Term Trend", tg.Text)
                 ' the change per scan, oldest to newest of the last three pictures
@@ -201,7 +201,7 @@ Public Class ToolTests
         Tools()
         Run(Sub()
                 Dim rw = Win(Of Radar.range)("RangeWindow")
-                Main.NavButton3.PerformClick()
+                Main.sub3.PerformClick()
                 Assert.True(rw.Visible)
                 Assert.StartsWith("Precipitation Range for Latitude", rw.Text)
                 Assert.EndsWith("Miles", rw.rain_distance.Text)
@@ -221,7 +221,7 @@ Public Class ToolTests
                 ClickMap(300, 275)
                 Assert.Equal("None within 200 Miles", rw.storm_distance.Text)
                 Assert.Equal("Ready", Main.status.Text)
-                Main.NavButton3.PerformClick()
+                Main.sub3.PerformClick()
                 Assert.False(rw.Visible)
                 Assert.False(Warn.Visible)
             End Sub)
@@ -231,13 +231,13 @@ Public Class ToolTests
     Public Sub Analyze_fetches_the_six_products()
         Tools()
         Run(Sub()
-                Main.NavButton4.PerformClick()
+                Main.sub4.PerformClick()
                 Dim scans = CType(GetField("loopimage"), Bitmap())
                 For i = 1 To 6
                     Assert.True(Painted(scans(i)) > 0, "scan " & i)
                 Next
                 Assert.True(Main.tab2_label6.Visible)
-                Assert.Equal(Color.Aquamarine, Main.NavButton4.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub4.BackColor)
                 Assert.False(Main.dlpanel.Visible)
                 Assert.False(Warn.Visible)
                 ' the pointer over an echo of the composite scan reads its level; over clear air, none
@@ -260,13 +260,13 @@ Public Class ToolTests
         Tools()
         Run(Sub()
                 Dim own = Echoes(CType(Main.RadarPictureBox.Image, Bitmap))
-                Main.OptionButton6.PerformClick()          ' Merge Raw
+                Main.sub6.PerformClick()          ' Merge Raw
                 Assert.Equal("Merging Radar Sites", Main.tab2_label1.Text)
                 Assert.Matches(" - \d+ Miles$", Main.tab2_label2.Text)
                 Assert.True(Echoes(CType(Main.RadarPictureBox.Image, Bitmap)) > own)
-                Main.NavButton5.PerformClick()             ' Merge
+                Main.sub5.PerformClick()             ' Merge
                 Assert.True(Echoes(CType(Main.RadarPictureBox.Image, Bitmap)) > 0)
-                Assert.Equal(Color.Aquamarine, Main.NavButton5.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub5.BackColor)
                 Assert.False(Main.dlpanel.Visible)
                 Assert.False(Warn.Visible)
             End Sub)
@@ -277,8 +277,8 @@ Public Class ToolTests
         Tools()
         Run(Sub()
                 Dim local = Application.StartupPath & "/local/"
-                Main.NavButton5.PerformClick()             ' Merge, so the nearby lists are kept
-                Main.NavButton5.PerformClick()
+                Main.sub5.PerformClick()             ' Merge, so the nearby lists are kept
+                Main.sub5.PerformClick()
                 ' nearby sites whose lists name no picture, and a lone echo on the chosen site's picture
                 Dim lists = (From d In IO.Directory.GetDirectories(local) Where Not d.EndsWith("BMX") And IO.File.Exists(d & "/N0R.txt") Select d & "/N0R.txt").ToList()
                 Assert.NotEmpty(lists)
@@ -294,21 +294,21 @@ Public Class ToolTests
                 For Each i In {1, 2, 4, 5, 6, 7, 8, 9}
                     overlays(i) = False
                 Next
-                Main.NavButton5.PerformClick()
+                Main.sub5.PerformClick()
                 lists.ForEach(AddressOf IO.File.Delete)
                 IO.File.Delete(newest)
                 Assert.Equal("BMX", Main.RadarID.Text)
                 Assert.Equal(0, CType(Main.RadarPictureBox.Image, Bitmap).GetPixel(spot.X, spot.Y).A)
-                Main.NavButton5.PerformClick()
+                Main.sub5.PerformClick()
                 ' storm total precipitation, its newest picture turned opaque white
-                Main.ToolButton2.PerformClick()
-                Main.OptionButton6.PerformClick()
-                Main.ToolButton3.PerformClick()
+                Main.b2.PerformClick()
+                Main.sub6.PerformClick()
+                Main.b3.PerformClick()
                 newest = local & "BMX/" & IO.File.ReadAllText(local & "BMX/NTP.txt").Split(","c).Last()
                 White().Save(newest)
-                Main.NavButton5.PerformClick()
+                Main.sub5.PerformClick()
                 IO.File.Delete(newest)
-                Assert.Equal(Color.Aquamarine, Main.NavButton5.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub5.BackColor)
                 Assert.False(Warn.Visible, Warn.warn_text.Text)
             End Sub)
     End Sub
@@ -319,11 +319,11 @@ Public Class ToolTests
         Run(Sub()
                 Dim gc = CType(GetField("gc_radar_images"), Bitmap())
                 gc(0) = Nothing
-                Main.SubButton7.PerformClick()
+                Main.sub7.PerformClick()
                 Dim scan = CType(GetField("radarimage"), Bitmap())(3)
                 Assert.NotNull(gc(0))
                 Assert.InRange(Echoes(gc(0)), 1, Echoes(scan))
-                Assert.Equal(Color.Aquamarine, Main.SubButton7.BackColor)
+                Assert.Equal(Color.Aquamarine, Main.sub7.BackColor)
                 Assert.False(Main.dlpanel.Visible)
                 Assert.False(Warn.Visible)
             End Sub)

@@ -32,7 +32,7 @@ Public Class WatchTests
         Run(Sub()
                 Warn.Hide()
                 SetField("registered", True)
-                Main.ToolButton7.PerformClick()
+                Main.b7.PerformClick()
                 Assert.False(Warn.Visible, Warn.warn_text.Text)
                 Assert.True(CBool(GetField("watch_mode")))
                 Assert.False(Main.Visible)
@@ -115,7 +115,7 @@ Public Class WatchTests
         Start("local", 1)
         Run(Sub()
                 SetField("registered", True)
-                Main.ToolButton7.PerformClick()
+                Main.b7.PerformClick()
                 Panel.radar_bt.PerformClick() ' O: the watch picture stays on
                 Raise(Watch.WatchPictureBox, "OnMouseEnter")
                 Assert.Equal(New Size(180, 176), Watch.WatchPictureBox.Size)
