@@ -112,18 +112,18 @@ Partial Public Class RadarForm
         Dim files() As String
         Dim file As String
         Dim targetdirectory As String
-        Dim goHour As Integer
+        Dim goMonth As Integer
         Dim goDay As Integer
         Dim goYear As Integer
         Dim sysDate As Date
         sysDate = Date.UtcNow
-        goHour = DatePart(DateInterval.Month, sysDate)
+        goMonth = DatePart(DateInterval.Month, sysDate)
         goDay = DatePart(DateInterval.Day, sysDate)
         goYear = DatePart(DateInterval.Year, sysDate)
         ' The kept name is month_day_year.jpg with no zero padding, taken from the UTC date, so it
         ' can differ from the local calendar day. It uses the same path + "pod/" prefix as the
         ' GetFiles call below, so the string comparison matches the returned path exactly.
-        targetdirectory = path + "pod/" + Convert.ToString(goHour) + "_" + Convert.ToString(goDay) + _
+        targetdirectory = path + "pod/" + Convert.ToString(goMonth) + "_" + Convert.ToString(goDay) + _
             "_" + Convert.ToString(goYear) + ".jpg"
         ' Every file in pod/ except today's photo is deleted.
         files = Directory.GetFiles(path + "pod/")
@@ -201,18 +201,18 @@ Partial Public Class RadarForm
     ''' style is set, then the wallpaper is applied. It returns False at the first step that throws.
     ''' </summary>
     Public Shared Function SetDesktopWallpaper(ByVal ImagePath As String, Optional ByVal NewImageName As String = "CurrentWallpaper.bmp", Optional ByVal Style As WallpaperStyle = WallpaperStyle.Stretch) As Boolean
-        Dim mvarNewImageFile As String = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures) + "/" + NewImageName
+        Dim wallpaper_file As String = Environment.GetFolderPath(Environment.SpecialFolder.MyPictures) + "/" + NewImageName
         ' The previous copy is removed first; if it cannot be deleted, nothing else is changed.
-        If System.IO.File.Exists(mvarNewImageFile) Then
+        If System.IO.File.Exists(wallpaper_file) Then
             Try
-                System.IO.File.Delete(mvarNewImageFile)
+                System.IO.File.Delete(wallpaper_file)
             Catch Except As Exception
                 Return False
             End Try
         End If
         Try
             Dim wallpaperimage As System.Drawing.Image = System.Drawing.Image.FromFile(ImagePath)
-            wallpaperimage.Save(mvarNewImageFile, System.Drawing.Imaging.ImageFormat.Bmp)
+            wallpaperimage.Save(wallpaper_file, System.Drawing.Imaging.ImageFormat.Bmp)
             wallpaperimage.Dispose()
         Catch Except As Exception
             Return False
@@ -238,9 +238,8 @@ Partial Public Class RadarForm
             Return False
         End Try
         Try
-            ' The last argument 3 combines SPIF_UPDATEINIFILE and SPIF_SENDCHANGE, so the setting
-            ' is stored in the user profile and other windows are notified.
-            SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, mvarNewImageFile, 3)
+            ' The setting is stored in the user profile and other windows are notified.
+            SystemParametersInfo(SPI_SETDESKWALLPAPER, 0, wallpaper_file, SPIF_UPDATEINIFILE Or SPIF_SENDWININICHANGE)
         Catch Except As Exception
             Return False
         End Try
@@ -252,7 +251,7 @@ Partial Public Class RadarForm
             drawloop()
         End If
         If scene = "weather" Then
-            weathertimer_Tick()
+            show_weather_frame()
         End If
     End Sub
 
@@ -307,7 +306,7 @@ Partial Public Class RadarForm
             ' temploop now holds the index of the last file name read, not the count.
             temploop = temploop - 1
             ' Index 0 is blanked, so the reload below starts at index 1.
-            loopfile(0) = ""  ' bug in code leaves first value populated
+            loopfile(0) = ""
             scans = 0
             ' numbertoloop is clamped to the number of entries in the list, so the window below
             ' starts at index 1 or later.
@@ -395,7 +394,7 @@ Partial Public Class RadarForm
                                 End While
                             End Using
                             temploop = temploop - 1
-                            loopfile(0) = ""  ' bug in code leaves first value populated
+                            loopfile(0) = ""
                             ' numbertoloop is clamped to the number of entries in the new list so
                             ' the slider value stays within its new Maximum.
                             If numbertoloop > temploop Then

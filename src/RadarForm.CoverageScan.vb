@@ -238,7 +238,6 @@ Partial Public Class RadarForm
         End If
     End Sub
     Private Function map_square_miles() As Double
-        Dim pi As Double = 3.1415926535897931
         ' Earth radius in miles; the result is map width times map height in square miles.
         Dim R As Double = 3961
         Dim dLat1 As Double
@@ -255,20 +254,20 @@ Partial Public Class RadarForm
 
         ' The image width of 600 pixels times PixelSizes, in degrees per pixel, gives the
         ' longitude span; at 0.01 degrees per pixel that is 6 degrees.
-        dLong1 = (((600 * PixelSizes(RadarIndex)) + lon(RadarIndex)) * pi / 180)
-        dLong2 = (lon(RadarIndex) * pi / 180)
+        dLong1 = (((600 * PixelSizes(RadarIndex)) + lon(RadarIndex)) * Math.PI / 180)
+        dLong2 = (lon(RadarIndex) * Math.PI / 180)
         dLong = System.Math.Abs(dLong2) - System.Math.Abs(dLong1)
         dLat = 0
         ' The width is taken across the middle of the map, 275 pixels south of its top edge.
-        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
+        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * Math.PI / 180)
         dLat2 = dLat1
 
         a = (Math.Sin(dLat / 2) ^ 2) + Math.Cos(dLat1) * Math.Cos(dLat2) * (Math.Sin(dLong / 2) ^ 2)
         c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
         dDistanceX = R * c
         ' The height of 550 pixels runs south, so the latitude offset is negative.
-        dLat1 = (((-550 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
-        dLat2 = (lat(RadarIndex) * pi / 180)
+        dLat1 = (((-550 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * Math.PI / 180)
+        dLat2 = (lat(RadarIndex) * Math.PI / 180)
         dLong = 0
         dLat = System.Math.Abs(dLat2) - System.Math.Abs(dLat1)
 
@@ -279,7 +278,6 @@ Partial Public Class RadarForm
 
     End Function
     Private Function map_square_km() As Double
-        Dim pi As Double = 3.1415926535897931
         ' 6374.611584 is 3961 × 1.609344, the same radius in kilometres, so this result is
         ' map_square_miles × 1.609344², about 2.59 times larger.
         Dim R As Double = 6374.611584
@@ -294,19 +292,19 @@ Partial Public Class RadarForm
         ' Same rule as in map_square_miles; this also overwrites the RadarIndex field.
         RadarIndex = Convert.ToInt16((RadarIDNum.Text))
 
-        dLong1 = (((600 * PixelSizes(RadarIndex)) + lon(RadarIndex)) * pi / 180)
-        dLong2 = (lon(RadarIndex) * pi / 180)
+        dLong1 = (((600 * PixelSizes(RadarIndex)) + lon(RadarIndex)) * Math.PI / 180)
+        dLong2 = (lon(RadarIndex) * Math.PI / 180)
         dLong = System.Math.Abs(dLong2) - System.Math.Abs(dLong1)
         dLat = 0
         ' The width is taken across the middle of the map, 275 pixels south of its top edge.
-        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
+        dLat1 = (((-275 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * Math.PI / 180)
         dLat2 = dLat1
 
         a = (Math.Sin(dLat / 2) ^ 2) + Math.Cos(dLat1) * Math.Cos(dLat2) * (Math.Sin(dLong / 2) ^ 2)
         c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
         dDistanceX = R * c
-        dLat1 = (((-550 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * pi / 180)
-        dLat2 = (lat(RadarIndex) * pi / 180)
+        dLat1 = (((-550 * PixelSizes(RadarIndex)) + lat(RadarIndex)) * Math.PI / 180)
+        dLat2 = (lat(RadarIndex) * Math.PI / 180)
         dLong = 0
         dLat = System.Math.Abs(dLat2) - System.Math.Abs(dLat1)
 

@@ -289,16 +289,15 @@ Partial Public Class RadarForm
                 Dim month As Integer = Convert.ToInt16(Mid(loopfile(i), 9, 2))
                 Dim day As Integer = Convert.ToInt16(Mid(loopfile(i), 11, 2))
                 Dim hour As Integer = Convert.ToInt16(Mid(loopfile(i), 14, 2))
-                ' Positions 16 and 17 are passed as the minutes argument of the Date.
-                Dim second As Integer = Convert.ToInt16(Mid(loopfile(i), 16, 2))
-                Dim date2 As New Date(year, month, day, hour, second, 0)
+                Dim minute As Integer = Convert.ToInt16(Mid(loopfile(i), 16, 2))
+                Dim date2 As New Date(year, month, day, hour, minute, 0)
 
                 Dim year1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 5, 4))
                 Dim month1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 9, 2))
                 Dim day1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 11, 2))
                 Dim hour1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 14, 2))
-                Dim second1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 16, 2))
-                Dim date1 As New Date(year1, month1, day1, hour1, second1, 0)
+                Dim minute1 As Integer = Convert.ToInt16(Mid(loopfile(i - 1), 16, 2))
+                Dim date1 As New Date(year1, month1, day1, hour1, minute1, 0)
                 timediff1 = timediff1 + date2.Subtract(date1)
             Next
 
@@ -320,13 +319,13 @@ Partial Public Class RadarForm
 
         If scene = "national" Then
             Dim redBrush As New SolidBrush(Color.Red)
-            Dim orangeBrush As New SolidBrush(Color.DarkGray)
+            Dim grayBrush As New SolidBrush(Color.DarkGray)
             ' Site arrays are indexed from 1 to 157, and index 0 is not drawn.
             For RadarIndex = 1 To 157
                 ' Marks drawn through CreateGraphics are not kept, so they disappear when the
                 ' picture box repaints.
                 Dim graphic2 As Graphics = RadarPictureBox.CreateGraphics
-                graphic2.FillEllipse(orangeBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset), CInt(RadarSiteY(RadarIndex) - butrange * offset), butrange, butrange))
+                graphic2.FillEllipse(grayBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset), CInt(RadarSiteY(RadarIndex) - butrange * offset), butrange, butrange))
                 ' The red disc is inset 1 pixel from the gray one, and its diameter is butrange *
                 ' offset.
                 graphic2.FillEllipse(redBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset + 1), CInt(RadarSiteY(RadarIndex) - butrange * offset + 1), CInt(butrange * offset), CInt(butrange * offset)))
@@ -334,7 +333,7 @@ Partial Public Class RadarForm
                 graphic2.Dispose()
             Next
             redBrush.Dispose()
-            orangeBrush.Dispose()
+            grayBrush.Dispose()
         End If
         If scene = "local" Then
             Dim myimage As New Bitmap(600, 550)

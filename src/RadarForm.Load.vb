@@ -8,18 +8,18 @@ Partial Public Class RadarForm
 
     'Declare Variables
 
-    Public Event DataChanged As dcdEventHandler 'Event to send the latest DCD broadcast info back to the calling form
+    Public Event DataChanged As DataChangedEventHandler 'Event to send the latest DCD broadcast info back to the calling form
 
     'Begin primary sub-routine calls
 
-    Public Sub loads() Handles Me.Load
+    Public Sub RadarForm_Load() Handles Me.Load
 
         'Initialize all variables
 
         Dim x As Integer
         set_button_label()
         sitearraydata()
-        ' View > Local Radar lists the sites as tool_combo_Click matches them.
+        ' View > Local Radar lists the sites as tool_combo_TextChanged matches them.
         For x = 1 To 157
             If rs_city(x) <> "" Then tool_combo.Items.Add(rs_state(x) & " - " & rs_city(x))
         Next

@@ -4,7 +4,7 @@ Partial Public Class RadarForm
 
 #Region "Radar Animation form functions"
     Public Sub drawloop()
-        Dim timezone As String
+        Dim ampm As String
         Dim localhour As Integer
         Dim localmin As String
         Dim current_image As Integer
@@ -51,7 +51,7 @@ Partial Public Class RadarForm
             timestamp = Microsoft.VisualBasic.Right(list_of_radar_images(RadarIndex), 12)
             localhour = System.Convert.ToInt16(Microsoft.VisualBasic.Left(timestamp, 2))
             localmin = Mid(timestamp, 3, 2)
-            timezone = "a.m."
+            ampm = "a.m."
 
             ' This shifts to local time and wraps into a 12-hour clock. For example, hour 03 with
             ' offset -5 gives -2, then 22, then 10 p.m.
@@ -64,7 +64,7 @@ Partial Public Class RadarForm
             End If
             If localhour > 11 Then
                 localhour = localhour - 12
-                timezone = "p.m."
+                ampm = "p.m."
             End If
             If localhour = 0 Then
                 localhour = 12
@@ -72,7 +72,7 @@ Partial Public Class RadarForm
             If localmin.Length = 1 Then
                 localmin = "0" & localmin
             End If
-            strip_city.Text = System.Convert.ToString(localhour) & ":" & localmin & " " & timezone
+            strip_city.Text = System.Convert.ToString(localhour) & ":" & localmin & " " & ampm
             ' This is the 1-based position within the window. With 30 images available and 7
             ' looped, index 23 shows "1 of 7".
             current_image = (RadarIndex - (available_radar_images - numbertoloop)) + 1
@@ -140,7 +140,7 @@ Partial Public Class RadarForm
         delaytimer.Interval = LoopWindow.delaybar.Value * 20
         LoopWindow.loopavail.Text = "10"
         LoopWindow.numbertoloop_tb.Maximum = 10
-        LoopWindow.numbertoloop_tb.TickFrequency = System.Convert.ToInt16(1)
+        LoopWindow.numbertoloop_tb.TickFrequency = 1
         LoopWindow.loopnumsmall.Text = "3"
         LoopWindow.numbertoloop_tb.Value = 7
         LoopWindow.currentloop.Text = ""
@@ -176,14 +176,14 @@ Partial Public Class RadarForm
             drawloop()
         End If
         If scene = "weather" Then
-            ' weathertimer_Tick has also moved one past the frame on screen.
+            ' show_weather_frame has also moved one past the frame on screen.
             RadarIndex = RadarIndex - 2
             ' Below the first frame, it wraps round to the end: from the first frame to the last,
             ' and from the last (after which the index was rewound to 1) to the one before it.
             If RadarIndex < 1 Then
                 RadarIndex = RadarIndex + numbertoloop
             End If
-            weathertimer_Tick()
+            show_weather_frame()
             looptimer.Enabled = False
             delaytimer.Enabled = False
         End If
@@ -197,7 +197,7 @@ Partial Public Class RadarForm
             drawloop()
         End If
         If scene = "weather" Then
-            weathertimer_Tick()
+            show_weather_frame()
             looptimer.Enabled = False
             delaytimer.Enabled = False
         End If
@@ -210,7 +210,7 @@ Partial Public Class RadarForm
             ' numbertoloop to the source maximum.
             TrackBar1.Maximum = numbertoloop
             weatherloop()
-            weathertimer_Tick()
+            show_weather_frame()
         ElseIf scene = "local" Then
             loopfiles()
         End If
@@ -340,10 +340,10 @@ Partial Public Class RadarForm
     End Sub
 
     Private Sub weathertimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles weathertimer.Tick
-        weathertimer_Tick()
+        show_weather_frame()
     End Sub
 
-    Private Sub weathertimer_Tick()
+    Private Sub show_weather_frame()
         filename = path & "/national/" & wxsource & System.Convert.ToString(RadarIndex) & "_" & wxtype & ".png"
         If My.Computer.FileSystem.FileExists(filename) Then
             Try

@@ -34,8 +34,8 @@ Partial Public Class RadarForm
             Dim int1 As Integer
             Dim slon As String
             Dim slat As String
-            Dim long_north As Double
-            Dim long_west As Double
+            Dim site_lat As Double
+            Dim site_lon As Double
             Dim deltaLongitude As Double
             Dim deltaLatitude As Double
             Dim a As Double
@@ -51,16 +51,16 @@ Partial Public Class RadarForm
                     ' local image, then rounded to five decimals by the format.
                     slat = Format(-275 * PixelSizes(RadarIndex) + lat(RadarIndex), "###.####0")
                     slon = Format(300 * PixelSizes(RadarIndex) + lon(RadarIndex), "###.####0")
-                    long_north = Convert.ToDouble(slat)
-                    long_west = Convert.ToDouble(slon)
-                    Dim lat_north_rads As Double = long_north * Math.PI / 180
-                    Dim long_west_rads As Double = long_west * Math.PI / 180
+                    site_lat = Convert.ToDouble(slat)
+                    site_lon = Convert.ToDouble(slon)
+                    Dim site_lat_rad As Double = site_lat * Math.PI / 180
+                    Dim site_lon_rad As Double = site_lon * Math.PI / 180
 
                     'Haversine equation
-                    deltaLongitude = Math.Abs(long_west_rads) - Math.Abs(long_west_rad)
-                    deltaLatitude = Math.Abs(lat_north_rads) - Math.Abs(lat_north_rad)
+                    deltaLongitude = Math.Abs(site_lon_rad) - Math.Abs(long_west_rad)
+                    deltaLatitude = Math.Abs(site_lat_rad) - Math.Abs(lat_north_rad)
                     'Convert to miles
-                    a = (Math.Sin(deltaLatitude / 2)) ^ 2 + Math.Cos(lat_north_rad) * Math.Cos(lat_north_rads) * (Math.Sin(deltaLongitude / 2)) ^ 2
+                    a = (Math.Sin(deltaLatitude / 2)) ^ 2 + Math.Cos(lat_north_rad) * Math.Cos(site_lat_rad) * (Math.Sin(deltaLongitude / 2)) ^ 2
                     c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
                     ' 3961 is the earth's radius in miles, so d and radardistance are in miles.
                     d = 3961 * c
@@ -148,11 +148,10 @@ Partial Public Class RadarForm
             ElseIf scene = "local" And sub1.BackColor = Color.Aquamarine And b5.BackColor = Color.Aquamarine Then
                 sub1.Text = "Return to Local Radar"
                 RadarIndex = Convert.ToInt16(RadarIDNum.Text)
-                ' Screen y grows downward, so it is negated to get latitude; sx holds latitude and
-                ' sy longitude, matching textField1 and textField2 below.
-                Dim sx As Double = -ymouse * PixelSizes(RadarIndex) + lat(RadarIndex)
-                Dim sy As Double = xmouse * PixelSizes(RadarIndex) + lon(RadarIndex)
-                Dim url As New Uri("http://forecast.weather.gov/MapClick.php?&textField1=" + Convert.ToString(sx) + "&textField2=" + Convert.ToString(sy) + "&TextType=2")
+                ' Screen y grows downward, so it is negated to get latitude.
+                Dim click_lat As Double = -ymouse * PixelSizes(RadarIndex) + lat(RadarIndex)
+                Dim click_lon As Double = xmouse * PixelSizes(RadarIndex) + lon(RadarIndex)
+                Dim url As New Uri("http://forecast.weather.gov/MapClick.php?&textField1=" + Convert.ToString(click_lat) + "&textField2=" + Convert.ToString(click_lon) + "&TextType=2")
                 astrocal.ScrollBarsEnabled = True
                 astrocal.BringToFront()
                 astrocal.Top = 33
@@ -216,8 +215,8 @@ Partial Public Class RadarForm
                     loop_reset()
 
                     RadarIndex = Convert.ToInt16(RadarIDNum.Text)
-                    Dim sx As Double = -ymouse * PixelSizes(RadarIndex) + lat(RadarIndex)
-                    Dim sy As Double = xmouse * PixelSizes(RadarIndex) + lon(RadarIndex)
+                    Dim click_lat As Double = -ymouse * PixelSizes(RadarIndex) + lat(RadarIndex)
+                    Dim click_lon As Double = xmouse * PixelSizes(RadarIndex) + lon(RadarIndex)
 
                     Dim deltaLongitude As Double
                     Dim deltaLatitude As Double
@@ -228,15 +227,15 @@ Partial Public Class RadarForm
                     ' Starts at site 1, so a click more than 1000 miles from every site selects
                     ' site 1.
                     Dim int2 As Single = 1
-                    Dim lat_north_rad As Double = sx * Math.PI / 180
-                    Dim long_west_rad As Double = sy * Math.PI / 180
+                    Dim lat_north_rad As Double = click_lat * Math.PI / 180
+                    Dim long_west_rad As Double = click_lon * Math.PI / 180
                     For RadarIndex = 1 To 157
-                        Dim lat_north_rads As Double = (sitelat(RadarIndex) * Math.PI) / 180
-                        Dim long_west_rads As Double = (sitelon(RadarIndex) * Math.PI) / 180
-                        deltaLongitude = Math.Abs(long_west_rads) - Math.Abs(long_west_rad)
-                        deltaLatitude = Math.Abs(lat_north_rads) - Math.Abs(lat_north_rad)
+                        Dim site_lat_rad As Double = (sitelat(RadarIndex) * Math.PI) / 180
+                        Dim site_lon_rad As Double = (sitelon(RadarIndex) * Math.PI) / 180
+                        deltaLongitude = Math.Abs(site_lon_rad) - Math.Abs(long_west_rad)
+                        deltaLatitude = Math.Abs(site_lat_rad) - Math.Abs(lat_north_rad)
                         'Convert to miles
-                        a = (Math.Sin(deltaLatitude / 2)) ^ 2 + Math.Cos(lat_north_rad) * Math.Cos(lat_north_rads) * (Math.Sin(deltaLongitude / 2)) ^ 2
+                        a = (Math.Sin(deltaLatitude / 2)) ^ 2 + Math.Cos(lat_north_rad) * Math.Cos(site_lat_rad) * (Math.Sin(deltaLongitude / 2)) ^ 2
                         c = 2 * Math.Atan2(Math.Sqrt(a), Math.Sqrt(1 - a))
                         d = 3961 * c
                         If d < radardistance Then

@@ -14,7 +14,7 @@ Partial Public Class RadarForm
         Stretch = 2
     End Enum
 
-    Public Delegate Sub dcdEventHandler()
+    Public Delegate Sub DataChangedEventHandler()
 
 #End Region
 
@@ -433,7 +433,7 @@ Partial Public Class RadarForm
         register.Visible = True
     End Sub
 
-    Private Sub HandleP1MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles RadarPictureBox.MouseEnter
+    Private Sub pb1_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles RadarPictureBox.MouseEnter
         p1_MouseEnter()
     End Sub
 
@@ -441,10 +441,7 @@ Partial Public Class RadarForm
         RadarPictureBox.Focus()
     End Sub
 
-    ''' <summary>
-    ''' Wired to Navigating, so this runs when a navigation begins.
-    ''' </summary>
-    Private Sub HandleAstrocalDocumentCompleted(ByVal sender As Object, ByVal e As WebBrowserNavigatingEventArgs) Handles astrocal.Navigating
+    Private Sub astrocal_Navigating(ByVal sender As Object, ByVal e As WebBrowserNavigatingEventArgs) Handles astrocal.Navigating
         astrocal_DocumentCompleted()
     End Sub
 #End Region

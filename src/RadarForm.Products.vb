@@ -699,12 +699,11 @@ Partial Public Class RadarForm
 
 
         Dim rightnow As Date = DateTime.UtcNow
-        Dim nday As Integer = DatePart(DateInterval.Month, rightnow)
-        Dim nmo As Integer = DatePart(DateInterval.Day, rightnow)
+        Dim nmo As Integer = DatePart(DateInterval.Month, rightnow)
+        Dim nday As Integer = DatePart(DateInterval.Day, rightnow)
         Dim nyr As Integer = DatePart(DateInterval.Year, rightnow)
-        ' The file name is month_day_year with no zero padding, because nday holds the month and
-        ' nmo holds the day.
-        filename = nday & "_" & nmo & "_" & nyr & ".jpg"
+        ' The file name is month_day_year with no zero padding.
+        filename = nmo & "_" & nday & "_" & nyr & ".jpg"
 
         If My.Computer.FileSystem.FileExists(path + "pod/" + filename) = False Then
             If IsConnectionAvailable() = True Then

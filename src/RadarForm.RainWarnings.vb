@@ -19,34 +19,34 @@ Partial Public Class RadarForm
                 ' When the home is off the map, the distance arrays keep their previous values.
                 If target_on_map() = True Then
                     Dim counter As Integer = 0
-                    Dim stormproximity(,) As Integer = New Integer(3, 3) {} ' (n,0) 1=proximity of closest heavy rain 2=proximity of closest moderate rain 3=proximity of closest light rain
-                    Dim old_storm(,) As Integer = New Integer(3, 3) {}  ' (n,0) 1=proximity of closest heavy rain 2=proximity of closest moderate rain 3=proximity of closest light rain
+                    Dim left_storm(,) As Integer = New Integer(3, 3) {} ' (n,0) 1=proximity of closest heavy rain 2=proximity of closest moderate rain 3=proximity of closest light rain
+                    Dim right_storm(,) As Integer = New Integer(3, 3) {}  ' (n,0) 1=proximity of closest heavy rain 2=proximity of closest moderate rain 3=proximity of closest light rain
                     Dim y1 As Integer
                     Dim x1 As Integer
                     For y1 = 1 To 3
                         For x1 = 1 To 3
                             ' 1000 marks a class that was not found; the heading checks below
                             ' compare against it.
-                            stormproximity(y1, x1) = 1000
-                            old_storm(y1, x1) = 1000
+                            left_storm(y1, x1) = 1000
+                            right_storm(y1, x1) = 1000
                         Next
                     Next
 
-                    Dim images As Integer = 0
+                    Dim row As Integer = 0
                     Dim h As Integer = 0
                     Dim j As Integer
 
-                    Dim pix_p_y1 As Integer
-                    Dim throwaway5 As Integer
+                    Dim dx_sq As Integer
+                    Dim dist As Integer
                     ' Pass counter reads gc_radar_images(2 - counter) into row counter + 1, so row
                     ' 1 comes from image 2 and row 3 from image 0.
                     For counter = 0 To 2
-                        images = counter + 1
-                        ' Columns left of home feed stormproximity and columns right of home feed
-                        ' old_storm in the loop below. Column x itself is never read. Only every
+                        row = counter + 1
+                        ' Columns left of home feed left_storm and columns right of home feed
+                        ' right_storm in the loop below. Column x itself is never read. Only every
                         ' second column is sampled, while every row from 10 to 540 is.
                         For x1 = 10 To x - 1 Step 2
-                            pix_p_y1 = Math.Pow(x1 - x, 2)
+                            dx_sq = Math.Pow(x1 - x, 2)
 
                             For y1 = 10 To 540
                                 ' GetPixel throws for points outside the bitmap, so every image
@@ -59,44 +59,44 @@ Partial Public Class RadarForm
                                     Case Color.FromArgb(253, 253, 253).ToArgb, Color.FromArgb(152, 84, 198).ToArgb, Color.FromArgb(248, 0, 253).ToArgb, Color.FromArgb(188, 0, 0).ToArgb
                                         ' Assigning the square root to an Integer rounds it, so a
                                         ' pixel 3 columns and 4 rows away gives 5.
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < stormproximity(images, 1) Then
-                                            stormproximity(images, 1) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < left_storm(row, 1) Then
+                                            left_storm(row, 1) = dist
                                         End If
                                     Case Color.FromArgb(212, 0, 0).ToArgb, Color.FromArgb(253, 0, 0).ToArgb, Color.FromArgb(253, 139, 0).ToArgb, Color.FromArgb(229, 188, 0).ToArgb
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < stormproximity(images, 2) Then
-                                            stormproximity(images, 2) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < left_storm(row, 2) Then
+                                            left_storm(row, 2) = dist
                                         End If
                                     Case Color.FromArgb(253, 248, 2).ToArgb, Color.FromArgb(0, 142, 0).ToArgb, Color.FromArgb(1, 197, 1).ToArgb, Color.FromArgb(2, 253, 2).ToArgb
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < stormproximity(images, 3) Then
-                                            stormproximity(images, 3) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < left_storm(row, 3) Then
+                                            left_storm(row, 3) = dist
                                         End If
                                 End Select
                             Next
                         Next
                         For x1 = x + 1 To 590 Step 2
-                            pix_p_y1 = Math.Pow(x1 - x, 2)
+                            dx_sq = Math.Pow(x1 - x, 2)
                             For y1 = 10 To 540
                                 Dim MyClr As System.Drawing.Color = gc_radar_images(2 - (counter)).GetPixel(x1, y1)
                                 Dim c As Int32 = MyClr.ToArgb
 
                                 Select Case c
                                     Case Color.FromArgb(253, 253, 253).ToArgb, Color.FromArgb(152, 84, 198).ToArgb, Color.FromArgb(248, 0, 253).ToArgb, Color.FromArgb(188, 0, 0).ToArgb
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < old_storm(images, 1) Then
-                                            old_storm(images, 1) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < right_storm(row, 1) Then
+                                            right_storm(row, 1) = dist
                                         End If
                                     Case Color.FromArgb(212, 0, 0).ToArgb, Color.FromArgb(253, 0, 0).ToArgb, Color.FromArgb(253, 139, 0).ToArgb, Color.FromArgb(229, 188, 0).ToArgb
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < old_storm(images, 2) Then
-                                            old_storm(images, 2) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < right_storm(row, 2) Then
+                                            right_storm(row, 2) = dist
                                         End If
                                     Case Color.FromArgb(253, 248, 2).ToArgb, Color.FromArgb(0, 142, 0).ToArgb, Color.FromArgb(1, 197, 1).ToArgb, Color.FromArgb(2, 253, 2).ToArgb
-                                        throwaway5 = Math.Sqrt(pix_p_y1 + Math.Pow(Math.Abs(y1 - y), 2))
-                                        If throwaway5 < old_storm(images, 3) Then
-                                            old_storm(images, 3) = throwaway5
+                                        dist = Math.Sqrt(dx_sq + Math.Pow(Math.Abs(y1 - y), 2))
+                                        If dist < right_storm(row, 3) Then
+                                            right_storm(row, 3) = dist
                                         End If
                                 End Select
 
@@ -104,54 +104,54 @@ Partial Public Class RadarForm
                         Next
                     Next
 
-                    'compares old and new storms to see if storm is apraoching or leaving. True means approaching
-                    Dim storm_heading(3) As Boolean
-                    Dim old_storm_heading(3) As Boolean
+                    'compares the three scans on each side of home to see if a storm is approaching. True means approaching
+                    Dim left_heading(3) As Boolean
+                    Dim right_heading(3) As Boolean
                     ' True only when the class is present in rows 1 and 2 and row 3's distance is
                     ' no greater than row 1's. Since row 1 is below 1000, row 3 must have been
                     ' found too. Row 2 must be present but its distance is never compared.
-                    If stormproximity(1, 1) <> 1000 And stormproximity(2, 1) <> 1000 And stormproximity(3, 1) <= stormproximity(1, 1) Then
-                        storm_heading(1) = True
+                    If left_storm(1, 1) <> 1000 And left_storm(2, 1) <> 1000 And left_storm(3, 1) <= left_storm(1, 1) Then
+                        left_heading(1) = True
                     End If
-                    If stormproximity(1, 2) <> 1000 And stormproximity(2, 2) <> 1000 And stormproximity(3, 2) <= stormproximity(1, 2) Then
-                        storm_heading(2) = True
+                    If left_storm(1, 2) <> 1000 And left_storm(2, 2) <> 1000 And left_storm(3, 2) <= left_storm(1, 2) Then
+                        left_heading(2) = True
                     End If
-                    If stormproximity(1, 3) <> 1000 And stormproximity(2, 3) <> 1000 And stormproximity(3, 3) <= stormproximity(1, 3) Then
-                        storm_heading(3) = True
+                    If left_storm(1, 3) <> 1000 And left_storm(2, 3) <> 1000 And left_storm(3, 3) <= left_storm(1, 3) Then
+                        left_heading(3) = True
                     End If
 
-                    If old_storm(1, 1) <> 1000 And old_storm(2, 1) <> 1000 And old_storm(3, 1) <= old_storm(1, 1) Then
-                        old_storm_heading(1) = True
+                    If right_storm(1, 1) <> 1000 And right_storm(2, 1) <> 1000 And right_storm(3, 1) <= right_storm(1, 1) Then
+                        right_heading(1) = True
                     End If
-                    If old_storm(1, 2) <> 1000 And old_storm(2, 2) <> 1000 And old_storm(3, 2) <= old_storm(1, 2) Then
-                        old_storm_heading(2) = True
+                    If right_storm(1, 2) <> 1000 And right_storm(2, 2) <> 1000 And right_storm(3, 2) <= right_storm(1, 2) Then
+                        right_heading(2) = True
                     End If
-                    If old_storm(1, 3) <> 1000 And old_storm(2, 3) <> 1000 And old_storm(3, 3) <= old_storm(1, 3) Then
-                        old_storm_heading(3) = True
+                    If right_storm(1, 3) <> 1000 And right_storm(2, 3) <> 1000 And right_storm(3, 3) <= right_storm(1, 3) Then
+                        right_heading(3) = True
                     End If
-                    Dim storm_proximity(6) As Integer
+                    Dim approach_dist(6) As Integer
                     Dim least_storm As Integer = 1000
                     Dim j1 As Integer
                     Dim k As Integer = 1
-                    storm_proximity(0) = 1000
-                    storm_proximity(1) = 1000
-                    storm_proximity(2) = 1000
-                    storm_proximity(3) = 1000
-                    storm_proximity(4) = 1000
-                    storm_proximity(5) = 1000
-                    storm_proximity(6) = 1000
-                    If storm_heading(1) = True Then storm_proximity(1) = stormproximity(3, 1)
-                    If storm_heading(2) = True Then storm_proximity(2) = stormproximity(3, 2)
-                    If storm_heading(3) = True Then storm_proximity(3) = stormproximity(3, 3)
-                    If old_storm_heading(1) = True Then storm_proximity(4) = old_storm(3, 1)
-                    If old_storm_heading(2) = True Then storm_proximity(5) = old_storm(3, 2)
-                    If old_storm_heading(3) = True Then storm_proximity(6) = old_storm(3, 3)
+                    approach_dist(0) = 1000
+                    approach_dist(1) = 1000
+                    approach_dist(2) = 1000
+                    approach_dist(3) = 1000
+                    approach_dist(4) = 1000
+                    approach_dist(5) = 1000
+                    approach_dist(6) = 1000
+                    If left_heading(1) = True Then approach_dist(1) = left_storm(3, 1)
+                    If left_heading(2) = True Then approach_dist(2) = left_storm(3, 2)
+                    If left_heading(3) = True Then approach_dist(3) = left_storm(3, 3)
+                    If right_heading(1) = True Then approach_dist(4) = right_storm(3, 1)
+                    If right_heading(2) = True Then approach_dist(5) = right_storm(3, 2)
+                    If right_heading(3) = True Then approach_dist(6) = right_storm(3, 3)
                     ' Slot 0 stays 1000, so k changes only when some approaching distance is under
                     ' 1000. With none, or on a tie, k stays at the lowest index and the left-side
                     ' values are used.
                     For j1 = 0 To 6
-                        If storm_proximity(j1) < least_storm Then
-                            least_storm = storm_proximity(j1)
+                        If approach_dist(j1) < least_storm Then
+                            least_storm = approach_dist(j1)
                             k = j1
                         End If
                     Next
@@ -161,20 +161,20 @@ Partial Public Class RadarForm
                             For j = 1 To 3
                                 ' Index 3 - j stores row j, so index n of each distance array
                                 ' matches gc_radar_images(n).
-                                rain_distance(3 - j) = range_distance(0, stormproximity(j, 3))
-                                strong_rain_distance(3 - j) = range_distance(0, stormproximity(j, 2))
-                                severe_rain_distance(3 - j) = range_distance(0, stormproximity(j, 1))
+                                rain_distance(3 - j) = range_distance(0, left_storm(j, 3))
+                                strong_rain_distance(3 - j) = range_distance(0, left_storm(j, 2))
+                                severe_rain_distance(3 - j) = range_distance(0, left_storm(j, 1))
                             Next
                         Case 4, 5, 6
                             For j = 1 To 3
-                                rain_distance(3 - j) = range_distance(0, old_storm(j, 3))
-                                strong_rain_distance(3 - j) = range_distance(0, old_storm(j, 2))
-                                severe_rain_distance(3 - j) = range_distance(0, old_storm(j, 1))
+                                rain_distance(3 - j) = range_distance(0, right_storm(j, 3))
+                                strong_rain_distance(3 - j) = range_distance(0, right_storm(j, 2))
+                                severe_rain_distance(3 - j) = range_distance(0, right_storm(j, 1))
                             Next
                     End Select
 
-                    If storm_heading(3) = True And rain_distance(0) < 75 Then watch_show_radar = True
-                    If old_storm_heading(3) = True And rain_distance(0) < 75 Then watch_show_radar = True
+                    If left_heading(3) = True And rain_distance(0) < 75 Then watch_show_radar = True
+                    If right_heading(3) = True And rain_distance(0) < 75 Then watch_show_radar = True
                 End If
             Catch ex As Exception
                 ' Arrays are cleared through index 3, so each distance array needs at least four
@@ -258,7 +258,7 @@ Partial Public Class RadarForm
         Dim eta As Integer = 100
         tab2_label3.Hide()
         tab2_label3.Text = ""
-        If gc_filename(0) <> "" And gc_filename(1) <> "" And gc_filename(2) <> "" Then 'I don't know whysonamagically filename(2) is being set to empty, but this If fixes this problem
+        If gc_filename(0) <> "" And gc_filename(1) <> "" And gc_filename(2) <> "" Then
 
             ' Any rain colour on the home pixel means rain is already there, so the ETA is cleared
             ' and nothing is estimated.
@@ -271,7 +271,7 @@ Partial Public Class RadarForm
                     watch_text.eta_text.Text = ""
                     Exit Sub
             End Select
-            Dim throwaway As Integer
+            Dim dist_drop As Integer
             Dim q As Integer = available_radar_images - 1
             Dim rate As Integer = 1
             If available_radar_images > 5 Then
@@ -282,19 +282,19 @@ Partial Public Class RadarForm
             ' The last 21 characters must hold the year in positions 1-4, month 5-6, day 7-8, hour
             ' 10-11 and minute 12-13. A non-digit throws FormatException, which is not caught
             ' here.
-            Dim filename As String = Strings.Right(gc_filename(2), 21)
-            Dim year As Integer = Convert.ToInt16(Mid(filename, 1, 4))
-            Dim month As Integer = Convert.ToInt16(Mid(filename, 5, 2))
-            Dim day As Integer = Convert.ToInt16(Mid(filename, 7, 2))
-            Dim hour As Integer = Convert.ToInt16(Mid(filename, 10, 2))
-            Dim minute As Integer = Convert.ToInt16(Mid(filename, 12, 2))
+            Dim stamp As String = Strings.Right(gc_filename(2), 21)
+            Dim year As Integer = Convert.ToInt16(Mid(stamp, 1, 4))
+            Dim month As Integer = Convert.ToInt16(Mid(stamp, 5, 2))
+            Dim day As Integer = Convert.ToInt16(Mid(stamp, 7, 2))
+            Dim hour As Integer = Convert.ToInt16(Mid(stamp, 10, 2))
+            Dim minute As Integer = Convert.ToInt16(Mid(stamp, 12, 2))
             Dim filedate1 As New DateTime(year, month, day, hour, minute, 0)
-            filename = Strings.Right(gc_filename(0), 21)
-            year = Convert.ToInt16(Mid(filename, 1, 4))
-            month = Convert.ToInt16(Mid(filename, 5, 2))
-            day = Convert.ToInt16(Mid(filename, 7, 2))
-            hour = Convert.ToInt16(Mid(filename, 10, 2))
-            minute = Convert.ToInt16(Mid(filename, 12, 2))
+            stamp = Strings.Right(gc_filename(0), 21)
+            year = Convert.ToInt16(Mid(stamp, 1, 4))
+            month = Convert.ToInt16(Mid(stamp, 5, 2))
+            day = Convert.ToInt16(Mid(stamp, 7, 2))
+            hour = Convert.ToInt16(Mid(stamp, 10, 2))
+            minute = Convert.ToInt16(Mid(stamp, 12, 2))
             Dim filedate2 As New DateTime(year, month, day, hour, minute, 0)
             ' Positive only when image 0's time is later than image 2's. A negative span gives a
             ' negative speed and ETA, which is never shown.
@@ -303,16 +303,16 @@ Partial Public Class RadarForm
             ' Needs moderate rain in images 2 and 1, with distances that never grow from image 2
             ' to 1 to 0.
             If strong_rain_distance(2) <> 1000 And strong_rain_distance(1) <> 1000 And strong_rain_distance(2) >= strong_rain_distance(1) And strong_rain_distance(1) >= strong_rain_distance(0) Then
-                throwaway = strong_rain_distance(2) - strong_rain_distance(0)
+                dist_drop = strong_rain_distance(2) - strong_rain_distance(0)
                 Dim speed As Double
                 ' If the distance did not change, eta stays 100 and nothing is shown.
-                If throwaway <> 0 Then
+                If dist_drop <> 0 Then
                     ' Days and seconds are ignored, so a span of 24 hours or more wraps. A zero
                     ' span makes speed infinite, which the 0.03 cap then turns into a hidden ETA.
                     Dim time_elapsed_sec As Integer = time_elapsed.Hours * 3600 + time_elapsed.Minutes * 60
                     ' Example: a drop of 6 over 10 minutes (600 s) gives 0.01 per second. With
                     ' strong_rain_distance(0) = 12, time_to_pos is 1200 s and eta is 20 minutes.
-                    speed = throwaway / time_elapsed_sec
+                    speed = dist_drop / time_elapsed_sec
                     Dim time_to_pos As Double = strong_rain_distance(0) / speed
                     ' Any speed above 0.03 per second (1.8 per minute) forces an eta of 1000000,
                     ' which is never shown.
@@ -335,32 +335,32 @@ Partial Public Class RadarForm
     Public Sub check_for_warnings()
         Dim y As Integer = 0
         Dim x As Integer = 0
-        Dim dont_go As Boolean
-        Dim ok_to_go As Boolean
+        Dim flood As Boolean
+        Dim marine As Boolean
         Dim y1 As Integer
         Dim x1 As Integer
         Dim tornado As Boolean = False
-        Dim dont_go_tornado As Boolean = False
+        Dim severe As Boolean = False
         Dim p As Integer
         Dim p1 As Integer
         Dim box As Boolean = False
 
         x = home_x()
         y = home_y()
-        Dim throwaway As Integer
+        Dim dist As Integer
 
-        dont_go = False
-        dont_go_tornado = False
-        ok_to_go = False
+        flood = False
+        severe = False
+        marine = False
 
-        Dim tor_sg_dist As Integer = 1000
-        Dim tor_lg_dist As Integer = 1000
-        Dim fl_dist As Integer = 1000
-        Dim tmp_dist As Integer = 1000
+        Dim tornado_dist As Integer = 1000
+        Dim severe_dist As Integer = 1000
+        Dim flood_dist As Integer = 1000
+        Dim marine_dist As Integer = 1000
         For y1 = 10 To 540
             For x1 = 10 To 590
 
-                throwaway = 1000
+                dist = 1000
                 ' radarimage(7) is scanned at full resolution. Each colour keeps its nearest pixel
                 ' distance, and 1000 means that colour is absent.
                 Dim MyClr As System.Drawing.Color = radarimage(7).GetPixel(x1, y1)
@@ -369,27 +369,27 @@ Partial Public Class RadarForm
                 Select Case c
                     Case Color.FromArgb(255, 0, 0).ToArgb
                         tornado = True
-                        throwaway = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
-                        If throwaway < tor_sg_dist Then
-                            tor_sg_dist = throwaway
+                        dist = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
+                        If dist < tornado_dist Then
+                            tornado_dist = dist
                         End If
                     Case Color.FromArgb(255, 255, 0).ToArgb
-                        dont_go_tornado = True
-                        throwaway = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
-                        If throwaway < tor_lg_dist Then
-                            tor_lg_dist = throwaway
+                        severe = True
+                        dist = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
+                        If dist < severe_dist Then
+                            severe_dist = dist
                         End If
                     Case Color.FromArgb(34, 139, 34).ToArgb
-                        dont_go = True
-                        throwaway = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
-                        If throwaway < fl_dist Then
-                            fl_dist = throwaway
+                        flood = True
+                        dist = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
+                        If dist < flood_dist Then
+                            flood_dist = dist
                         End If
                     Case Color.FromArgb(255, 250, 82).ToArgb, Color.FromArgb(253, 242, 90).ToArgb
-                        ok_to_go = True
-                        throwaway = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
-                        If throwaway < tmp_dist Then
-                            tmp_dist = throwaway
+                        marine = True
+                        dist = Math.Sqrt(Math.Pow(x1 - x, 2) + Math.Pow(y1 - y, 2))
+                        If dist < marine_dist Then
+                            marine_dist = dist
                         End If
                 End Select
 
@@ -400,25 +400,25 @@ Partial Public Class RadarForm
         Dim old_icons() As Image = {watch_text.tornado_pb.Image, watch_text.severewn_pb.Image, watch_text.flood_pb.Image}
         ' 400 is tested on the pixel distance. The value is passed through range_distance before
         ' the colour and text thresholds below.
-        If tor_sg_dist < 400 Then
+        If tornado_dist < 400 Then
             watch_text.tornado_text.ForeColor = Color.Yellow
-            tor_sg_dist = range_distance(0, tor_sg_dist)
+            tornado_dist = range_distance(0, tornado_dist)
             ' Image.FromFile throws if the file is missing, and nothing here catches it.
             watch_text.tornado_pb.Image = Image.FromFile(path + "/images/tornado.jpg")
-            watch_text.tornado_text.Text = Convert.ToString(tor_sg_dist) + " Miles"
+            watch_text.tornado_text.Text = Convert.ToString(tornado_dist) + " Miles"
 
-            If tor_sg_dist < 10 Then
+            If tornado_dist < 10 Then
                 watch_text.tornado_text.Text = "Warning"
 
             End If
 
             ' Later checks win: under 26 is red, 26 to 49 orange, and 50 or more stays yellow.
             ' Under 10 the text also reads Warning.
-            If tor_sg_dist > 25 And tor_sg_dist < 50 Then
+            If tornado_dist > 25 And tornado_dist < 50 Then
                 watch_text.tornado_text.ForeColor = Color.Orange
             End If
 
-            If tor_sg_dist < 26 Then
+            If tornado_dist < 26 Then
                 watch_text.tornado_text.ForeColor = Color.Red
             End If
 
@@ -426,19 +426,19 @@ Partial Public Class RadarForm
             watch_text.tornado_pb.Image = Image.FromFile(path + "/images/tornadobw.jpg")
             watch_text.tornado_text.Text = ""
         End If
-        If tor_lg_dist < 400 Then
-            tor_lg_dist = range_distance(0, tor_lg_dist)
+        If severe_dist < 400 Then
+            severe_dist = range_distance(0, severe_dist)
             watch_text.severewn_text.ForeColor = Color.LawnGreen
             watch_text.severewn_pb.Image = Image.FromFile(path + "/images/severewn.jpg")
-            watch_text.severewn_text.Text = Convert.ToString(tor_lg_dist) + " Miles"
+            watch_text.severewn_text.Text = Convert.ToString(severe_dist) + " Miles"
             ' Over 50 shows yellow, 50 or less orange, and under 10 red with Warning text.
-            If tor_lg_dist > 50 Then
+            If severe_dist > 50 Then
                 watch_text.severewn_text.ForeColor = Color.Yellow
             End If
-            If tor_lg_dist < 51 Then
+            If severe_dist < 51 Then
                 watch_text.severewn_text.ForeColor = Color.Orange
             End If
-            If tor_lg_dist < 10 Then
+            If severe_dist < 10 Then
                 watch_text.severewn_text.Text = "Warning"
                 watch_text.severewn_text.ForeColor = Color.Red
             End If
@@ -446,18 +446,18 @@ Partial Public Class RadarForm
             watch_text.severewn_pb.Image = Image.FromFile(path + "/images/severewnbw.jpg")
             watch_text.severewn_text.Text = ""
         End If
-        If fl_dist < 400 Then
-            fl_dist = range_distance(0, fl_dist)
+        If flood_dist < 400 Then
+            flood_dist = range_distance(0, flood_dist)
             watch_text.flood_text.ForeColor = Color.LawnGreen
             watch_text.flood_pb.Image = Image.FromFile(path + "/images/flood.jpg")
-            watch_text.flood_text.Text = Convert.ToString(fl_dist) + " Miles"
-            If fl_dist > 50 Then
+            watch_text.flood_text.Text = Convert.ToString(flood_dist) + " Miles"
+            If flood_dist > 50 Then
                 watch_text.flood_text.ForeColor = Color.Yellow
             End If
-            If fl_dist < 51 Then
+            If flood_dist < 51 Then
                 watch_text.flood_text.ForeColor = Color.Orange
             End If
-            If fl_dist < 10 Then
+            If flood_dist < 10 Then
                 watch_text.flood_text.Text = "Warning"
                 watch_text.flood_text.ForeColor = Color.Red
             End If
@@ -468,26 +468,26 @@ Partial Public Class RadarForm
         For Each old_icon As Image In old_icons
             If old_icon IsNot Nothing Then old_icon.Dispose()
         Next
-        If tmp_dist < 400 Then
-            tmp_dist = range_distance(0, tmp_dist)
+        If marine_dist < 400 Then
+            marine_dist = range_distance(0, marine_dist)
         End If
 
 
         ' Each flag lets a hazard notify once. It is cleared only when that colour vanishes from
         ' the whole scan below, not when the hazard moves beyond 10.
-        If tornado = True And warning(0) = False And tor_sg_dist < 10 Then
+        If tornado = True And warning(0) = False And tornado_dist < 10 Then
             issue_warning(1)
             warning(0) = True
         End If
-        If dont_go_tornado = True And warning(1) = False And tor_lg_dist < 10 Then
+        If severe = True And warning(1) = False And severe_dist < 10 Then
             issue_warning(2)
             warning(1) = True
         End If
-        If dont_go = True And warning(2) = False And fl_dist < 10 Then
+        If flood = True And warning(2) = False And flood_dist < 10 Then
             issue_warning(3)
             warning(2) = True
         End If
-        If ok_to_go = True And warning(3) = False And tmp_dist < 10 Then
+        If marine = True And warning(3) = False And marine_dist < 10 Then
             issue_warning(4)
             warning(3) = True
         End If
@@ -546,13 +546,13 @@ Partial Public Class RadarForm
         If tornado = False Then
             warning(0) = False
         End If
-        If dont_go_tornado = False Then
+        If severe = False Then
             warning(1) = False
         End If
-        If dont_go = False Then
+        If flood = False Then
             warning(2) = False
         End If
-        If ok_to_go = False Then
+        If marine = False Then
             warning(3) = False
         End If
         If box = False Then
@@ -560,7 +560,7 @@ Partial Public Class RadarForm
         End If
         ' warning(5) is never set here. The panel hides only when nothing was found and that flag
         ' is False.
-        If box = False And tornado = False And dont_go_tornado = False And dont_go = False And ok_to_go = False And box = False And warning(5) = False Then
+        If box = False And tornado = False And severe = False And flood = False And marine = False And box = False And warning(5) = False Then
             warnbox.Hide()
         End If
     End Sub

@@ -43,7 +43,7 @@ Partial Public Class RadarForm
         TrendGraph.percoverage21.Text = ""
         TrendGraph.percoverage22.Text = ""
         TrendGraph.percoverage23.Text = ""
-        TrendGraph.RainLevelValue.Text = ""
+        TrendGraph.tab1_clear.Text = ""
         TrendGraph.tg_totalrainper.Text = ""
         TrendGraph.tab1_coverage.Text = ""
         TrendGraph.tab1_coveragelabel.Hide()

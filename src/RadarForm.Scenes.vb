@@ -755,7 +755,7 @@ Partial Public Class RadarForm
         ' "Go" opens the chosen site as View > Local Radar does, "Set" makes the picture of the
         ' day the wallpaper and "back" goes back in the browser view.
         If GoButton.Text = "Go" And tool_combo.Text = Citycb.Text Then
-            tool_combo_Click(sender, e)
+            tool_combo_TextChanged(sender, e)
         ElseIf GoButton.Text = "Go" Then
             tool_combo.Text = Citycb.Text
         End If

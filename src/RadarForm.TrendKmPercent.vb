@@ -208,7 +208,7 @@ Partial Public Class RadarForm
         ' units on a 100,000 km² map give 10,000.0 km² and "10.0%". With no zero before the point
         ' in the format, 0.5% shows as ".5%".
         TrendGraph.tg_totalrainper.Text = Format(formattedrl(23) / imgMapSize, "##.0%")
-        TrendGraph.RainLevelValue.Text = formattedrl(24) & " sq. km"
+        TrendGraph.tab1_clear.Text = formattedrl(24) & " sq. km"
         ' Dry share of the map. Using the same numbers, 200,000 dry units give "66,666.7" km² and
         ' "66.7%".
         TrendGraph.percoverage23.Text = Format(formattedrl(24) / imgMapSize, "##.0%")
@@ -523,7 +523,7 @@ Partial Public Class RadarForm
         TrendGraph.tab1_totalsquaremiles.Text = Format(imgMapSize, "###,###.0") & " sq. miles"
         TrendGraph.tab1_totalrain.Text = formattedrl(23) & " sq. miles"
         TrendGraph.tg_totalrainper.Text = Format(formattedrl(23) / imgMapSize, "##.0%")
-        TrendGraph.RainLevelValue.Text = formattedrl(24) & " sq. miles"
+        TrendGraph.tab1_clear.Text = formattedrl(24) & " sq. miles"
         TrendGraph.percoverage23.Text = Format(formattedrl(24) / imgMapSize, "##.0%")
 
         sub1.Text = "Coverage"

@@ -109,10 +109,10 @@ Partial Public Class RadarForm
         set_tg_values_trend_miles()
     End Sub
     ''' <summary>
-    ''' This also runs whenever TrendGraph raises tg_miles, and then uses the counts from the most
+    ''' This also runs whenever TrendGraph raises MilesSelected, and then uses the counts from the most
     ''' recent scan_trend.
     ''' </summary>
-    Private Sub set_tg_values_miles() Handles TrendGraph.tg_miles
+    Private Sub set_tg_values_miles() Handles TrendGraph.MilesSelected
         'Find total rain square miles 
         Dim t As Double = map_square_miles()
         ' t is the area of the 600 x 550 = 330,000-pixel map, so each counted pixel is scaled to
@@ -270,7 +270,7 @@ Partial Public Class RadarForm
 
         ' The "%" format multiplies by 100. Example: 1,500 of 150,000 square miles shows as 1.0%.
         TrendGraph.tg_totalrainper.Text = Format(CDbl(x(23)) / t, "##.0%")
-        TrendGraph.RainLevelValue.Text = x(24) & " sq. miles"
+        TrendGraph.tab1_clear.Text = x(24) & " sq. miles"
         TrendGraph.percoverage23.Text = Format(CDbl(x(24)) / t, "##.0%")
 
         sub1.Text = "Coverage"

@@ -20,9 +20,9 @@ Partial Public Class RadarForm
             ' Reset before recalculating, so a storm that has moved beyond 200 miles leaves an
             ' empty label rather than its old distance.
             watch_show_radar = False
-            watch_text.text1.Text = ""
-            watch_text.text2.Text = ""
-            watch_text.text3.Text = ""
+            watch_text.rain_text.Text = ""
+            watch_text.strong_text.Text = ""
+            watch_text.severe_text.Text = ""
 
             ' Closest distances must be found before any rain_distance(0) read below.
             find_closest_rains()
@@ -64,31 +64,31 @@ Partial Public Class RadarForm
             If rain_distance(0) < 200 Then
                 ' Distances below 2 show "Raining" instead of a mileage, so a distance of 1 never
                 ' shows as "1 Miles".
-                If rain_distance(0) > 1 Then watch_text.text1.Text = System.Convert.ToString(rain_distance(0)) & " Miles"
-                If rain_distance(0) < 2 Then watch_text.text1.Text = "Raining"
+                If rain_distance(0) > 1 Then watch_text.rain_text.Text = System.Convert.ToString(rain_distance(0)) & " Miles"
+                If rain_distance(0) < 2 Then watch_text.rain_text.Text = "Raining"
                 If rain_distance(0) > 19 Then
-                    watch_text.text1.ForeColor = Color.LawnGreen
+                    watch_text.rain_text.ForeColor = Color.LawnGreen
                 Else
-                    watch_text.text1.ForeColor = Color.Yellow
+                    watch_text.rain_text.ForeColor = Color.Yellow
                 End If
             End If
 
             If strong_rain_distance(0) < 200 Then
-                watch_text.text2.ForeColor = Color.LawnGreen
-                watch_text.text2.Text = System.Convert.ToString(strong_rain_distance(0)) & " Miles"
-                If strong_rain_distance(0) < 2 Then watch_text.text2.Text = "T'Shower"
+                watch_text.strong_text.ForeColor = Color.LawnGreen
+                watch_text.strong_text.Text = System.Convert.ToString(strong_rain_distance(0)) & " Miles"
+                If strong_rain_distance(0) < 2 Then watch_text.strong_text.Text = "T'Shower"
                 ' Colour bands are over 30 miles green, 21 to 30 yellow, and 20 or less orange.
                 ' The severe label below uses the same bands, one step hotter.
-                If strong_rain_distance(0) < 31 And strong_rain_distance(0) > 20 Then watch_text.text2.ForeColor = Color.Yellow
-                If strong_rain_distance(0) < 21 Then watch_text.text2.ForeColor = Color.Orange
+                If strong_rain_distance(0) < 31 And strong_rain_distance(0) > 20 Then watch_text.strong_text.ForeColor = Color.Yellow
+                If strong_rain_distance(0) < 21 Then watch_text.strong_text.ForeColor = Color.Orange
             End If
 
             If severe_rain_distance(0) < 200 Then
-                watch_text.text3.ForeColor = Color.Yellow
-                watch_text.text3.Text = System.Convert.ToString(severe_rain_distance(0)) & " Miles"
-                If severe_rain_distance(0) < 2 Then watch_text.text3.Text = "Storming"
-                If severe_rain_distance(0) < 31 And severe_rain_distance(0) > 20 Then watch_text.text3.ForeColor = Color.Orange
-                If severe_rain_distance(0) < 21 Then watch_text.text3.ForeColor = Color.Red
+                watch_text.severe_text.ForeColor = Color.Yellow
+                watch_text.severe_text.Text = System.Convert.ToString(severe_rain_distance(0)) & " Miles"
+                If severe_rain_distance(0) < 2 Then watch_text.severe_text.Text = "Storming"
+                If severe_rain_distance(0) < 31 And severe_rain_distance(0) > 20 Then watch_text.severe_text.ForeColor = Color.Orange
+                If severe_rain_distance(0) < 21 Then watch_text.severe_text.ForeColor = Color.Red
             End If
 
             ' The watch window switches to the radar view when any of these thresholds is met;
@@ -101,19 +101,19 @@ Partial Public Class RadarForm
             ' The icons shown so far are disposed once all three have been replaced.
             Dim oldIcons As Image() = {watch_text.rain_pb.Image, watch_text.strong_pb.Image, watch_text.severe_pb.Image}
 
-            If watch_text.text1.Text <> "" Then
+            If watch_text.rain_text.Text <> "" Then
                 watch_text.rain_pb.Image = Image.FromFile(picPath & "rain.jpg")
             Else
                 watch_text.rain_pb.Image = Image.FromFile(picPath & "rainbw.jpg")
             End If
-            If watch_text.text2.Text <> "" Then
+            If watch_text.strong_text.Text <> "" Then
                 watch_text.strong_pb.Image = Image.FromFile(picPath & "strong.jpg")
             Else
                 watch_text.strong_pb.Image = Image.FromFile(picPath & "strongbw.jpg")
             End If
-            ' While text1 reads "Raining", the severe icon stays grey even if a severe distance is
+            ' While rain_text reads "Raining", the severe icon stays grey even if a severe distance is
             ' listed.
-            If watch_text.text3.Text <> "" And watch_text.text1.Text <> "Raining" Then
+            If watch_text.severe_text.Text <> "" And watch_text.rain_text.Text <> "Raining" Then
                 watch_text.severe_pb.Image = Image.FromFile(picPath & "severe.jpg")
             Else
                 watch_text.severe_pb.Image = Image.FromFile(picPath & "severebw.jpg")
@@ -436,7 +436,7 @@ Partial Public Class RadarForm
         Application.Exit()
     End Sub
 
-    Private Sub AutoUpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tool_update.Click
+    Private Sub tool_update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tool_update.Click
         ' Unchecking sets a 60-minute refresh. Checking sets 20 minutes, or 4 in the local scene.
         ' radar_update_time can later raise this but not lower it.
         If tool_update.Checked = True Then
@@ -559,7 +559,7 @@ Partial Public Class RadarForm
         status.Text = "Removal Done"
     End Sub
 
-    Private Sub tool_combo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tool_combo.TextChanged
+    Private Sub tool_combo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tool_combo.TextChanged
         loop_reset()
         ' Site tables are indexed from 1 to 157. RadarIndex is a field, so Exit For leaves it on
         ' the matched site; with no match it ends at 158.

@@ -81,8 +81,6 @@ Partial Public Class RadarForm
     Dim WithEvents TrendGraph As New ToolGraphForm
     Dim WithEvents RangeWindow As New range
 
-    Public Event dcd As dcdEventHandler
-
     ''' <summary>
     ''' Auto marshals the String as Unicode on NT-based Windows, so the wide-character entry point
     ''' gets the wallpaper file path through lpvParam.

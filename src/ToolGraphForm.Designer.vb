@@ -65,7 +65,7 @@ Partial Class ToolGraphForm
         Me.percoverage7 = New System.Windows.Forms.Label
         Me.percoverage8 = New System.Windows.Forms.Label
         Me.percoverage1 = New System.Windows.Forms.Label
-        Me.RainLevelValue = New System.Windows.Forms.Label
+        Me.tab1_clear = New System.Windows.Forms.Label
         Me.tg_totalrainper = New System.Windows.Forms.Label
         Me.GraphBar21 = New System.Windows.Forms.Label
         Me.GraphBar22 = New System.Windows.Forms.Label
@@ -609,16 +609,16 @@ Partial Class ToolGraphForm
         Me.percoverage1.Text = " "
         Me.percoverage1.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
-        'RainLevelValue
+        'tab1_clear
         '
-        Me.RainLevelValue.BackColor = System.Drawing.Color.Black
-        Me.RainLevelValue.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold)
-        Me.RainLevelValue.ForeColor = System.Drawing.Color.White
-        Me.RainLevelValue.Location = New System.Drawing.Point(630, 133)
-        Me.RainLevelValue.Name = "rl23"
-        Me.RainLevelValue.Size = New System.Drawing.Size(125, 13)
-        Me.RainLevelValue.TabIndex = 118
-        Me.RainLevelValue.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.tab1_clear.BackColor = System.Drawing.Color.Black
+        Me.tab1_clear.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold)
+        Me.tab1_clear.ForeColor = System.Drawing.Color.White
+        Me.tab1_clear.Location = New System.Drawing.Point(630, 133)
+        Me.tab1_clear.Name = "tab1_clear"
+        Me.tab1_clear.Size = New System.Drawing.Size(125, 13)
+        Me.tab1_clear.TabIndex = 118
+        Me.tab1_clear.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'tg_totalrainper
         '
@@ -1051,7 +1051,7 @@ Partial Class ToolGraphForm
         Me.Controls.Add(Me.tab1_totalsquaremiles)
         Me.Controls.Add(Me.tab1_label4)
         Me.Controls.Add(Me.percoverage23)
-        Me.Controls.Add(Me.RainLevelValue)
+        Me.Controls.Add(Me.tab1_clear)
         Me.Controls.Add(Me.tg_graph_title)
         Me.Controls.Add(Me.percoverage21)
         Me.Controls.Add(Me.percoverage22)
@@ -1156,7 +1156,7 @@ Partial Class ToolGraphForm
     Friend WithEvents percoverage7 As System.Windows.Forms.Label
     Friend WithEvents percoverage8 As System.Windows.Forms.Label
     Friend WithEvents percoverage1 As System.Windows.Forms.Label
-    Friend WithEvents RainLevelValue As System.Windows.Forms.Label
+    Friend WithEvents tab1_clear As System.Windows.Forms.Label
     Friend WithEvents tg_totalrainper As System.Windows.Forms.Label
     Friend WithEvents GraphBar21 As System.Windows.Forms.Label
     Friend WithEvents GraphBar22 As System.Windows.Forms.Label

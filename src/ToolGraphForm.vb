@@ -7,7 +7,7 @@ Friend Partial Class ToolGraphForm
     ''' <summary>
     ''' These events carry no data; listeners know the unit only by which event fired.
     ''' </summary>
-    Public Event tg_miles()
+    Public Event MilesSelected()
     Public Event KmSelected()
     Public Event PerSelected()
 
@@ -22,7 +22,7 @@ Friend Partial Class ToolGraphForm
         milesbutton.FlatStyle = FlatStyle.Flat
         kmbutton.FlatStyle = FlatStyle.Standard
         perbutton.FlatStyle = FlatStyle.Standard
-        RaiseEvent tg_miles()
+        RaiseEvent MilesSelected()
     End Sub
 
     Private Sub kmbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles kmbutton.Click

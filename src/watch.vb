@@ -1,5 +1,5 @@
 Public Class watch
-    Private Sub wpb1_click() Handles WatchPictureBox.Click
+    Private Sub WatchPictureBox_Click() Handles WatchPictureBox.Click
         Call close_form()
 
     End Sub
@@ -32,7 +32,7 @@ Public Class watch
 
     End Sub
 
-    Public Sub wpb1_mouse_over() Handles WatchPictureBox.MouseEnter
+    Public Sub WatchPictureBox_MouseEnter() Handles WatchPictureBox.MouseEnter
         WatchPictureBox.Width = 180
         WatchPictureBox.Height = 176
         Me.Opacity = 100
@@ -47,7 +47,7 @@ Public Class watch
 
 
     End Sub
-    Public Sub wpb1_mouse_leave() Handles WatchPictureBox.MouseLeave
+    Public Sub WatchPictureBox_MouseLeave() Handles WatchPictureBox.MouseLeave
         ' A leave can follow the click that hid this form; only a visible widget shrinks.
         If Me.Visible Then
             Dim screen_bound_width, screen_bound_height As Integer

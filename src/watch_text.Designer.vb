@@ -28,9 +28,9 @@ Partial Class watch_text
         Me.tornado_pb = New System.Windows.Forms.PictureBox
         Me.severe_pb = New System.Windows.Forms.PictureBox
         Me.flood_pb = New System.Windows.Forms.PictureBox
-        Me.text1 = New System.Windows.Forms.Label
-        Me.text2 = New System.Windows.Forms.Label
-        Me.text3 = New System.Windows.Forms.Label
+        Me.rain_text = New System.Windows.Forms.Label
+        Me.strong_text = New System.Windows.Forms.Label
+        Me.severe_text = New System.Windows.Forms.Label
         Me.lightning_pb = New System.Windows.Forms.PictureBox
         Me.flood_text = New System.Windows.Forms.Label
         Me.tornado_text = New System.Windows.Forms.Label
@@ -116,38 +116,38 @@ Partial Class watch_text
         Me.flood_pb.TabIndex = 4
         Me.flood_pb.TabStop = False
         '
-        'text1
+        'rain_text
         '
-        Me.text1.AutoSize = True
-        Me.text1.BackColor = System.Drawing.Color.Transparent
-        Me.text1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.text1.Location = New System.Drawing.Point(43, 26)
-        Me.text1.Name = "text1"
-        Me.text1.Size = New System.Drawing.Size(43, 14)
-        Me.text1.TabIndex = 5
-        Me.text1.Text = "Label1"
+        Me.rain_text.AutoSize = True
+        Me.rain_text.BackColor = System.Drawing.Color.Transparent
+        Me.rain_text.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rain_text.Location = New System.Drawing.Point(43, 26)
+        Me.rain_text.Name = "rain_text"
+        Me.rain_text.Size = New System.Drawing.Size(43, 14)
+        Me.rain_text.TabIndex = 5
+        Me.rain_text.Text = "Label1"
         '
-        'text2
+        'strong_text
         '
-        Me.text2.AutoSize = True
-        Me.text2.BackColor = System.Drawing.Color.Transparent
-        Me.text2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.text2.Location = New System.Drawing.Point(43, 49)
-        Me.text2.Name = "text2"
-        Me.text2.Size = New System.Drawing.Size(43, 14)
-        Me.text2.TabIndex = 6
-        Me.text2.Text = "Label2"
+        Me.strong_text.AutoSize = True
+        Me.strong_text.BackColor = System.Drawing.Color.Transparent
+        Me.strong_text.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.strong_text.Location = New System.Drawing.Point(43, 49)
+        Me.strong_text.Name = "strong_text"
+        Me.strong_text.Size = New System.Drawing.Size(43, 14)
+        Me.strong_text.TabIndex = 6
+        Me.strong_text.Text = "Label2"
         '
-        'text3
+        'severe_text
         '
-        Me.text3.AutoSize = True
-        Me.text3.BackColor = System.Drawing.Color.Transparent
-        Me.text3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.text3.Location = New System.Drawing.Point(43, 72)
-        Me.text3.Name = "text3"
-        Me.text3.Size = New System.Drawing.Size(43, 14)
-        Me.text3.TabIndex = 7
-        Me.text3.Text = "Label3"
+        Me.severe_text.AutoSize = True
+        Me.severe_text.BackColor = System.Drawing.Color.Transparent
+        Me.severe_text.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.severe_text.Location = New System.Drawing.Point(43, 72)
+        Me.severe_text.Name = "severe_text"
+        Me.severe_text.Size = New System.Drawing.Size(43, 14)
+        Me.severe_text.TabIndex = 7
+        Me.severe_text.Text = "Label3"
         '
         'lightning_pb
         '
@@ -292,9 +292,9 @@ Partial Class watch_text
         Me.Controls.Add(Me.tornado_text)
         Me.Controls.Add(Me.flood_text)
         Me.Controls.Add(Me.lightning_pb)
-        Me.Controls.Add(Me.text3)
-        Me.Controls.Add(Me.text2)
-        Me.Controls.Add(Me.text1)
+        Me.Controls.Add(Me.severe_text)
+        Me.Controls.Add(Me.strong_text)
+        Me.Controls.Add(Me.rain_text)
         Me.Controls.Add(Me.flood_pb)
         Me.Controls.Add(Me.severe_pb)
         Me.Controls.Add(Me.tornado_pb)
@@ -323,9 +323,9 @@ Partial Class watch_text
     Friend WithEvents tornado_pb As System.Windows.Forms.PictureBox
     Friend WithEvents severe_pb As System.Windows.Forms.PictureBox
     Friend WithEvents flood_pb As System.Windows.Forms.PictureBox
-    Friend WithEvents text1 As System.Windows.Forms.Label
-    Friend WithEvents text2 As System.Windows.Forms.Label
-    Friend WithEvents text3 As System.Windows.Forms.Label
+    Friend WithEvents rain_text As System.Windows.Forms.Label
+    Friend WithEvents strong_text As System.Windows.Forms.Label
+    Friend WithEvents severe_text As System.Windows.Forms.Label
     Friend WithEvents lightning_pb As System.Windows.Forms.PictureBox
     Friend WithEvents flood_text As System.Windows.Forms.Label
     Friend WithEvents tornado_text As System.Windows.Forms.Label

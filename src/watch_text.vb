@@ -5,7 +5,7 @@ Public Class watch_text
     Dim ytop As Integer
 
 
-    Private Sub watch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub watch_text_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Dim w As Integer = My.Computer.Screen.Bounds.Width
         Dim h As Integer = My.Computer.Screen.Bounds.Height
@@ -46,7 +46,7 @@ Public Class watch_text
     ''' <summary>
     ''' Clicks on the form body toggle the title bar.
     ''' </summary>
-    Sub me_Mouseenter() Handles Me.MouseClick
+    Sub watch_text_MouseClick() Handles Me.MouseClick
         If Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow Then
             Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         Else

@@ -25,7 +25,7 @@ Public Class zoomform
     ''' <summary>
     ''' X and Y are relative to the preview box, taken on mouse up.
     ''' </summary>
-    Private Sub zoompb_Click(ByVal sender As System.Object, ByVal m As System.Windows.Forms.MouseEventArgs) Handles zoompb.MouseUp
+    Private Sub zoompb_MouseUp(ByVal sender As System.Object, ByVal m As System.Windows.Forms.MouseEventArgs) Handles zoompb.MouseUp
         zoomx = m.X
         zoomy = m.Y
         RaiseEvent zoompbclick(zoomx, zoomy)

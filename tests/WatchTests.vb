@@ -39,7 +39,7 @@ Public Class WatchTests
                 Assert.True(Panel.Visible)
                 Assert.Matches("^As of: \d{1,2}:\d\d [ap]\.m\.$", Panel.asof_text.Text)
                 Assert.Matches("^Next:  \d{1,2}:\d\d [ap]\.m\.$", Panel.next_text.Text)
-                Assert.NotEqual("Label1", Panel.text1.Text)
+                Assert.NotEqual("Label1", Panel.rain_text.Text)
                 Assert.True(Main.watch_timer.Enabled)
             End Sub)
         For i = 1 To 300
