@@ -295,7 +295,7 @@ Partial Public Class RadarForm
                     d1 = DateTime.UtcNow()
                     t = d1.Subtract(System.IO.File.GetCreationTimeUtc(s1))
                     ' 300 minutes is the 5-hour limit, measured from the creation time in UTC.
-                    If Convert.ToDouble(t.TotalMinutes) > 300 Then
+                    If t.TotalMinutes > 300 Then
                         Delete(s1)
                     End If
                 Catch e2
@@ -392,7 +392,7 @@ Partial Public Class RadarForm
                 Dim d1 As DateTime = System.IO.File.GetCreationTimeUtc(filename)
                 Dim d2 As DateTime = DateTime.UtcNow()
                 Dim t As TimeSpan = d2.Subtract(d1)
-                moment = Convert.ToDouble(t.TotalMinutes)
+                moment = t.TotalMinutes
                 If fs.Length() < 1 Then refreshfile = True
                 ' Age is measured from the creation time, in minutes, against updatetime.
                 If moment > updatetime Then

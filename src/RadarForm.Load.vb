@@ -76,9 +76,7 @@ Partial Public Class RadarForm
 
         If scene = "satellite" Then
             sat_scene()
-            Dim goes As Uri
-            goes = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=GOES-E%20CONUS&lat=35&lon=-87&zoom=4&width=580&height=527&info=vis&quality=100")
-            astrocal.Url = goes
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=GOES-E%20CONUS&lat=35&lon=-87&zoom=4&width=580&height=527&info=vis&quality=100")
             strip_city.Text = "GOES Weather Satellite"
             strip_id.Text = ""
             sub3.BackColor = Color.Aquamarine

@@ -149,7 +149,7 @@ Partial Public Class RadarForm
         TrackBar1.Hide()
         Label7.Hide()
         ' This clears 55 entries, so loopimage must hold at least that many or Array.Clear throws.
-        Array.Clear(loopimage, 0, 35 + 10 + 10)
+        Array.Clear(loopimage, 0, 55)
         sub_button_label(2, 6, 9) = "Lightning Zone"
         If scene = "local" Then
             If b6.BackColor = Color.Aquamarine Then
@@ -605,11 +605,6 @@ Partial Public Class RadarForm
                 answerg.Dispose()
                 watch.WatchPictureBox.Image = answerimg
             End If
-
-            Dim crapimg As New Bitmap(20, 20)
-            Dim crapg As Graphics = Graphics.FromImage(crapimg)
-            crapg.Dispose()
-            crapimg.Dispose()
 
             If location_in_lightning_zone Then
                 watch_text.lightning_pb.Image = Bitmap.FromFile(path & "/images/lr.jpg")

@@ -4,8 +4,7 @@ Partial Public Class RadarForm
     Private Sub ShowWaterVaporSatellite()
 
         If scene <> "weather" Then
-            Dim URL1 As New Uri(("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv"))
-            astrocal.Url = URL1
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv")
 
             sub11.BackColor = Color.Aqua
             sub12.BackColor = Color.LightSteelBlue
@@ -306,7 +305,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "N0R"
-        Dim wxr As New RadarHelper
         ' When not looping, the images for the new rtype are checked. When looping, the loop timer
         ' is stopped before loopfiles runs.
         If looping = False Then
@@ -336,7 +334,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "NCR"
-        Dim wxr As New RadarHelper
 
         If looping = False Then
             checkforradarimages()
@@ -360,7 +357,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "N0S"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -382,7 +378,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "N0V"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -405,7 +400,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "N1P"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -426,7 +420,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "NTP"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -447,7 +440,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "NET"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -468,7 +460,6 @@ Partial Public Class RadarForm
             Exit Sub
         End If
         rtype = "NVL"
-        Dim wxr As New RadarHelper
         If looping = False Then
             checkforradarimages()
         End If
@@ -792,8 +783,7 @@ Partial Public Class RadarForm
             ' Navigation happens only when the browser is not already on the upcoming page, which
             ' avoids reloading it.
             If a <> "http://www.elrivel.example/astro/astrocal/upcoming.php" Then
-                Dim URL1 As New Uri("http://www.elrivel.example/astro/astrocal/upcoming.php")
-                astrocal.Url = URL1
+                astrocal.Url = New Uri("http://www.elrivel.example/astro/astrocal/upcoming.php")
             End If
 
         End If

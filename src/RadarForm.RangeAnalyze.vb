@@ -119,7 +119,7 @@ Partial Public Class RadarForm
         RangeWindow.range4.Text = "| " & Format(150 / zoomval, "###") & " Miles"
 
         ' GetPixel reads from this copy of the radarimage(3) scan.
-        workingrange = New Bitmap(CType(radarimage(3), Image))
+        workingrange = New Bitmap(radarimage(3))
         RangeWindow.Show()
         RangeWindow.rg_pb.Hide()
         set_precip_color()

@@ -223,7 +223,7 @@ Partial Public Class RadarForm
         scene_prepare()
         ' A 1x1 bitmap replaces the previous radar image before the picture box is hidden.
         Dim bmpCanvas As New Bitmap(1, 1)
-        RadarPictureBox.Image = CType(bmpCanvas, Image)
+        RadarPictureBox.Image = bmpCanvas
         RadarPictureBox.Hide()
         If RangeWindow.Visible = True Then range_clean()
         Citycb.Items.Clear()
@@ -431,7 +431,7 @@ Partial Public Class RadarForm
             bmpCanvas.SetPixel(bnx, bny - 1, Color.White)
             bmpCanvas.SetPixel(bnx - 1, bny, Color.White)
         Next
-        RadarPictureBox.Image = CType(bmpCanvas, Image)
+        RadarPictureBox.Image = bmpCanvas
         RadarPictureBox.Show()
         If RangeWindow.Visible = True Then range_clean()
         location_cb.Hide()
@@ -499,8 +499,7 @@ Partial Public Class RadarForm
         astrocal.Top = 330
         astrocal.Left = 50
         astrocal.ScrollBarsEnabled = True
-        Dim calendarUri As Uri = New Uri("http://www.astroscan.net/astro/astrocal/upcoming.php")
-        astrocal.Url = calendarUri
+        astrocal.Url = New Uri("http://www.astroscan.net/astro/astrocal/upcoming.php")
         astrocal.Show()
     End Sub
     Private Sub button_reset()
@@ -705,8 +704,7 @@ Partial Public Class RadarForm
         If scene = "local" Or scene = "satellite" Then
             ' The satellite names carry %20 because they go straight into the query string and
             ' must stay encoded.
-            Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=vis")
-            astrocal.Url = satUri
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=vis")
             sub8.BackColor = Color.Aqua
             sub12.BackColor = Color.LightSteelBlue
         End If
@@ -723,8 +721,7 @@ Partial Public Class RadarForm
     Private Sub sat_ir()
         'Retrieves and displays Infrared imagery from GOES-E
         If scene = "local" Or scene = "satellite" Then
-            Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir")
-            astrocal.Url = satUri
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir")
             sub9.BackColor = Color.Aqua
             sub12.BackColor = Color.LightSteelBlue
         End If
@@ -739,8 +736,7 @@ Partial Public Class RadarForm
     Private Sub sat_ircolor()
         'Retrieves and displays Colorized Infrared imagery from GOES-E
         If scene <> "weather" Then
-            Dim satUri As Uri = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir&palette=spect.pal")
-            astrocal.Url = satUri
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?" + "satellite=" + local_sat() + "&info=ir&palette=spect.pal")
             sub10.BackColor = Color.Aqua
             sub12.BackColor = Color.LightSteelBlue
         End If

@@ -27,8 +27,7 @@ Partial Public Class RadarForm
             astrocal.ScrollBarsEnabled = False
             astrocal.Show()
 
-            Dim SatURL2 As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=GOES-E%20CONUS&lat=35&lon=-87&zoom=4&width=580&height=527&info=vis&quality=100")
-            astrocal.Url = SatURL2 'add city combo box choices
+            astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=GOES-E%20CONUS&lat=35&lon=-87&zoom=4&width=580&height=527&info=vis&quality=100") 'add city combo box choices
             Citycb.Items.Clear()
 
             ' Adds 36 entries, indices 0 to 35, so satloc must hold at least 36 elements or this
@@ -871,46 +870,38 @@ Partial Public Class RadarForm
 
                     sub12.BackColor = Color.Aquamarine
                     If sub1.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis&type=Animation&numframes=10")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis&type=Animation&numframes=10")
                     End If
 
                     If sub2.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&type=Animation&numframes=10")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&type=Animation&numframes=10")
                     End If
 
                     If sub3.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal&type=Animation&numframes=10")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal&type=Animation&numframes=10")
                     End If
 
                     If sub4.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv&type=Animation&numframes=10")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv&type=Animation&numframes=10")
                     End If
 
                 Else
 
                     sub12.BackColor = Color.LightSteelBlue
                     If sub1.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=vis")
                     End If
 
                     If sub2.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir")
                     End If
 
                     If sub3.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=ir&palette=spect.pal")
                     End If
 
                     If sub4.BackColor = Color.Aquamarine Then
-                        Dim SatURL As New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv")
-                        astrocal.Url = SatURL
+                        astrocal.Url = New Uri("http://wwwghcc.msfc.nasa.gov/cgi-bin/get-goes?satellite=" + local_sat() + "&info=wv")
                     End If
 
                 End If
