@@ -495,26 +495,26 @@ Partial Public Class RadarForm
 
         wxsites = ""
         Dim dtc As Double
-        Dim ysqr As Integer
-        Dim xsqr As Integer
-        Dim dtcmax As Double
+        Dim dy As Integer
+        Dim dx As Integer
+        Dim closest As Double
         ' The search keeps the closest site seen so far and starts with a 1000-pixel limit, so a
         ' click 1000 pixels or more from every site leaves the result as an empty string.
-        dtcmax = 1000 'Initial maximum distance in pixels
+        closest = 1000 'Initial limit in pixels
         'Find the nearest site on the map
         For i = 1 To 61
-            xsqr = xm - xh2(i)
-            ysqr = ym - yh2(i)
+            dx = xm - xh2(i)
+            dy = ym - yh2(i)
             ' For example, a click at (340,250) against Alabama at (335,244) gives dx 5 and dy 6,
             ' so the distance is Sqrt(25 + 36) = Sqrt(61), about 7.81.
-            dtc = Math.Sqrt(Math.Pow(xsqr, 2) + Math.Pow(ysqr, 2)) 'pythagorean theorom "Calculate distance to site in pixels"
+            dtc = Math.Sqrt(Math.Pow(dx, 2) + Math.Pow(dy, 2)) 'pythagorean theorom "Calculate distance to site in pixels"
             ' A site replaces the current pick only when it is strictly closer, so on an equal
             ' distance the lower index wins. The five Alaska sites, the two Hawaii sites, Guam and
             ' Puerto Rico all sit at (0,0). A click at (0,0) gives distance 0 for akeastmain
             ' first, and no later site can beat 0, so akeastmain is returned.
-            If dtc < dtcmax Then
+            If dtc < closest Then
                 ' The best distance is kept unrounded, and later sites are compared against it.
-                dtcmax = dtc
+                closest = dtc
                 ' The name flag picks the display text from wxsitenm; otherwise the lowercase code
                 ' from wxsitecd is returned for the same index.
                 If name Then wxsites = wxsitenm(i) Else wxsites = wxsitecd(i)

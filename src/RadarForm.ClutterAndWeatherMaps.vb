@@ -556,7 +556,7 @@ Partial Public Class RadarForm
     ''' a sky description in Label6.
     ''' </summary>
     Private Sub planetposition()
-        Dim refAU() As Double
+        Dim period_days() As Double
         Dim planetDate() As DateTime
         Dim diff() As Double
         Dim posc() As String
@@ -564,15 +564,15 @@ Partial Public Class RadarForm
         Dim orbitI As Double
 
         ' Cycle length in days for each slot. Slot 3 stays 0 and is skipped.
-        ReDim refAU(9)
-        refAU(1) = 115.88
-        refAU(2) = 583.92
-        refAU(4) = 779.96
-        refAU(5) = 398.88
-        refAU(6) = 378.09
-        refAU(7) = 369.66
-        refAU(8) = 367.49
-        refAU(9) = 366.73
+        ReDim period_days(9)
+        period_days(1) = 115.88
+        period_days(2) = 583.92
+        period_days(4) = 779.96
+        period_days(5) = 398.88
+        period_days(6) = 378.09
+        period_days(7) = 369.66
+        period_days(8) = 367.49
+        period_days(9) = 366.73
 
         ' Reference instants as DateTime ticks; the fraction is measured from these.
         ReDim planetDate(9)
@@ -604,21 +604,21 @@ Partial Public Class RadarForm
                 ' DateDiff counts whole days, so diff always holds an integer value.
                 diff(count) = DateDiff(DateInterval.Day, planetDate(count), Now)
                 If diff(count) < 0 Then
-                    ' Wraps diff into 0..refAU. A value exactly equal to refAU is left as it is.
+                    ' Wraps diff into 0..period_days. A value exactly equal to period_days is left as it is.
                     Do While diff(count) < 0
-                        diff(count) += refAU(count)
+                        diff(count) += period_days(count)
                     Loop
                 End If
-                If diff(count) > refAU(count) Then
-                    Do While diff(count) > refAU(count)
-                        diff(count) -= refAU(count)
+                If diff(count) > period_days(count) Then
+                    Do While diff(count) > period_days(count)
+                        diff(count) -= period_days(count)
                     Loop
                 End If
             End If
             Dim pDbl As Double
             ' For count 3 this is 0 / 0 (NaN), which Case 3 ignores. Example: Mars at 1000 days
             ' wraps to 220.04, so pDbl ≈ 0.282, posn(4) = 4, "Evening".
-            pDbl = diff(count) / refAU(count)
+            pDbl = diff(count) / period_days(count)
             Select Case count
                 Case 1
                     ' Later tests override earlier ones, so thresholds must stay in descending

@@ -325,10 +325,10 @@ Partial Public Class RadarForm
                 ' Marks drawn through CreateGraphics are not kept, so they disappear when the
                 ' picture box repaints.
                 Dim graphic2 As Graphics = RadarPictureBox.CreateGraphics
-                graphic2.FillEllipse(grayBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset), CInt(RadarSiteY(RadarIndex) - butrange * offset), butrange, butrange))
-                ' The red disc is inset 1 pixel from the gray one, and its diameter is butrange *
-                ' offset.
-                graphic2.FillEllipse(redBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset + 1), CInt(RadarSiteY(RadarIndex) - butrange * offset + 1), CInt(butrange * offset), CInt(butrange * offset)))
+                graphic2.FillEllipse(grayBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - marker_size * marker_ratio), CInt(RadarSiteY(RadarIndex) - marker_size * marker_ratio), marker_size, marker_size))
+                ' The red disc is inset 1 pixel from the gray one, and its diameter is marker_size *
+                ' marker_ratio.
+                graphic2.FillEllipse(redBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - marker_size * marker_ratio + 1), CInt(RadarSiteY(RadarIndex) - marker_size * marker_ratio + 1), CInt(marker_size * marker_ratio), CInt(marker_size * marker_ratio)))
 
                 graphic2.Dispose()
             Next

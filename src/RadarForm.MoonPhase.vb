@@ -8,49 +8,49 @@ Partial Public Class RadarForm
         Dim Phase As Double
         Dim AgeMoon As Double 'Is number inbetween 0 and 1
         Dim MoonPercentage As Double
-        Dim interval As Integer
+        Dim day As Integer
         Dim MoonDays As Double
         Dim RoundedMoonAge As Double
         ' Date parts come from UTC, so near midnight the day can differ from the local date.
         Dim PresentTime As DateTime = System.DateTime.UtcNow
-        Dim Aq As Integer
-        Dim Bq As Integer
+        Dim year As Integer
+        Dim day_offset As Integer
         Dim MonthNumber As Integer
         Dim AdjustedYear As Double
 
         '*** Uses the gregorian calendar, the Julian calendar ended Thursday, October 4, 1582 by Pope Gregory XIII.
-        Aq = DatePart(DateInterval.Year, PresentTime) 'The current year
+        year = DatePart(DateInterval.Year, PresentTime) 'The current year
         MonthNumber = DatePart(DateInterval.Month, PresentTime)
-        interval = DatePart(DateInterval.Day, PresentTime)
-        Bq = 306
+        day = DatePart(DateInterval.Day, PresentTime)
+        day_offset = 306
 
         ' Day offsets count from March (March = 0), so any leap day falls at the end of the
         ' counted year.
-        If MonthNumber = 2 Then Bq = 337
-        If MonthNumber = 3 Then Bq = 0
-        If MonthNumber = 4 Then Bq = 31
-        If MonthNumber = 5 Then Bq = 61
-        If MonthNumber = 6 Then Bq = 92
-        If MonthNumber = 7 Then Bq = 122
-        If MonthNumber = 8 Then Bq = 153
-        If MonthNumber = 9 Then Bq = 184
-        If MonthNumber = 10 Then Bq = 214
-        If MonthNumber = 11 Then Bq = 245
-        If MonthNumber = 12 Then Bq = 275
+        If MonthNumber = 2 Then day_offset = 337
+        If MonthNumber = 3 Then day_offset = 0
+        If MonthNumber = 4 Then day_offset = 31
+        If MonthNumber = 5 Then day_offset = 61
+        If MonthNumber = 6 Then day_offset = 92
+        If MonthNumber = 7 Then day_offset = 122
+        If MonthNumber = 8 Then day_offset = 153
+        If MonthNumber = 9 Then day_offset = 184
+        If MonthNumber = 10 Then day_offset = 214
+        If MonthNumber = 11 Then day_offset = 245
+        If MonthNumber = 12 Then day_offset = 275
 
         ' Integer division gives -1 for January and February, so they count as the end of the
         ' previous year, and 0 for March to December. For example, (1 - 14) \ 12 = -1 and (3 - 14)
         ' \ 12 = 0.
-        AdjustedYear = Aq + (MonthNumber - 14) \ 12
-        Dim julian As Double = (interval + Bq) + 365 * AdjustedYear + AdjustedYear \ 4 - AdjustedYear \ 100 + AdjustedYear \ 400 + 1721118.5
+        AdjustedYear = year + (MonthNumber - 14) \ 12
+        Dim julian As Double = (day + day_offset) + 365 * AdjustedYear + AdjustedYear \ 4 - AdjustedYear \ 100 + AdjustedYear \ 400 + 1721118.5
         ' The cycle fraction is zero at day 2454119.71377. 29.530588853 days is one synodic month.
-        Dim interval2 As Double = (julian - 2454119.71377) / 29.530588853
+        Dim cycle As Double = (julian - 2454119.71377) / 29.530588853
         ' Keeps only the fraction of the current cycle, in (0, 1]. For example, 10.25 gives 0.25,
         ' and an exact 10 gives 1, which reads as a 29.53-day age.
-        interval2 = interval2 - (Math.Ceiling(interval2)) + 1
+        cycle = cycle - (Math.Ceiling(cycle)) + 1
 
-        If interval2 < 0 Then interval2 = interval2 + 1.0
-        AgeMoon = interval2
+        If cycle < 0 Then cycle = cycle + 1.0
+        AgeMoon = cycle
         MoonDays = AgeMoon * 29.530588853
         RoundedMoonAge = Math.Round(MoonDays * 100) / 100
         Phase = MoonDays / 29.53058853

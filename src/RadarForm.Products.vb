@@ -36,8 +36,8 @@ Partial Public Class RadarForm
 
         ' The previous filename is kept in oldfilename before the new one is set.
         oldfilename = filename
-        butrange = 10
-        offset = 0.67
+        marker_size = 10
+        marker_ratio = 0.67
         sitearraydata()
         weathertimer.Enabled = False
         make_active_regional_radar(0)

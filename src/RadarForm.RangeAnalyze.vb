@@ -6,15 +6,15 @@ Partial Public Class RadarForm
 
     Private Sub clear_tab1()
         loop_reset()
-        Dim col, row, scan As Int32
-        row = 1
-        col = 1
+        Dim y, x, scan As Int32
+        x = 1
+        y = 1
         scan = 0
-        ' Clears scans 0 to 2 over rows 1 to 600 and columns 1 to 550.
+        ' Clears scans 0 to 2 over x 1 to 600 and y 1 to 550.
         For scan = 0 To 2
-            For col = 1 To 550
-                For row = 1 To 600
-                    radar_array(scan, row, col) = 0
+            For y = 1 To 550
+                For x = 1 To 600
+                    radar_array(scan, x, y) = 0
                 Next
             Next
         Next

@@ -4,14 +4,14 @@ Partial Public Class RadarForm
     Inherits System.Windows.Forms.Form
 
     Private Sub radar_site_locations()
-        butrange = 15
-        offset = 0.8
+        marker_size = 15
+        marker_ratio = 0.8
         rs_bt.Show()
         _panX = 0
         _panY = 0
         RadarIndex = 0
         ' Every site 1 to 157 is first parked at (-10, -20) so sites the active region does not
-        ' place stay off the map. With butrange 15 and offset 0.8 the marker starts at (-22, -32)
+        ' place stay off the map. With marker_size 15 and marker_ratio 0.8 the marker starts at (-22, -32)
         ' and is 15 wide, so it falls wholly outside the bitmap. RadarSiteX and RadarSiteY need at
         ' least 158 elements.
         For RadarIndex = 1 To 157
@@ -252,11 +252,11 @@ Partial Public Class RadarForm
             setsite(92, 319, 107)  ''"kansas city" 
             setsite(91, 509, 261)  ''"little rock"
         End If
-        ' Region 0 is checked last, so its smaller markers (10 px, offset 0.67) and the positions
+        ' Region 0 is checked last, so its smaller markers (10 px, marker_ratio 0.67) and the positions
         ' from sitearraydata override anything set above.
         If active_regional_radar(0) = True Then 'multi-site radars including north america, europe, asia    
-            butrange = 10
-            offset = 0.67
+            marker_size = 10
+            marker_ratio = 0.67
             sitearraydata() 'returns screen co-ordinates for set points
         End If
     End Sub 'sets up radar site locations
@@ -304,13 +304,13 @@ Partial Public Class RadarForm
                 topBrush = New SolidBrush(Color.Red)
                 inBrush = New SolidBrush(Color.DarkGray)
                 For RadarIndex = 1 To 157
-                    ' The grey disc is butrange wide, offset butrange*offset up and left of the
-                    ' site. The red disc is butrange*offset wide, one pixel further in. With 15
+                    ' The grey disc is marker_size wide, offset marker_size*marker_ratio up and left of the
+                    ' site. The red disc is marker_size*marker_ratio wide, one pixel further in. With 15
                     ' and 0.8: grey starts at (x-12, y-12) with size 15, and red starts at (x-11,
                     ' y-11) with size 12. RadarIndex is a form field, so this loop leaves it at
                     ' 158.
-                    g.FillEllipse(inBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset), CInt(RadarSiteY(RadarIndex) - butrange * offset), butrange, butrange))
-                    g.FillEllipse(topBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - butrange * offset + 1), CInt(RadarSiteY(RadarIndex) - butrange * offset + 1), CInt(butrange * offset), CInt(butrange * offset)))
+                    g.FillEllipse(inBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - marker_size * marker_ratio), CInt(RadarSiteY(RadarIndex) - marker_size * marker_ratio), marker_size, marker_size))
+                    g.FillEllipse(topBrush, New Rectangle(CInt(RadarSiteX(RadarIndex) - marker_size * marker_ratio + 1), CInt(RadarSiteY(RadarIndex) - marker_size * marker_ratio + 1), CInt(marker_size * marker_ratio), CInt(marker_size * marker_ratio)))
                 Next RadarIndex
                 topBrush.Dispose()
                 inBrush.Dispose()

@@ -141,7 +141,7 @@ Partial Public Class RadarForm
     Private xmouse As Integer
     Private ymouse As Integer
     'Range Tool Variables
-    Private butrange As Integer = 10
+    Private marker_size As Integer = 10
     Private RadarIndex As Integer = 1
     Private _panX As Integer
     Private _panY As Integer
@@ -165,7 +165,7 @@ Partial Public Class RadarForm
     Private connect As Boolean = False
     Private iwidth As Integer
     Private iheight As Integer
-    Private offset As Double = 0.67
+    Private marker_ratio As Double = 0.67
     Private cancelled As Boolean = False
     Private sites As Integer = 0
     Private satimagenumber(9) As Integer
